@@ -1,0 +1,38 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FrmImportaDBacu
+    Inherits it.zenvozo.base.FrmImportaDB
+
+    'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    ' 'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    ' 'Può essere modificata in Progettazione Windows Form.  
+    ' 'Non modificarla nell'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        SuspendLayout()
+        ' 
+        ' FrmImportaDBacu
+        ' 
+        AutoScaleDimensions = New SizeF(96F, 96F)
+        AutoScaleMode = AutoScaleMode.Dpi
+        ClientSize = New Size(594, 516)
+        Icon = My.Resources.Resources.echo
+        Name = "FrmImportaDBacu"
+        StartPosition = FormStartPosition.CenterScreen
+        Text = "Importa"
+        ResumeLayout(False)
+    End Sub
+End Class
