@@ -33,6 +33,11 @@ Public Class FrmMainEcho
             End If
         Next
     End Sub
+    ' As the main window closes, Mono validates every box of every detail form (MDI children),
+    ' also of those never shown; Windows validates only the focused box (see MyForm).
+    Public Overrides Function ValidateChildren() As Boolean
+        Return True
+    End Function
     Private Sub FrmMainEcho_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         Try
             ' Errors are swallowed so the form still finishes closing.
@@ -426,8 +431,9 @@ Public Class FrmMainEcho
             .Filter = "File ECHO (*.echo)|*.echo"
             If .ShowDialog(Me) = Windows.Forms.DialogResult.Cancel Then Return
             sFile = .FileName
-            Await ApriProgEcho()
+            ' The open forms close first, so that what they validate goes to the project they show.
             PulisciForm()
+            Await ApriProgEcho()
             CaricaAlbero()
             Select Case Prog.TipoCalc
                 Case 0
@@ -496,9 +502,9 @@ Public Class FrmMainEcho
                     Return
             End Select
         End If
+        PulisciForm()
         Prog = New ClsProgEcho(1) With {.Bclass = 0}
         sFile = ""
-        PulisciForm()
         CaricaAlbero()
         Text = "ECHO 8 - Progettazione requisiti acustici passivi"
     End Sub
@@ -512,9 +518,9 @@ Public Class FrmMainEcho
                     Return
             End Select
         End If
+        PulisciForm()
         Prog = New ClsProgEcho(1) With {.Bclass = 1}
         sFile = ""
-        PulisciForm()
         CaricaAlbero()
         Text = "ECHO 8 - Classificazione acustica - Progettazione"
     End Sub
@@ -528,9 +534,9 @@ Public Class FrmMainEcho
                     Return
             End Select
         End If
+        PulisciForm()
         Prog = New ClsProgEcho(2) With {.Bclass = 1}
         sFile = ""
-        PulisciForm()
         CaricaAlbero()
         Text = "ECHO 8 - Classificazione acustica - Collaudo"
     End Sub

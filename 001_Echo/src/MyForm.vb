@@ -4,4 +4,10 @@ Public Class MyForm
     ''' </summary>
     Public ID As Integer
     Public TipoRap As Byte
+
+    ' Mono validates every box of a form as it closes, which would write them into the project just
+    ' opened; Windows validates only the focused box, and never a form that was not shown.
+    Public Overrides Function ValidateChildren() As Boolean
+        Return True
+    End Function
 End Class

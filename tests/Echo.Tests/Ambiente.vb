@@ -10,6 +10,7 @@ Public Module Ambiente
             Using splash As New FrmSplash()
             End Using
             AddHandler rispondi.Tick, AddressOf Rispondi_Tick
+            AddHandler Application.ThreadException, Sub(s, e) Errori.Add(e.Exception)
             pronto = True
         End If
         ' Each test starts from new forms: the default instances left by earlier tests are disposed.
@@ -28,6 +29,7 @@ Public Module Ambiente
         modIO.sFile = Nothing
         Risposte.Clear()
         Messaggi.Clear()
+        Errori.Clear()
     End Sub
 
     ' The forms' synchronisation context posts the awaits to this thread's message loop, so the
@@ -42,6 +44,8 @@ Public Module Ambiente
     ' Message boxes get the answers queued here (OK when none), and their texts are kept.
     Public ReadOnly Risposte As New Queue(Of DialogResult)
     Public ReadOnly Messaggi As New List(Of String)
+    ' Errors raised in the windows' events (Mono hands them to ThreadException, then goes on).
+    Public ReadOnly Errori As New List(Of Exception)
     Private ReadOnly rispondi As New Timer With {.Interval = 50}
 
     Private Sub Rispondi_Tick(sender As Object, e As EventArgs)

@@ -149,25 +149,99 @@ Public Class ProgettiTests
         Assert.Equal({"Salvataggio completato", "Salvare il progetto corrente?"}, Ambiente.Messaggi)
     End Sub
 
-    ' Job 12 (and the prompt of every way out of a project): Yes saves first, No leaves, Cancel stays.
+    ' The main window shown, as the user sees it, with its detail forms made by the tree.
+    Private Shared Function Mostra() As FrmMainEcho
+        Dim main = Avvia()
+        main.Show()
+        Application.DoEvents()
+        modIO.sFile = Nothing
+        Return main
+    End Function
+
+    Private Shared Sub Seleziona(main As FrmMainEcho, ParamArray nodi() As String)
+        Dim n = main.TrvProg.Nodes(nodi(0))
+        For Each nome In nodi.Skip(1)
+            n = If(IsNumeric(nome), n.Nodes(CInt(nome)), n.Nodes(nome))
+        Next
+        main.TrvProg.SelectedNode = n
+        Application.DoEvents()
+    End Sub
+
+    ' Job 12 (and the prompt of every way out of a project): Esci, with the façade, the project data
+    ' and a room opened from the tree before, asks to save; Yes saves and closes, No closes, Cancel
+    ' stays. Closed, the window has closed the connections.
     <Theory>
     <InlineData(DialogResult.Yes, True, True)>
-    <InlineData(DialogResult.No, False, False)>
-    <InlineData(DialogResult.Cancel, True, False)>
-    Public Sub ChiusuraChiedeDiSalvare(risposta As DialogResult, annulla As Boolean, salvato As Boolean)
-        Avvia()
-        modEcho.Prog.calcoli(1).Add(New ClsFacciata With {.Descr = "Facciata est"})
-        modIO.sFile = Ambiente.FileTemp(".echo")
-        Dim altra As New FrmMainEcho
-        Dim e As New FormClosingEventArgs(CloseReason.UserClosing, False)
-        Ambiente.Risposte.Enqueue(risposta)
+    <InlineData(DialogResult.No, True, False)>
+    <InlineData(DialogResult.Cancel, False, False)>
+    Public Sub EsciChiedeDiSalvare(risposta As DialogResult, chiuso As Boolean, salvato As Boolean)
+        Dim main = Mostra()
+        Try
+            modEcho.Prog.calcoli(1).Add(New ClsFacciata With {.Descr = "Facciata est"})
+            modEcho.Prog.calcoli(9).Add(New ClsAssorb With {.Descr = "Aula", .VolL = 180})
+            main.CaricaAlbero()
+            Seleziona(main, "ndCalc", "ndD2mn", "0")
+            Seleziona(main, "ndProg")
+            Seleziona(main, "ndCalc", "ndT60", "0")
+            modIO.sFile = Ambiente.FileTemp(".echo")
+            Ambiente.Risposte.Enqueue(risposta)
 
-        Chiama(altra, "FrmMainEcho_FormClosing", altra, e)
-        If salvato Then Pompa(Function() Ambiente.Messaggi.Contains("Salvataggio completato"))
+            main.ExitToolStripMenuItem.PerformClick()
+            Pompa(Function() Ambiente.Messaggi.Contains("Salvare il progetto corrente?") AndAlso (main.IsDisposed = chiuso))
 
-        Assert.Equal("Salvare il progetto corrente?", Ambiente.Messaggi.First())
-        Assert.Equal(annulla, e.Cancel)
-        Assert.Equal(salvato, IO.File.Exists(modIO.sFile))
+            Assert.Empty(Ambiente.Errori)
+            Assert.Equal(salvato, IO.File.Exists(modIO.sFile))
+            Assert.Equal(If(chiuso, ConnectionState.Closed, ConnectionState.Open), ZenvozoIO.connUte.State)
+            Assert.Equal(If(chiuso, ConnectionState.Closed, ConnectionState.Open), modIO.connAcu.State)
+        Finally
+            If main.IsDisposed Then
+                ' The next test starts as the program does, with the connections open again.
+                Using New FrmSplash()
+                End Using
+            Else
+                main.Hide()
+            End If
+        End Try
+    End Sub
+
+    ' New and Open while a detail form is open: the façade and the wall of area 0 close with the
+    ' project they show, and the project data typed in FrmProgEcho stay in the project they were
+    ' typed for; the opened file keeps its own data and calculations.
+    <Fact>
+    Public Sub NuovoEApriConUnCalcoloAperto()
+        Dim main = Mostra()
+        Try
+            modEcho.Prog = Progetto(0)
+            Dim atteso = Contenuto(modEcho.Prog)
+            Dim file = Ambiente.FileTemp(".echo")
+            modIO.sFile = file
+            Attendi(modIO.SalvaProgEcho())
+            main.CaricaAlbero()
+            Seleziona(main, "ndCalc", "ndD2mn", "0")
+            Ambiente.Risposte.Enqueue(DialogResult.No)
+            Chiama(main, "RapProgToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            modEcho.Prog.calcoli(2).Add(New ClsDivisorio(2) With {.Descr = "Parete senza area"})
+            main.CaricaAlbero()
+            Seleziona(main, "ndCalc", "ndRwPar", "0")
+            Ambiente.Risposte.Enqueue(DialogResult.No)
+            Chiama(main, "ClassProgToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+            Assert.Empty(modEcho.Prog.calcoli(2))
+            Seleziona(main, "ndProg")
+            Dim f = Forms.FrmProgEcho
+            f.TxtDescr.Text = "Casa Rossi" : Alza(f.TxtDescr, "Validated")
+            f.TxtCommitt.Text = "Mario Rossi" : Alza(f.TxtCommitt, "Validated")
+
+            Ambiente.Risposte.Enqueue(DialogResult.No)
+            ScegliFile(file)
+            Chiama(main, "OpenFile", Nothing, EventArgs.Empty)
+            Pompa(Function() main.Text.EndsWith(file))
+            Seleziona(main, "ndCalc", "ndD2mn", "0")
+
+            Assert.Equal(atteso, Contenuto(modEcho.Prog))
+            Assert.Empty(Ambiente.Errori)
+        Finally
+            main.Hide()
+        End Try
     End Sub
 
     ' The prompt of a new project: Cancel keeps the project, Yes saves it before the new one.
