@@ -37,7 +37,8 @@ Public Class FrmArchMat
                 Exit For
             End If
         Next
-        UcArchMat1.cboCat.Items.Insert(idx, strRes)
+        ' The default instance keeps the list of an earlier opening, which already holds the entry.
+        If UcArchMat1.cboCat.Items.Contains(strRes) Then idx = UcArchMat1.cboCat.Items.IndexOf(strRes) Else UcArchMat1.cboCat.Items.Insert(idx, strRes)
         If bRes Then
             AddHandler UcArchMat1.grpMat.VisibleChanged, AddressOf GrpMat_VisibleChanged
             UcArchMat1.cboCat.SelectedIndex = idx

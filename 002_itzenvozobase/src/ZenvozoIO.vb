@@ -62,7 +62,8 @@ Public Module ZenvozoIO
         Return s
     End Function
 
-    ''' <summary>All'avvio: imposta le cartelle, legge percorsoUte\percorsoDb.txt e apre connUte (zenvozoU.db, creato vuoto se manca).</summary>
+    ''' <summary>All'avvio: imposta le cartelle, legge percorsoUte\percorsoDb.txt, apre connUte (zenvozoU.db, creato vuoto se manca)
+    ''' e conn (il catalogo DATI\materiali.mdb accanto al programma).</summary>
     Public Sub ImpostaDB()
         percorsoAppl = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c)
         percorsoUte = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Software ZENVOZO"
@@ -78,6 +79,13 @@ Public Module ZenvozoIO
         End Try
         old_percorsoDb = percorsoDb
         ApriConnUte()
+        Try
+            If conn.State <> ConnectionState.Closed Then conn.Close()
+            conn.ConnectionString = StringaConn(TipoConn.Access, percorsoAppl & "\DATI\materiali.mdb", psswd)
+            conn.Open()
+        Catch ex As Exception
+            MessageBox.Show("apri conn " & ex.Message)
+        End Try
     End Sub
 
     ''' <summary>(Ri)apre connUte sul file zenvozoU.db di percorsoDb; se il file manca lo crea vuoto.</summary>
