@@ -84,7 +84,7 @@ Public MustInherit Class ClsPareteBase
     End Function
 
     ''' <summary>
-    ''' Sezione degli strati (anche per ZenvozoGraf.Grafico), in pic e/o nel file PNG sFile: margini in pixel, w e h = 0
+    ''' Sezione degli strati, in pic e/o nel file PNG sFile: margini in pixel, w e h = 0
     ''' prendono la misura di pic. Parete (Orient > 0): strati affiancati da sinistra; solaio: sovrapposti dall'alto.
     ''' Lo spessore totale riempie l'area × scala × zoom %; ogni strato ha il colore della categoria, tratteggiato se utente.
     ''' </summary>

@@ -173,10 +173,6 @@ Public Class UcArchMat
             .C = Val(txtCp.Text)
             .Mu = Val(txtMu.Text)
         End With
-        If materiale.Descr = "" Then
-            MessageBox.Show("Inserire la descrizione", "Salva", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            Exit Sub
-        End If
         Dim cancel As Boolean = False
         RaiseEvent SetRigDin(cancel)
         If cancel Then Exit Sub

@@ -53,10 +53,4 @@ Public Module ZenvozoGraf
         chk.BringToFront()
     End Sub
 
-    ''' <summary>Sezione degli strati della parete in pic e/o nel file PNG sFile (margini in pixel; w e h = 0: misura di pic).</summary>
-    Public Function Grafico(pic As PictureBox, parete As ClsPareteBase, mSx As Integer, mSup As Integer, mDx As Integer, mInf As Integer,
-                            scala As Integer, sFile As String, w As Integer, h As Integer, zoom As Integer) As Image
-        Return parete.Grafico(pic, mSx, mSup, mDx, mInf, scala, sFile, w, h, zoom)
-    End Function
-
 End Module

@@ -6,10 +6,6 @@ Imports System.Data.SQLite
 ''' </summary>
 Public Module ZenvozoIO
 
-    Public Interface IShow
-        Sub Show()
-    End Interface
-
     ''' <summary>Risposta alla sovrascrittura di un elemento già in archivio: 1 o -1 chiede con FrmSalvaProgToArch,
     ''' 0 chiede con un messaggio, ogni altro valore sovrascrive senza chiedere; -2 esclude tutti i successivi.</summary>
     Public Enum Salva

@@ -15,8 +15,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public ReadOnly Property Legends As LegendCollection
         Public ReadOnly Property Titles As TitleCollection
         Public Property BorderlineWidth As Integer = 1
-        Public Property Palette As ChartColorPalette = ChartColorPalette.BrightPastel
-        Public Property PaletteCustomColors As Color() = {}
 
         Private Shared ReadOnly Tavolozza As Color() = {Color.RoyalBlue, Color.DarkOrange, Color.Firebrick, Color.SeaGreen,
             Color.Gray, Color.MediumPurple, Color.Goldenrod, Color.Teal}
@@ -52,14 +50,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             End Using
         End Sub
 
-        Public Sub SaveImage(imageFileName As String, format As ImageFormat)
-            Using fs As New FileStream(imageFileName, FileMode.Create)
-                SaveImage(fs, format)
-            End Using
-        End Sub
-
         Public Sub SaveImage(imageStream As Stream, format As ChartImageFormat)
-            SaveImage(imageStream, {ImageFormat.Jpeg, ImageFormat.Png, ImageFormat.Bmp, ImageFormat.Gif}(format))
+            SaveImage(imageStream, ImageFormat.Png)
         End Sub
 
         Public Sub SaveImage(imageStream As Stream, format As ImageFormat)
@@ -108,18 +100,9 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     Legenda(g, L, voci, L.Position.Rett(r), True)
                     Continue For
                 End If
-                Dim sz = Legenda(g, L, voci, libero, False), rl As RectangleF
-                Select Case L.Docking
-                    Case Docking.Top
-                        rl = New RectangleF(libero.X, libero.Y, libero.Width, sz.Height) : libero.Y += sz.Height : libero.Height -= sz.Height
-                    Case Docking.Bottom
-                        rl = New RectangleF(libero.X, libero.Bottom - sz.Height, libero.Width, sz.Height) : libero.Height -= sz.Height
-                    Case Docking.Left
-                        rl = New RectangleF(libero.X, libero.Y, sz.Width, libero.Height) : libero.X += sz.Width : libero.Width -= sz.Width
-                    Case Else
-                        rl = New RectangleF(libero.Right - sz.Width, libero.Y, sz.Width, libero.Height) : libero.Width -= sz.Width
-                End Select
-                Legenda(g, L, voci, rl, True)
+                Dim sz = Legenda(g, L, voci, libero, False)
+                Legenda(g, L, voci, New RectangleF(libero.X, libero.Bottom - sz.Height, libero.Width, sz.Height), True)
+                libero.Height -= sz.Height
             Next
             For k = 0 To ChartAreas.Count - 1
                 Dim a = ChartAreas(k)
@@ -143,32 +126,30 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
         Private Function ColoreSerie(s As Series) As Color
             If Not s.Color.IsEmpty Then Return s.Color
-            Dim tav = If(Palette = ChartColorPalette.None AndAlso PaletteCustomColors?.Length > 0, PaletteCustomColors, Tavolozza)
-            Return tav(Math.Max(0, Series.IndexOf(s)) Mod tav.Length)
+            Return Tavolozza(Math.Max(0, Series.IndexOf(s)) Mod Tavolozza.Length)
         End Function
 
         Private Shared Function Penna(c As Color, larg As Integer, stile As ChartDashStyle) As Pen
-            Return New Pen(c, Math.Max(1, larg)) With {.DashStyle = If(stile = ChartDashStyle.Dash, DashStyle.Dash, If(stile = ChartDashStyle.Dot, DashStyle.Dot, DashStyle.Solid))}
+            Return New Pen(c, Math.Max(1, larg)) With {.DashStyle = If(stile = ChartDashStyle.Dash, DashStyle.Dash, DashStyle.Solid)}
         End Function
 
-        ' Lays the legend items out in rows (one item a row for Column style or side docking); draws them when disegna.
+        ' Lays the legend items out in rows; draws them when disegna.
         Private Function Legenda(g As Graphics, L As Legend, voci As List(Of Series), r As RectangleF, disegna As Boolean) As SizeF
             Dim f = If(L.Font, Font)
-            Dim colonna = L.LegendStyle = LegendStyle.Column OrElse L.Docking = Docking.Left OrElse L.Docking = Docking.Right
             Dim testi = voci.Select(Function(s) If(s.LegendText <> "", s.LegendText, s.Name)).ToList()
             Dim mis = testi.Select(Function(t) g.MeasureString(t, f)).ToList()
             Dim righe As New List(Of List(Of Integer)) From {New List(Of Integer)}
             Dim larg As Single = 0
             For i = 0 To voci.Count - 1
                 Dim w = 34 + mis(i).Width
-                If righe.Last.Count > 0 AndAlso (colonna OrElse larg + w > r.Width) Then righe.Add(New List(Of Integer)) : larg = 0
+                If righe.Last.Count > 0 AndAlso larg + w > r.Width Then righe.Add(New List(Of Integer)) : larg = 0
                 righe.Last.Add(i) : larg += w
             Next
             Dim tot As SizeF, y = r.Y + 2
             For Each riga In righe
                 Dim wr = riga.Sum(Function(i) 34 + mis(i).Width), hr = riga.Max(Function(i) mis(i).Height)
                 If disegna Then
-                    Dim x = r.X + If(colonna, 2, (r.Width - wr) / 2)
+                    Dim x = r.X + (r.Width - wr) / 2
                     For Each i In riga
                         Simbolo(g, voci(i), New RectangleF(x + 2, y + hr / 2 - 5, 24, 10))
                         g.DrawString(testi(i), f, Brushes.Black, x + 28, y + (hr - mis(i).Height) / 2)
@@ -182,21 +163,9 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Function
 
         Private Sub Simbolo(g As Graphics, s As Series, r As RectangleF)
-            Dim c = ColoreSerie(s)
-            Select Case s.ChartType
-                Case SeriesChartType.Line
-                    Using p = Penna(c, s.BorderWidth, s.BorderDashStyle)
-                        g.DrawLine(p, r.Left, r.Top + r.Height / 2, r.Right, r.Top + r.Height / 2)
-                    End Using
-                Case SeriesChartType.Point
-                    Using b As New SolidBrush(c)
-                        g.FillEllipse(b, r.Left + r.Width / 2 - 4, r.Top + r.Height / 2 - 4, 8, 8)
-                    End Using
-                Case Else
-                    Using b As New SolidBrush(c)
-                        g.FillRectangle(b, r)
-                    End Using
-            End Select
+            Using p = Penna(ColoreSerie(s), s.BorderWidth, s.BorderDashStyle)
+                g.DrawLine(p, r.Left, r.Top + r.Height / 2, r.Right, r.Top + r.Height / 2)
+            End Using
         End Sub
 
         ' {minimum, maximum, interval} of an axis: what the code set, else rounded out from the values
@@ -354,11 +323,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 End If
             End Using
 
-            ' The series: lines, points or columns (side by side when several).
-            Dim colonne = serie.Where(Function(s) s.ChartType = SeriesChartType.Column).ToList()
-            Dim dx = xs.Distinct().OrderBy(Function(v) v).ToList()
-            Dim passoMin = If(dx.Count > 1, Enumerable.Range(1, dx.Count - 1).Min(Function(i) dx(i) - dx(i - 1)), sx(2))
-            Dim base = PY(Math.Max(sy(0), Math.Min(0, sy(1))))
+            ' The series: lines.
             g.SetClip(pr)
             For Each s In serie
                 Dim c = ColoreSerie(s)
@@ -368,27 +333,11 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     pts.Add(New PointF(PX(XDi(s, i)), PY(s.Points(i).Y)))
                     If s.Points(i).ToolTip <> "" Then punti.Add(New KeyValuePair(Of PointF, String)(pts.Last, s.Points(i).ToolTip))
                 Next
-                Select Case s.ChartType
-                    Case SeriesChartType.Line
-                        If pts.Count > 1 Then
-                            Using p = Penna(c, s.BorderWidth, s.BorderDashStyle)
-                                g.DrawLines(p, pts.ToArray())
-                            End Using
-                        End If
-                    Case SeriesChartType.Point
-                        Using b As New SolidBrush(c)
-                            For Each p In pts
-                                g.FillEllipse(b, p.X - 4, p.Y - 4, 8, 8)
-                            Next
-                        End Using
-                    Case Else
-                        Dim wc = Math.Abs(PX(sx(0) + passoMin) - PX(sx(0))) * 0.8F / colonne.Count
-                        Using b As New SolidBrush(c)
-                            For Each p In pts
-                                g.FillRectangle(b, p.X - wc * colonne.Count / 2 + colonne.IndexOf(s) * wc, Math.Min(p.Y, base), wc, Math.Abs(base - p.Y))
-                            Next
-                        End Using
-                End Select
+                If pts.Count > 1 Then
+                    Using p = Penna(c, s.BorderWidth, s.BorderDashStyle)
+                        g.DrawLines(p, pts.ToArray())
+                    End Using
+                End If
             Next
             g.ResetClip()
         End Sub

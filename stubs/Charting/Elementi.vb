@@ -5,69 +5,43 @@ Imports System.Globalization
 
 Namespace System.Windows.Forms.DataVisualization.Charting
 
-    Public Enum AreaAlignmentOrientations
-        None = 0
-        Vertical = 1
-        Horizontal = 2
-    End Enum
-
-    Public Enum ChartColorPalette
-        None
-        BrightPastel
-    End Enum
-
     Public Enum ChartDashStyle
         Dash
-        Dot
         Solid
     End Enum
 
     Public Enum ChartImageFormat
-        Jpeg
         Png
-        Bmp
-        Gif
     End Enum
 
     Public Enum DateTimeIntervalType
-        Auto
         Number
     End Enum
 
     Public Enum Docking
-        Top
-        Right
         Bottom
-        Left
     End Enum
 
     Public Enum IntervalAutoMode
-        FixedCount
         VariableCount
     End Enum
 
     Public Enum LegendItemOrder
         Auto
         ReversedSeriesOrder
-        SameAsSeriesOrder
     End Enum
 
     Public Enum LegendStyle
-        Column
         Row
         Table
     End Enum
 
     Public Enum LegendTableStyle
-        Auto
         Wide
-        Tall
     End Enum
 
     Public Enum SeriesChartType
-        Point
         Line
-        Column
     End Enum
 
     Public Enum TextOrientation
@@ -225,8 +199,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Friend Grafico As Chart
         Public Property Name As String = ""
         Public Property Position As ElementPosition
-        Public Property BorderWidth As Integer = 1
-        Public Property AlignmentOrientation As AreaAlignmentOrientations = AreaAlignmentOrientations.Vertical
         Public ReadOnly Property AxisX As Axis
         Public ReadOnly Property AxisY As Axis
 
@@ -296,7 +268,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     Public Class Legend
         Public Property Name As String = ""
         Public Property Enabled As Boolean = True
-        Public Property Docking As Docking = Docking.Right
+        Public Property Docking As Docking
         Public Property Font As Font
         Public Property IsDockedInsideChartArea As Boolean = True
         Public Property LegendItemOrder As LegendItemOrder
@@ -319,7 +291,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property ChartArea As String = ""
         Public Property Legend As String = ""
         Public Property LegendText As String = ""
-        Public Property ChartType As SeriesChartType = SeriesChartType.Column
+        Public Property ChartType As SeriesChartType
         Public Property Color As Color = Color.Empty
         Public Property BorderWidth As Integer = 1
         Public Property BorderDashStyle As ChartDashStyle = ChartDashStyle.Solid

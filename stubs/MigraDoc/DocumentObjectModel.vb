@@ -157,10 +157,6 @@ Namespace MigraDoc.DocumentObjectModel
         Public Shared Function FromRgb(r As Byte, g As Byte, b As Byte) As Color
             Return New Color(r, g, b)
         End Function
-
-        Public Shared Function FromArgb(a As Byte, r As Byte, g As Byte, b As Byte) As Color
-            Return New Color(a, r, g, b)
-        End Function
     End Structure
 
     Public NotInheritable Class Colors
@@ -186,22 +182,10 @@ Namespace MigraDoc.DocumentObjectModel
 
     Public Enum LineSpacingRule
         [Single]
-        OnePtFive
-        [Double]
     End Enum
 
     Public Enum TabAlignment
-        Left
         Center
-        Right
-    End Enum
-
-    Public Enum BorderStyle
-        None
-        [Single]
-        Dot
-        DashSmallGap
-        DashLargeGap
     End Enum
 
     Public Class Font
@@ -308,15 +292,6 @@ Namespace MigraDoc.DocumentObjectModel
             End Get
         End Property
 
-        Public Property LeftIndent As Unit
-            Get
-                Return G("LeftIndent", New Unit(0))
-            End Get
-            Set(value As Unit)
-                Vals("LeftIndent") = value
-            End Set
-        End Property
-
         Public Property SpaceBefore As Unit
             Get
                 Return G("SpaceBefore", New Unit(0))
@@ -360,53 +335,11 @@ Namespace MigraDoc.DocumentObjectModel
                 Vals("Width") = value
             End Set
         End Property
-
-        Public Property Color As Color
-            Get
-                Return G("Color", Colors.Black)
-            End Get
-            Set(value As Color)
-                Vals("Color") = value
-            End Set
-        End Property
-
-        Public Property Style As BorderStyle
-            Get
-                Return G("Style", BorderStyle.Single)
-            End Get
-            Set(value As BorderStyle)
-                Vals("Style") = value
-            End Set
-        End Property
     End Class
 
-    ''' <summary>All four borders (Width/Color/Style) plus each side on its own.</summary>
+    ''' <summary>All four borders.</summary>
     Public Class Borders
         Inherits Border
-
-        Public ReadOnly Property Top As Border
-            Get
-                Return Part(Of Border)("Top")
-            End Get
-        End Property
-
-        Public ReadOnly Property Bottom As Border
-            Get
-                Return Part(Of Border)("Bottom")
-            End Get
-        End Property
-
-        Public ReadOnly Property Left As Border
-            Get
-                Return Part(Of Border)("Left")
-            End Get
-        End Property
-
-        Public ReadOnly Property Right As Border
-            Get
-                Return Part(Of Border)("Right")
-            End Get
-        End Property
     End Class
 
     Public Class Shading
@@ -548,15 +481,6 @@ Namespace MigraDoc.DocumentObjectModel
                 Vals("FooterDistance") = value
             End Set
         End Property
-
-        Public Property OddAndEvenPagesHeaderFooter As Boolean
-            Get
-                Return G("OddAndEvenPagesHeaderFooter", False)
-            End Get
-            Set(value As Boolean)
-                Vals("OddAndEvenPagesHeaderFooter") = value
-            End Set
-        End Property
     End Class
 
     Public Class Document
@@ -691,12 +615,6 @@ Namespace MigraDoc.DocumentObjectModel
         Public ReadOnly Property Primary As HeaderFooter
             Get
                 Return Part(Of HeaderFooter)("Primary")
-            End Get
-        End Property
-
-        Public ReadOnly Property EvenPage As HeaderFooter
-            Get
-                Return Part(Of HeaderFooter)("EvenPage")
             End Get
         End Property
     End Class

@@ -18,7 +18,7 @@ Namespace MigraDoc.Rendering
     ''' <summary>A drawing operation: T text (Y = baseline), F fill, L line (to X+W, Y+H), I image.</summary>
     Friend Class Op
         Friend Kind As Char, X As Double, Y As Double, W As Double, H As Double
-        Friend Text As String, Fnt As FontSpec, Col As DOM.Color, Dash As Integer, Img As ImgData
+        Friend Text As String, Fnt As FontSpec, Col As DOM.Color, Img As ImgData
 
         Friend Function Moved(dx As Double, dy As Double) As Op
             Dim o = CType(MemberwiseClone(), Op)
@@ -222,23 +222,13 @@ Namespace MigraDoc.Rendering
             Return m
         End Function
 
-        ''' <summary>A border side from the most specific of cell, row, column, table; Nothing when it has no width.</summary>
-        Friend Function BorderOf(objs As IEnumerable(Of DOM.DocumentObject), side As String, ByRef w As Double, ByRef col As DOM.Color, ByRef style As Integer) As Boolean
-            Dim vw As Object = Nothing, vc As Object = Nothing, vs As Object = Nothing
+        ''' <summary>Border width from the most specific of cell, row, column, table; 0 when none is set.</summary>
+        Friend Function BorderOf(objs As IEnumerable(Of DOM.DocumentObject)) As Double
             For Each o In objs
                 Dim b = o.HasPart("Borders")
-                If b Is Nothing Then Continue For
-                For Each src In {b.HasPart(side), b}
-                    If src Is Nothing Then Continue For
-                    If vw Is Nothing Then vw = src.G("Width", Nothing)
-                    If vc Is Nothing Then vc = src.G("Color", Nothing)
-                    If vs Is Nothing Then vs = src.G("Style", Nothing)
-                Next
+                If b IsNot Nothing AndAlso b.Vals.ContainsKey("Width") Then Return CType(b.Vals("Width"), DOM.Unit).Point
             Next
-            w = If(vw Is Nothing, 0, CType(vw, DOM.Unit).Point)
-            col = If(vc Is Nothing, DOM.Colors.Black, CType(vc, DOM.Color))
-            style = If(vs Is Nothing, 1, CInt(vs))
-            Return w > 0 AndAlso style <> 0
+            Return 0
         End Function
 
         ''' <summary>Shading colour from the most specific of cell, row, column, table.</summary>
@@ -250,12 +240,10 @@ Namespace MigraDoc.Rendering
             Return DOM.Colors.Transparent
         End Function
 
+        ''' <summary>Vertical alignment of the cell's table rows (Rows.VerticalAlignment).</summary>
         Friend Function VAlignOf(p As PCell) As Integer
             Dim row = CType(p.Cell.Parent.Parent, Row)
-            For Each o As DOM.DocumentObject In {p.Cell, row, row.Parent}
-                If o.Vals.ContainsKey("VerticalAlignment") Then Return CInt(o.Vals("VerticalAlignment"))
-            Next
-            Return 0
+            Return CInt(row.Parent.G("VerticalAlignment", 0))
         End Function
     End Module
 
@@ -290,7 +278,7 @@ Namespace MigraDoc.Rendering
         Private ReadOnly Imgs As New Dictionary(Of String, ImgData)
         Friend Pages As New List(Of LPage)
         Private Pg As LPage, Y As Double, Top As Double, Bottom As Double, Left As Double, Width As Double
-        Private Ps As DOM.PageSetup, Hdr(1) As DOM.HeaderFooter, Ftr(1) As DOM.HeaderFooter
+        Private Ps As DOM.PageSetup, Hdr As DOM.HeaderFooter, Ftr As DOM.HeaderFooter
 
         Private Sub New(d As DOM.Document)
             Doc = d
@@ -311,9 +299,9 @@ Namespace MigraDoc.Rendering
             For Each o In src : dst.Add(o.Moved(dx, dy)) : Next
         End Sub
 
-        Private Shared Function HF(sec As DOM.Section, part As String, which As String, prev As DOM.HeaderFooter) As DOM.HeaderFooter
+        Private Shared Function HF(sec As DOM.Section, part As String, prev As DOM.HeaderFooter) As DOM.HeaderFooter
             Dim hs = sec.HasPart(part)
-            Dim h = If(hs Is Nothing, Nothing, CType(hs.HasPart(which), DOM.HeaderFooter))
+            Dim h = If(hs Is Nothing, Nothing, CType(hs.HasPart("Primary"), DOM.HeaderFooter))
             Return If(h IsNot Nothing AndAlso h.Elements.Count > 0, h, prev)
         End Function
 
@@ -322,8 +310,8 @@ Namespace MigraDoc.Rendering
                 Ps = New DOM.PageSetup
                 For Each kv In Doc.DefaultPageSetup.Vals : Ps.Vals(kv.Key) = kv.Value : Next
                 For Each kv In sec.PageSetup.Vals : Ps.Vals(kv.Key) = kv.Value : Next
-                Hdr = {HF(sec, "Headers", "Primary", Hdr(0)), HF(sec, "Headers", "EvenPage", Hdr(1))}
-                Ftr = {HF(sec, "Footers", "Primary", Ftr(0)), HF(sec, "Footers", "EvenPage", Ftr(1))}
+                Hdr = HF(sec, "Headers", Hdr)
+                Ftr = HF(sec, "Footers", Ftr)
                 Left = Ps.LeftMargin.Point : Width = LPage.A4W - Left - Ps.RightMargin.Point
                 NewPage()
                 Dim brk = False
@@ -333,11 +321,10 @@ Namespace MigraDoc.Rendering
                         brk = True
                     ElseIf TypeOf el Is DOM.Paragraph Then
                         Dim d = ParFmt(Doc, CType(el, DOM.Paragraph), "Normal", {})
-                        Dim ind = Pt(d, "LeftIndent")
                         Y += Pt(d, "SpaceBefore")
-                        For Each ln In Lines(CType(el, DOM.Paragraph), Width - ind, d, Pages.Count)
+                        For Each ln In Lines(CType(el, DOM.Paragraph), Width, d, Pages.Count)
                             If Y + ln.H > Bottom AndAlso Y > Top + 0.01 Then NewPage()
-                            Place(ln.Ops, Left + ind, Y, Pg.Ops) : Y += ln.H
+                            Place(ln.Ops, Left, Y, Pg.Ops) : Y += ln.H
                         Next
                         Y += Pt(d, "SpaceAfter")
                     ElseIf TypeOf el Is Table Then
@@ -376,9 +363,9 @@ Namespace MigraDoc.Rendering
 
         Private Sub NewPage()
             Pg = New LPage : Pages.Add(Pg)
-            Dim n = Pages.Count, ev = If(Ps.OddAndEvenPagesHeaderFooter AndAlso n Mod 2 = 0, 1, 0)
+            Dim n = Pages.Count
             Top = Ps.TopMargin.Point : Bottom = LPage.A4H - Ps.BottomMargin.Point
-            Dim h = Hdr(ev), f = Ftr(ev)
+            Dim h = Hdr, f = Ftr
             If h IsNot Nothing Then
                 Dim b = LayBox(h.Elements, Width, "Header", {h.HasPart("Format")}, n)
                 Place(b.Ops, Left, Ps.HeaderDistance.Point, Pg.Ops)
@@ -399,10 +386,9 @@ Namespace MigraDoc.Rendering
             For Each el In els
                 If TypeOf el Is DOM.Paragraph Then
                     Dim d = ParFmt(Doc, CType(el, DOM.Paragraph), defStyle, fmts)
-                    Dim ind = Pt(d, "LeftIndent")
                     b.H += Pt(d, "SpaceBefore")
-                    For Each ln In Lines(CType(el, DOM.Paragraph), w - ind, d, pageNo)
-                        Place(ln.Ops, ind, b.H, b.Ops) : b.H += ln.H
+                    For Each ln In Lines(CType(el, DOM.Paragraph), w, d, pageNo)
+                        Place(ln.Ops, 0, b.H, b.Ops) : b.H += ln.H
                     Next
                     b.H += Pt(d, "SpaceAfter")
                 ElseIf TypeOf el Is Table Then
@@ -433,7 +419,7 @@ Namespace MigraDoc.Rendering
             Dim m = MergeMap(t)
             Dim boxes As New Dictionary(Of PCell, Box)
             For r = 0 To nr - 1
-                tb.RowH.Add(t.Rows(r).Height.Point)
+                tb.RowH.Add(0)
                 tb.RowOps.Add({New List(Of Op), New List(Of Op), New List(Of Op)})
             Next
             For r = 0 To nr - 1
@@ -461,11 +447,11 @@ Namespace MigraDoc.Rendering
                 Dim sh = ShadingOf(objs)
                 If sh.A > 0 Then ops(0).Add(New Op With {.Kind = "F"c, .X = x, .W = w, .H = h, .Col = sh})
                 Place(b.Ops, x + Pad, (h - b.H) * VAlignOf(p) / 2, ops(1))
+                Dim bw = BorderOf(objs)
                 For Each s In {"Top", "Bottom", "Left", "Right"}
-                    Dim bw As Double, bc As DOM.Color, bs As Integer
-                    If Not BorderOf(objs, s, bw, bc, bs) Then Continue For
+                    If bw = 0 Then Exit For
                     Dim lx = If(s = "Right", x + w, x), ly = If(s = "Bottom", h, 0)
-                    ops(2).Add(New Op With {.Kind = "L"c, .X = lx, .Y = ly, .W = If(s = "Top" OrElse s = "Bottom", w, 0), .H = If(s = "Left" OrElse s = "Right", h, 0), .Col = bc, .Dash = bs, .Fnt = New FontSpec With {.Size = bw}})
+                    ops(2).Add(New Op With {.Kind = "L"c, .X = lx, .Y = ly, .W = If(s = "Top" OrElse s = "Bottom", w, 0), .H = If(s = "Left" OrElse s = "Right", h, 0), .Col = DOM.Colors.Black, .Fnt = New FontSpec With {.Size = bw}})
                 Next
             Next
             Dim keep(nr - 1) As Integer
@@ -513,7 +499,7 @@ Namespace MigraDoc.Rendering
                                  If t.Kind = "W"c Then ln.Ops.Add(New Op With {.Kind = "T"c, .X = zx, .Y = asc + t.Fnt.Dy, .Text = t.Text, .Fnt = t.Fnt, .Col = t.Fnt.Col})
                                  If t.Kind = "I"c Then ln.Ops.Add(New Op With {.Kind = "I"c, .X = zx, .Y = asc - t.IH, .W = t.W, .H = t.IH, .Img = t.Img})
                              Next
-                             ln.H = (asc + dsc) * If(CInt(Gv(d, "LineSpacingRule", 0)) = 1, 1.5, If(CInt(Gv(d, "LineSpacingRule", 0)) = 2, 2, 1))
+                             ln.H = asc + dsc
                              res.Add(ln)
                              cur.Clear() : x = 0 : gaps = 0
                          End Sub

@@ -49,8 +49,6 @@ Namespace MigraDoc.Rendering
                                 g.DrawRectangle(New XSolidBrush(XC(o.Col)), o.X, o.Y, o.W, o.H)
                             Case "L"c
                                 Dim pen As New XPen(XC(o.Col), o.Fnt.Size)
-                                If o.Dash = 2 Then pen.DashStyle = XDashStyle.Dot
-                                If o.Dash >= 3 Then pen.DashStyle = XDashStyle.Dash
                                 g.DrawLine(pen, o.X, o.Y, o.X + o.W, o.Y + o.H)
                             Case "I"c
                                 If o.Img Is Nothing Then
@@ -213,8 +211,6 @@ Namespace MigraDoc.Rendering.Forms
                         End Using
                     Case "L"c
                         Using p As New Pen(Gdi(o.Col), CSng(o.Fnt.Size))
-                            If o.Dash = 2 Then p.DashStyle = Drawing2D.DashStyle.Dot
-                            If o.Dash >= 3 Then p.DashStyle = Drawing2D.DashStyle.Dash
                             g.DrawLine(p, CSng(o.X), CSng(o.Y), CSng(o.X + o.W), CSng(o.Y + o.H))
                         End Using
                     Case "I"c

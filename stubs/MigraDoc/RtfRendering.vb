@@ -18,12 +18,11 @@ Namespace MigraDoc.RtfRendering
         Public Sub Render(doc As DOM.Document, file As String, workingDirectory As String)
             mDoc = doc : mDir = workingDirectory : mFonts.Clear() : mCols.Clear() : mBreak = False
             sb = New StringBuilder
-            Dim facing = False, first = True
+            Dim first = True
             For Each sec As DOM.Section In doc.Sections
                 Dim ps As New DOM.PageSetup
                 For Each kv In doc.DefaultPageSetup.Vals : ps.Vals(kv.Key) = kv.Value : Next
                 For Each kv In sec.PageSetup.Vals : ps.Vals(kv.Key) = kv.Value : Next
-                facing = facing OrElse ps.OddAndEvenPagesHeaderFooter
                 sb.Append(If(first, "", "\sect")).Append("\sectd\sbkpage\pgwsxn11906\pghsxn16838\marglsxn").Append(Tw(ps.LeftMargin.Point)) _
                   .Append("\margrsxn").Append(Tw(ps.RightMargin.Point)).Append("\margtsxn").Append(Tw(ps.TopMargin.Point)) _
                   .Append("\margbsxn").Append(Tw(ps.BottomMargin.Point)).Append("\headery").Append(Tw(ps.HeaderDistance.Point)) _
@@ -32,14 +31,11 @@ Namespace MigraDoc.RtfRendering
                 For Each hf In {"Headers|header|Header", "Footers|footer|Footer"}
                     Dim k = hf.Split("|"c), hs = sec.HasPart(k(0))
                     If hs Is Nothing Then Continue For
-                    For Each w In {"Primary", "EvenPage"}
-                        Dim h = CType(hs.HasPart(w), DOM.HeaderFooter)
-                        If h Is Nothing OrElse h.Elements.Count = 0 Then Continue For
-                        If w = "EvenPage" AndAlso Not ps.OddAndEvenPagesHeaderFooter Then Continue For
-                        sb.Append("{\").Append(k(1)).Append(If(ps.OddAndEvenPagesHeaderFooter, If(w = "Primary", "r", "l"), "")).Append(" ")
-                        Blocks(h.Elements.Elems, k(2), {h.HasPart("Format")}, 0, "\par")
-                        sb.Append("}").Append(vbCrLf)
-                    Next
+                    Dim h = CType(hs.HasPart("Primary"), DOM.HeaderFooter)
+                    If h Is Nothing OrElse h.Elements.Count = 0 Then Continue For
+                    sb.Append("{\").Append(k(1)).Append(" ")
+                    Blocks(h.Elements.Elems, k(2), {h.HasPart("Format")}, 0, "\par")
+                    sb.Append("}").Append(vbCrLf)
                 Next
                 Blocks(sec.Elements.Elems, "Normal", {}, 0, "\par")
             Next
@@ -47,7 +43,7 @@ Namespace MigraDoc.RtfRendering
             For i = 0 To mFonts.Count - 1 : head.Append("{\f").Append(i).Append("\fnil ").Append(mFonts(i)).Append(";}") : Next
             head.Append("}{\colortbl;")
             For Each c In mCols : head.Append("\red").Append(c.R).Append("\green").Append(c.G).Append("\blue").Append(c.B).Append(";") : Next
-            head.Append("}\paperw11906\paperh16838").Append(If(facing, "\facingp", "")).Append(vbCrLf)
+            head.Append("}\paperw11906\paperh16838").Append(vbCrLf)
             IO.File.WriteAllText(file, head.ToString() & sb.ToString() & "}", Encoding.ASCII)
         End Sub
 
@@ -125,7 +121,7 @@ Namespace MigraDoc.RtfRendering
             sb.Append("\pard\plain").Append(If(level > 0, "\intbl", "")).Append(If(level > 1, "\itap" & level, "")).Append(If(mKeepN, "\keepn", ""))
             If mBreak AndAlso level = 0 Then sb.Append("\pagebb") : mBreak = False
             sb.Append({"\ql", "\qc", "\qr", "\qj"}(CInt(Gv(d, "Alignment", 0)))).Append("\sb").Append(Tw(Pt(d, "SpaceBefore"))) _
-              .Append("\sa").Append(Tw(Pt(d, "SpaceAfter"))).Append("\li").Append(Tw(Pt(d, "LeftIndent")))
+              .Append("\sa").Append(Tw(Pt(d, "SpaceAfter")))
             For Each t In CType(Gv(d, "Tabs", New List(Of Double)), List(Of Double)) : sb.Append("\tx").Append(Tw(t)) : Next
             sb.Append(RP(d))
             If p IsNot Nothing Then Inl(p, d)
@@ -180,7 +176,6 @@ Namespace MigraDoc.RtfRendering
                 keepTo = Math.Max(keepTo, r + t.Rows(r).KeepWith)
                 mKeepN = r < keepTo
                 Dim defs As New StringBuilder("\trowd\trgaph68\trleft0")
-                If t.Rows(r).Height.Point > 0 Then defs.Append("\trrh").Append(Tw(t.Rows(r).Height.Point))
                 Dim cells As New List(Of PCell)
                 For c = 0 To nc - 1
                     Dim p = m(r, c)
@@ -188,12 +183,11 @@ Namespace MigraDoc.RtfRendering
                     cells.Add(p)
                     Dim objs = New DOM.DocumentObject() {p.Cell, t.Rows(p.R), t.Columns(p.C), t}
                     If p.RS > 1 Then defs.Append(If(p.R = r, "\clvmgf", "\clvmrg"))
-                    defs.Append({"\clvertalt", "\clvertalc", "\clvertalb"}(VAlignOf(p)))
-                    For Each s In {"Top|t", "Left|l", "Bottom|b", "Right|r"}
-                        Dim bw As Double, bc As DOM.Color, bs As Integer
-                        If Not BorderOf(objs, s.Split("|"c)(0), bw, bc, bs) Then Continue For
-                        defs.Append("\clbrdr").Append(s.Split("|"c)(1)).Append({"", "\brdrs", "\brdrdot", "\brdrdashsm", "\brdrdash"}(Math.Min(bs, 4))) _
-                            .Append("\brdrw").Append(Math.Min(75, Tw(bw))).Append("\brdrcf").Append(CI(bc))
+                    defs.Append({"\clvertalt", "\clvertalc"}(VAlignOf(p)))
+                    Dim bw = BorderOf(objs)
+                    For Each s In {"t", "l", "b", "r"}
+                        If bw = 0 Then Exit For
+                        defs.Append("\clbrdr").Append(s).Append("\brdrs\brdrw").Append(Math.Min(75, Tw(bw))).Append("\brdrcf").Append(CI(DOM.Colors.Black))
                     Next
                     Dim sh = ShadingOf(objs)
                     If sh.A > 0 Then defs.Append("\clcbpat").Append(CI(sh))

@@ -6,7 +6,6 @@ Namespace MigraDoc.DocumentObjectModel.Tables
     Public Enum VerticalAlignment
         Top
         Center
-        Bottom
     End Enum
 
     ''' <summary>What tables, columns, rows and cells share: a paragraph format, borders and shading.</summary>
@@ -102,15 +101,6 @@ Namespace MigraDoc.DocumentObjectModel.Tables
             End Get
         End Property
 
-        Public Property Height As Unit
-            Get
-                Return G("Height", New Unit(0))
-            End Get
-            Set(value As Unit)
-                Vals("Height") = value
-            End Set
-        End Property
-
         ''' <summary>How many following rows stay on the same page as this one.</summary>
         Public Property KeepWith As Integer
             Get
@@ -118,15 +108,6 @@ Namespace MigraDoc.DocumentObjectModel.Tables
             End Get
             Set(value As Integer)
                 Vals("KeepWith") = value
-            End Set
-        End Property
-
-        Public Property VerticalAlignment As VerticalAlignment
-            Get
-                Return G("VerticalAlignment", 0)
-            End Get
-            Set(value As VerticalAlignment)
-                Vals("VerticalAlignment") = value
             End Set
         End Property
     End Class
@@ -179,15 +160,6 @@ Namespace MigraDoc.DocumentObjectModel.Tables
             End Set
         End Property
 
-        Public Property VerticalAlignment As VerticalAlignment
-            Get
-                Return G("VerticalAlignment", 0)
-            End Get
-            Set(value As VerticalAlignment)
-                Vals("VerticalAlignment") = value
-            End Set
-        End Property
-
         Public Function AddTextFrame() As Shapes.TextFrame
             Return Elements.Put(New Shapes.TextFrame)
         End Function
@@ -232,23 +204,8 @@ End Namespace
 
 Namespace MigraDoc.DocumentObjectModel.Shapes
 
-    Public Enum WrapStyle
-        TopBottom
-        None
-        Through
-    End Enum
-
     Public Class WrapFormat
         Inherits DocumentObject
-
-        Public Property Style As WrapStyle
-            Get
-                Return G("Style", 0)
-            End Get
-            Set(value As WrapStyle)
-                Vals("Style") = value
-            End Set
-        End Property
 
         Public Property DistanceLeft As Unit
             Get
@@ -298,12 +255,6 @@ Namespace MigraDoc.DocumentObjectModel.Shapes
             Set(value As Boolean)
                 Vals("LockAspectRatio") = value
             End Set
-        End Property
-
-        Public ReadOnly Property WrapFormat As WrapFormat
-            Get
-                Return Part(Of WrapFormat)("WrapFormat")
-            End Get
         End Property
     End Class
 

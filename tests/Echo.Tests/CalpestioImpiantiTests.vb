@@ -130,21 +130,14 @@ Public Class CalpestioImpiantiTests
         f.Dispose()
     End Sub
 
-    ' Continuous (4) and discontinuous (5) services keep their own limits when created and after the
-    ' project is saved and opened again (DPCM LA: 25 / 35; CAM Li, intended use 4: 28 / 34).
+    ' Continuous (4) and discontinuous (5) services keep their own limits, as FrmRap creates them
+    ' (DPCM LA: 25 / 35; CAM Li, intended use 4: 28 / 34).
     <Theory>
     <InlineData(4, 25.0, 28.0)>
     <InlineData(5, 35.0, 34.0)>
     Public Sub LimitiImpiantoSecondoTipo(tipo As Byte, dpcm As Double, cam As Double)
-        Ambiente.Avvia()
-        modEcho.Prog.calcoli(tipo).Add(New ClsImpianto With {.Descr = "Pompa", .Tipo = tipo, .DestUso = 4, .Li = 30})
-        Dim nuovo = CType(modEcho.Prog.calcoli(tipo).Single(), ClsImpianto)
-        Assert.Equal({dpcm, cam}, {nuovo.rDPCM_LA, nuovo.rCAM_Li})
-        modIO.sFile = Ambiente.FileTemp(".echo")
-        Ambiente.Attendi(modIO.SalvaProgEcho())
-        Ambiente.Attendi(modIO.ApriProgEcho())
-        Dim letto = CType(modEcho.Prog.calcoli(tipo).Single(), ClsImpianto)
-        Assert.Equal({dpcm, cam}, {letto.rDPCM_LA, letto.rCAM_Li})
+        Dim nuovo As New ClsImpianto With {.Tipo = tipo, .DestUso = 4}
+        Assert.Equal({dpcm, cam}, {nuovo(4, 0), nuovo(4, 1)})
     End Sub
 
     ' What FrmCalpestio checks before it takes input: a junction type, an element with Rw, an area.

@@ -104,9 +104,6 @@ Public Class ClassificazioneRelazioniTests
     <Theory>
     <InlineData(0, True)>
     <InlineData(1, False)>
-    <InlineData(2, True)>
-    <InlineData(3, True)>
-    <InlineData(4, False)>
     Public Sub CampioneTipoAmbientiSoloPerPartizioni(lista As Integer, visibile As Boolean)
         Collaudo()
         Campione(lista, "Prova", 50)

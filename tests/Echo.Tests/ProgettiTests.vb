@@ -345,11 +345,11 @@ Public Class ProgettiTests
     End Function
 
     ' Job 11: the calculations go to the user archive; names already there are asked through FrmSalvaProgToArch
-    ' (yes, yes to all, no, no to all).
+    ' (yes, yes to all, no, no to all); no to all leaves one list, and the remaining lists are still saved.
     <Theory>
     <InlineData("Sì,No", 60.0, 30.0, 2)>
     <InlineData("Sì a tutti", 60.0, 50.0, 1)>
-    <InlineData("No a tutti", 40.0, 30.0, 1)>
+    <InlineData("No a tutti", 40.0, 50.0, 1)>
     Public Sub CalcoliInArchivio(risposte As String, volFacciata As Double, volParete As Double, domande As Integer)
         Avvia()
         Dim n = Guid.NewGuid().ToString("N").Substring(0, 8)
