@@ -459,7 +459,8 @@ Partial Public Class FrmAssorb
     ''' <summary>
     ''' Confronto tabellare, the rows of the report's table: T calcolato, T_estimate, the UNI
     ''' 11532-2 range (or its maximum for room type 6, 250 Hz to 2 kHz) and the UNI 11367 maximum
-    ''' from 250 Hz. TminCam/TmaxCam index 1 is 125 Hz, as in ScriviTriv.
+    ''' from 250 Hz. TminCam/TmaxCam index 1 is 125 Hz, as in ScriviTriv. The T_estimate mean
+    ''' of GrdTottIrr goes with them.
     ''' </summary>
     Private Sub ScriviConfr()
         With GrdConfrTab
@@ -476,6 +477,7 @@ Partial Public Class FrmAssorb
             Next
             .CurrentCell = Nothing
         End With
+        GrdTottIrr.Rows(5).Cells(0).Value = assorb.AvgTestim.ToString("0.00")
     End Sub
 
     Private Sub GrdDelta_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles GrdDelta.CellEndEdit

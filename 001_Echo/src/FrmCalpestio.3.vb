@@ -46,9 +46,10 @@ Partial Public Class FrmCalpestio
                     Exit Sub
                 End If
 
-                ' A Flat button was set by StileTasti and means the selected element's category
-                ' does not fit this row. The user must then confirm the insertion.
-                If CType(GrdElem.Rows(e.RowIndex).Cells(e.ColumnIndex), DataGridViewButtonCell).FlatStyle = FlatStyle.Flat AndAlso
+                ' A Tag of FlatStyle.Flat (or none yet) was set by StileTasti and means the selected
+                ' element's category does not fit this row. The user must then confirm the
+                ' insertion. Mono's button cells keep no FlatStyle, so the Tag holds it.
+                If GrdElem.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag = FlatStyle.Flat AndAlso
                     MessageBox.Show("L'elemento selezionato non sembra adeguato, inserirlo comunque?", "Inserisci", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.No Then Exit Sub
 
                 calp.par(i) = elem.Clone()
@@ -84,12 +85,12 @@ Partial Public Class FrmCalpestio
                         Exit Sub
                     End If
 
-                    If CType(GrdElem.Rows(e.RowIndex).Cells(GrdElem.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Flat AndAlso
+                    If GrdElem.Rows(e.RowIndex).Cells(GrdElem.Columns("colAggAdd").Index).Tag = FlatStyle.Flat AndAlso
                         MessageBox.Show("L'elemento selezionato non sembra adeguato, inserirlo comunque?", "Inserisci", MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.No Then Exit Sub
 
                     calp.strAdd(i) = elem.Clone()
                     GrdElem.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = GrdElem.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString.Replace("Inserisci", "Elimina")
-                    CType(GrdElem.Rows(e.RowIndex).Cells(e.ColumnIndex), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                    GrdElem.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag = FlatStyle.Standard
 
                     'Doppio Layer
                     If e.RowIndex > 0 AndAlso (elem.cat.EndsWith("A") Or elem.cat.EndsWith("Z")) Then
@@ -253,12 +254,12 @@ Partial Public Class FrmCalpestio
             'Rimette tutti i tasti normali
             For riga As Integer = 0 To .Rows.Count - 1
                 'Aggiunta elemento
-                CType(.Rows(riga).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Flat
+                .Rows(riga).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Flat
                 'Aggiunta strato addizionale
                 If .Rows(riga).Cells(.Columns("colAggAdd").Index).Value IsNot Nothing AndAlso .Rows(riga).Cells(.Columns("colAggAdd").Index).Value.ToString.Contains("Elimina") Then
-                    CType(.Rows(riga).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                    .Rows(riga).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
                 Else
-                    CType(.Rows(riga).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Flat
+                    .Rows(riga).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Flat
                 End If
             Next
 
@@ -269,38 +270,38 @@ Partial Public Class FrmCalpestio
                 Select Case elem.cat
                     Case "TSL", "TSP", "TSU", "TSA", "TSZ"
                         If calp.Tipo \ 10 = 0 Then
-                            CType(.Rows(0).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            .Rows(0).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
                         Else
-                            CType(.Rows(0).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(2).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            .Rows(0).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
+                            .Rows(2).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
                         End If
                     Case "APE", "APU", "APA", "APZ" 'Intonaco
                         If calp.Tipo \ 10 = 0 Then
                             For pos As Integer = 6 To 9
-                                CType(.Rows(pos).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                                .Rows(pos).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
                             Next
                         Else
-                            CType(.Rows(1).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            .Rows(1).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
                         End If
                     Case "AME", "AMU", "AMA", "AMZ" 'Strato addizionale massivo
                         If calp.Tipo \ 10 = 0 Then
-                            CType(.Rows(0).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            .Rows(0).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
                         Else
-                            CType(.Rows(0).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(2).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            .Rows(0).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
+                            .Rows(2).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
                         End If
                     Case "ASE", "ASU", "ASA", "ASZ" 'Strato addizionale sotto soffitto
                         If calp.Tipo \ 10 = 0 Then
-                            CType(.Rows(1).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            .Rows(1).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
                         End If
                     Case Else
                         'Elemento parallelo
                         If calp.Tipo \ 10 = 0 Then
                             For pos As Integer = 2 To 9
-                                CType(.Rows(pos).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                                .Rows(pos).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
                             Next
                         Else
-                            CType(.Rows(1).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            .Rows(1).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
                         End If
                 End Select
             End If

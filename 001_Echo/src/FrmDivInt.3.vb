@@ -150,9 +150,10 @@ Partial Public Class FrmDivInt
                                             MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             Exit Sub
                         End If
-                        ' A flat button marks a row StileTasti judged unsuited to the current
-                        ' element, and the user must confirm before inserting.
-                        If CType(GrdElem.Rows(e.RowIndex).Cells(e.ColumnIndex), DataGridViewButtonCell).FlatStyle = FlatStyle.Flat AndAlso
+                        ' A Tag of FlatStyle.Flat (or none yet) marks a row StileTasti judged
+                        ' unsuited to the current element, and the user must confirm before
+                        ' inserting. Mono's button cells keep no FlatStyle, so the Tag holds it.
+                        If GrdElem.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag = FlatStyle.Flat AndAlso
                                 MessageBox.Show("L'elemento selezionato non sembra adeguato, inserirlo comunque?", "Inserisci",
                                 MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.No Then Exit Sub
 
@@ -185,13 +186,13 @@ Partial Public Class FrmDivInt
                                             MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                 Exit Sub
                             End If
-                            If CType(GrdElem.Rows(e.RowIndex).Cells(GrdElem.Columns.Item("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Flat AndAlso
+                            If GrdElem.Rows(e.RowIndex).Cells(GrdElem.Columns.Item("colAggAdd").Index).Tag = FlatStyle.Flat AndAlso
                                  MessageBox.Show("L'elemento selezionato non sembra adeguato, inserirlo comunque?", "Inserisci",
                                  MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.No Then Exit Sub
 
                             div.strAdd(ind) = elem.Clone
                             GrdElem.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = GrdElem.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString.Replace("Inserisci", "Elimina")
-                            CType(GrdElem.Rows(e.RowIndex).Cells(e.ColumnIndex), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            GrdElem.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag = FlatStyle.Standard
 
                             ' For categories ending in "A" or "Z", the handler runs again for the
                             ' same row as if column 9 were clicked. AggElem then runs inside that
@@ -299,12 +300,12 @@ Partial Public Class FrmDivInt
             ' This assumes the grid has at least 10 rows. All wall buttons start flat, and layer
             ' buttons stay Standard only where a layer is already inserted.
             For i = 0 To 9
-                CType(.Rows(i).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Flat
+                .Rows(i).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Flat
                 If .Rows(i).Cells(.Columns("colAggAdd").Index).Value IsNot Nothing AndAlso
                             .Rows(i).Cells(.Columns("colAggAdd").Index).Value.ToString.Contains("Elimina") Then
-                    CType(.Rows(i).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                    .Rows(i).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
                 Else
-                    CType(.Rows(i).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Flat
+                    .Rows(i).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Flat
                 End If
             Next
             If Not String.IsNullOrEmpty(elem.cat) Then
@@ -315,74 +316,74 @@ Partial Public Class FrmDivInt
                         If elem.Orient > 0 Then
                             If div.Tipo = 0 Then
                                 For i = 2 To 9
-                                    CType(.Rows(i).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                                    .Rows(i).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
                                 Next
                             Else
-                                CType(.Rows(0).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                                CType(.Rows(2).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                                CType(.Rows(4).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                                CType(.Rows(6).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                                CType(.Rows(8).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                                .Rows(0).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
+                                .Rows(2).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
+                                .Rows(4).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
+                                .Rows(6).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
+                                .Rows(8).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
                             End If
                         Else
                             If div.Tipo = 0 Then
-                                CType(.Rows(0).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                                .Rows(0).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
                             Else
-                                CType(.Rows(3).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                                CType(.Rows(5).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                                CType(.Rows(7).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                                CType(.Rows(9).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                                .Rows(3).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
+                                .Rows(5).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
+                                .Rows(7).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
+                                .Rows(9).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
                             End If
                         End If
                     Case "TSL", "TSP", "TSU", "TSA", "TSZ"
                         If div.Tipo = 0 Then
-                            CType(.Rows(0).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            .Rows(0).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
                         Else
-                            CType(.Rows(3).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(5).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(7).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(9).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            .Rows(3).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
+                            .Rows(5).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
+                            .Rows(7).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
+                            .Rows(9).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
                         End If
                     Case "APE", "APU", "APA", "APZ"
                         If div.Tipo = 0 Then
                             For i = 2 To 9
-                                CType(.Rows(i).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                                .Rows(i).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
                             Next
                         Else
-                            CType(.Rows(0).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(1).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(2).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(4).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(6).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(8).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            .Rows(0).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
+                            .Rows(1).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
+                            .Rows(2).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
+                            .Rows(4).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
+                            .Rows(6).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
+                            .Rows(8).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
                         End If
                     Case "AME", "AMU", "AMA", "AMZ"
                         If div.Tipo = 0 Then
-                            CType(.Rows(0).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            .Rows(0).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
                         Else
-                            CType(.Rows(3).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(7).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            .Rows(3).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
+                            .Rows(7).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
                         End If
                     Case "ASE", "ASU", "ASA", "ASZ"
                         If div.Tipo = 0 Then
-                            CType(.Rows(1).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            .Rows(1).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
                         Else
-                            CType(.Rows(5).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(9).Cells(.Columns("colAggAdd").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            .Rows(5).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
+                            .Rows(9).Cells(.Columns("colAggAdd").Index).Tag = FlatStyle.Standard
                         End If
                     ' Unknown categories get the same rows as an SCU element with Orient above
                     ' zero.
                     Case Else
                         If div.Tipo = 0 Then
                             For i = 2 To 9
-                                CType(.Rows(i).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                                .Rows(i).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
                             Next
                         Else
-                            CType(.Rows(0).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(2).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(4).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(6).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
-                            CType(.Rows(8).Cells(.Columns("colAggPar").Index), DataGridViewButtonCell).FlatStyle = FlatStyle.Standard
+                            .Rows(0).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
+                            .Rows(2).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
+                            .Rows(4).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
+                            .Rows(6).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
+                            .Rows(8).Cells(.Columns("colAggPar").Index).Tag = FlatStyle.Standard
                         End If
                 End Select
             End If

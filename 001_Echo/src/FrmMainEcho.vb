@@ -150,10 +150,6 @@ Public Class FrmMainEcho
     Private Sub ManualeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ManualeToolStripMenuItem.Click
         ApriConSistema(My.Application.Info.DirectoryPath & "/MANUALE/ManualeEcho8.4.pdf")
     End Sub
-    ' Mono 6.8 refuses Process.Start of a document or address (mono issue 19836): there it goes to xdg-open.
-    Private Sub ApriConSistema(s As String)
-        If Type.GetType("Mono.Runtime") Is Nothing Then Process.Start(s) Else Process.Start("xdg-open", """" & s & """")
-    End Sub
     Private Sub TvwEcho_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TrvProg.AfterSelect
         ' Only one detail form is kept open next to the main window.
         PulisciForm()

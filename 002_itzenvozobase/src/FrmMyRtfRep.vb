@@ -107,7 +107,7 @@ Public Class FrmMyRtfRep
     ''' </summary>
     Private Sub Visualizza(sFile As String)
         Try
-            Process.Start(sFile)
+            ApriConSistema(sFile)
         Catch
         End Try
     End Sub

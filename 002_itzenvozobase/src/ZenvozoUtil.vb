@@ -1,5 +1,6 @@
 ''' <summary>
-''' Conversioni di numeri e testi indipendenti dalla cultura (virgola o punto decimale).
+''' Conversioni di numeri e testi indipendenti dalla cultura (virgola o punto decimale); apertura
+''' di file e indirizzi con il programma del sistema.
 ''' </summary>
 Public Module ZenvozoUtil
 
@@ -26,5 +27,10 @@ Public Module ZenvozoUtil
         If Char.IsDigit(c) OrElse Char.IsControl(c) OrElse c = ","c OrElse c = "."c OrElse c = "-"c OrElse c = "+"c Then Return c
         Return ChrW(0)
     End Function
+
+    ''' <summary>Apre un file o un indirizzo con il programma del sistema: Mono 6.8 rifiuta Process.Start di un documento o indirizzo (mono issue 19836), lì passa da xdg-open.</summary>
+    Public Sub ApriConSistema(s As String)
+        If Type.GetType("Mono.Runtime") Is Nothing Then Process.Start(s) Else Process.Start("xdg-open", """" & s & """")
+    End Sub
 
 End Module

@@ -210,6 +210,8 @@ Public Class AssorbTests
         ' with A = 20 m², S = 40 m², m = 0.1 ‰ at 125 Hz.
         Assert.Equal("610", Testo(f, "LblFt"))
         Assert.Equal(55.3 / 345.6 * 120 / (20 * Math.Exp(-0.5) + 0.4 * 0.12), CDbl(C(Of DataGridView)(f, "GrdTxyzd").Rows(4).Cells(0).Value), 6)
+        ' The factsheet's T_estimate mean (250 Hz to 2 kHz) follows, the T tab not visited.
+        Assert.Equal(Enumerable.Range(1, 4).Average(Function(i) a.Testim(i)).ToString("0.00"), Cella(f, "GrdTottIrr", 5, 0))
 
         ' Scattering of the floor typed, saved to the archive, then applied to x = 0.
         For j = 0 To 5 : Scrivi(C(Of DataGridView)(f, "GrdDelta"), 4, j, "0.3") : Next

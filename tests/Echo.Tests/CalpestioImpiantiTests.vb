@@ -165,6 +165,33 @@ Public Class CalpestioImpiantiTests
         f.Dispose()
     End Sub
 
+    ' Only a row that does not suit the chosen element asks before taking it: a floor fits row S of
+    ' a floor over rooms, not the flanking wall of grid row 6 (element 5), which a No leaves empty.
+    <Fact>
+    Public Sub CalpestioChiedeSoloPerElementoInadatto()
+        Ambiente.Avvia()
+        modEcho.Prog.ParProg.Add(New ClsPareteAcu With {.Descr = "Solaio 300", .cat = "TSL", .MassaSup = 300, .Rw = 55, .Lnw = 78})
+        modEcho.Prog.calcoli(3).Add(New ClsCalpestio(3) With {.Descr = "Solaio"})
+        Principale.CaricaAlbero()
+        Dim f = Apri(Of FrmCalpestio)("ndLnw", 0)
+        Dialogo(Sub(d As FrmElem)
+                    Dim g = d.UcAbaco.GrdElem
+                    Dim r = g.Rows.Cast(Of DataGridViewRow).First(Function(x) CType(x.DataBoundItem, ClsPareteAcu).Descr = "Solaio 300").Index
+                    Alza(g, "CellClick", New DataGridViewCellEventArgs(g.Columns("colSeleziona").Index, r))
+                End Sub)
+        Alza(f.btnSel, "Click")
+        Attendi()
+        Dim col = f.GrdElem.Columns("colAggPar").Index
+        Alza(f.GrdElem, "CellClick", New DataGridViewCellEventArgs(col, 0))
+        Assert.Empty(Ambiente.Messaggi)
+        Ambiente.Risposte.Enqueue(DialogResult.No)
+        Alza(f.GrdElem, "CellClick", New DataGridViewCellEventArgs(col, 6))
+        Assert.Equal({"L'elemento selezionato non sembra adeguato, inserirlo comunque?"}, Ambiente.Messaggi)
+        Dim calp = CType(modEcho.Prog.calcoli(3)(0), ClsCalpestio)
+        Assert.Equal({"Solaio 300", Nothing}, {calp.par(0).Descr, calp.par(5).Descr})
+        f.Dispose()
+    End Sub
+
     ' Level-1 node → FrmRap → "Nuovo"; the dialog asked on creation (FrmTipoCalp) is answered by azione.
     Private Shared Sub Nuovo(Of T As Form)(nodo As String, azione As Action(Of T))
         Principale.TrvProg.SelectedNode = Principale.TrvProg.Nodes("ndCalc").Nodes(nodo)

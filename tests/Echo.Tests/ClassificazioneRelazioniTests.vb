@@ -125,7 +125,10 @@ Public Class ClassificazioneRelazioniTests
         prog.calcoli(2).Add(New ClsDivisorio(2) With {.Descr = "Parete cucina"})
         Principale.CaricaAlbero()
 
-        Dim rel = Relazione(Sub() Principale.TrvProg.SelectedNode = Principale.TrvProg.Nodes("ndRel"), {"chkDatiProg", "chkRisultati"})
+        Dim rel As Esito = Nothing
+        Dim aperti = Apertura(Sub() rel = Relazione(Sub() Principale.TrvProg.SelectedNode = Principale.TrvProg.Nodes("ndRel"), {"chkDatiProg", "chkRisultati"}), 2)
+        ' Each exported file goes to the system's opener.
+        Assert.Equal(rel.Salvati.OrderBy(Function(x) x), aperti.OrderBy(Function(x) x))
         Assert.Contains("DATI DI PROGETTO", rel.Rtf)
         Assert.Contains("Casa Bianchi", rel.Rtf)
         Assert.Contains("Luigi Bianchi", rel.Rtf)
@@ -143,24 +146,14 @@ Public Class ClassificazioneRelazioniTests
     <Fact>
     Public Sub MenuAiutoManualeVideoLicenzaAbout()
         Ambiente.Avvia()
-        Dim dir = IO.Directory.CreateDirectory(Ambiente.FileTemp("")).FullName, log = IO.Path.Combine(dir, "aperti.txt")
-        IO.File.WriteAllText(IO.Path.Combine(dir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & log & "'" & vbLf)
-        Process.Start("chmod", "+x " & IO.Path.Combine(dir, "xdg-open")).WaitForExit()
-        Dim path = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", dir & ":" & path)
-        Try
-            With Principale
-                For Each m In { .ManualeToolStripMenuItem, .VideoTutorialToolStripMenuItem, .LicenzaDusoToolStripMenuItem} : m.PerformClick() : Next
-            End With
-            Dim t = Stopwatch.StartNew()
-            Do Until IO.File.Exists(log) AndAlso IO.File.ReadAllLines(log).Length = 3 OrElse t.ElapsedMilliseconds > 5000 : Threading.Thread.Sleep(50) : Loop
-            Dim aperti = IO.File.ReadAllLines(log).OrderBy(Function(x) x.StartsWith("https://www.youtube.com/")).ThenBy(Function(x) x.StartsWith("http")).ToArray
-            Assert.True(IO.File.Exists(aperti(0)) AndAlso aperti(0).EndsWith("MANUALE/ManualeEcho8.4.pdf"), aperti(0))
-            Assert.Matches("^https://.*\.pdf$", aperti(1))
-            Assert.StartsWith("https://www.youtube.com/playlist", aperti(2))
-        Finally
-            Environment.SetEnvironmentVariable("PATH", path)
-        End Try
+        Dim aperti = Apertura(Sub()
+                                  With Principale
+                                      For Each m In { .ManualeToolStripMenuItem, .VideoTutorialToolStripMenuItem, .LicenzaDusoToolStripMenuItem} : m.PerformClick() : Next
+                                  End With
+                              End Sub, 3).OrderBy(Function(x) x.StartsWith("https://www.youtube.com/")).ThenBy(Function(x) x.StartsWith("http")).ToArray
+        Assert.True(IO.File.Exists(aperti(0)) AndAlso aperti(0).EndsWith("MANUALE/ManualeEcho8.4.pdf"), aperti(0))
+        Assert.Matches("^https://.*\.pdf$", aperti(1))
+        Assert.StartsWith("https://www.youtube.com/playlist", aperti(2))
 
         Dim versione As String = Nothing, tmr As New Timer With {.Interval = 100}
         AddHandler tmr.Tick, Sub()
@@ -177,14 +170,33 @@ Public Class ClassificazioneRelazioniTests
     End Sub
 
     Private Class Esito
-        Public Rtf As String, Pagine As Integer, PagPdf As Integer, PagViste As New List(Of Integer)
+        Public Rtf As String, Pagine As Integer, PagPdf As Integer, PagViste As New List(Of Integer), Salvati As String()
     End Class
+
+    ' What azione hands to the system's opener: a stand-in xdg-open first on PATH records it, until
+    ' quanti files or addresses have come (or 5 s have passed).
+    Private Shared Function Apertura(azione As Action, quanti As Integer) As String()
+        Dim dir = IO.Directory.CreateDirectory(Ambiente.FileTemp("")).FullName, log = IO.Path.Combine(dir, "aperti.txt")
+        IO.File.WriteAllText(IO.Path.Combine(dir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & log & "'" & vbLf)
+        Process.Start("chmod", "+x " & IO.Path.Combine(dir, "xdg-open")).WaitForExit()
+        Dim path = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", dir & ":" & path)
+        Try
+            azione()
+            Dim t = Stopwatch.StartNew()
+            Do Until IO.File.Exists(log) AndAlso IO.File.ReadAllLines(log).Length = quanti OrElse t.ElapsedMilliseconds > 5000 : Threading.Thread.Sleep(50) : Loop
+            Return If(IO.File.Exists(log), IO.File.ReadAllLines(log), {})
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path)
+        End Try
+    End Function
 
     ' Runs apri, which opens the report viewer modally (through FrmSelRel, whose boxes sezioni are
     ' ticked, when apri opens it); the viewer is then driven through its own buttons: last and
     ' first page, zoom, export RTF and PDF (the file dialogs answered) and Chiudi.
     Private Shared Function Relazione(apri As Action, Optional sezioni As String() = Nothing) As Esito
         Dim es As New Esito, rtf = Ambiente.FileTemp(".rtf"), pdf = Ambiente.FileTemp(".pdf"), passo = 0
+        es.Salvati = {rtf, pdf}
         Dim tmr As New Timer With {.Interval = 100}
         AddHandler tmr.Tick,
             Sub()

@@ -151,6 +151,16 @@ Public Class DivisorioTests
         f.Close()
     End Sub
 
+    ' Only a row that does not suit the chosen element asks before taking it. On this wall (type 2)
+    ' the wall S and its lining fit row S, the flanking wall grid rows 2, 4, 6 and 8 (elements 1, 3,
+    ' 5 and 7), not 3, 5, 7 and 9.
+    <Fact>
+    Public Sub SoloElementiInadattiChiedonoConferma()
+        Dim f = Parete()
+        Assert.Equal(4, Ambiente.Messaggi.Where(Function(m) m = "L'elemento selezionato non sembra adeguato, inserirlo comunque?").Count)
+        f.Close()
+    End Sub
+
     ' ---- helpers: the form is an MDI child of the hidden main window, so events are raised here ----
     ' The wall of the first test, typed into FrmDivInt as a user does (junctions: heavy cross).
     Private Shared Function Parete(Optional avvia As Boolean = True) As FrmDivInt
