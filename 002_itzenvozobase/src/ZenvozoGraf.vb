@@ -43,10 +43,11 @@ Public Module ZenvozoGraf
         s.LegendText = titolo
     End Sub
 
-    ''' <summary>Porta la casella "seleziona tutto" sull'intestazione della colonna della griglia e la colora.</summary>
+    ''' <summary>Porta la casella "seleziona tutto" sull'intestazione della colonna di spunta della griglia e la colora
+    ''' (colonna: quale delle colonne di spunta, 0 = la prima, dovunque stia tra le colonne).</summary>
     Public Sub DisegnaChkSelInGrd(chk As CheckBox, grd As DataGridView, colore As Color, colonna As Integer)
         If chk.Parent IsNot grd Then grd.Controls.Add(chk)
-        Dim r As Rectangle = grd.GetCellDisplayRectangle(colonna, -1, True)
+        Dim r As Rectangle = grd.GetCellDisplayRectangle(grd.Columns.OfType(Of DataGridViewCheckBoxColumn)().ElementAt(colonna).Index, -1, True)
         chk.Visible = grd.ColumnHeadersVisible AndAlso r.Width > 0
         chk.BackColor = colore
         chk.Location = New Point(r.X + (r.Width - chk.Width) \ 2, r.Y + (r.Height - chk.Height) \ 2)

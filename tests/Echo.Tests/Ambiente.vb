@@ -70,6 +70,13 @@ Public Module Ambiente
         Application.DoEvents()
     End Sub
 
+    ' A click on a row's tick box as Mono's grid takes it: the mouse down makes the cell current, the click on
+    ' the box raises CellContentClick, whose cell turns its tick over (Mono raises no CurrentCellDirtyStateChanged).
+    Public Sub Spunta(g As DataGridView, riga As Integer, colonna As String)
+        g.CurrentCell = g.Rows(riga).Cells(colonna)
+        Alza(g, "CellContentClick", New DataGridViewCellEventArgs(g.Columns(colonna).Index, riga))
+    End Sub
+
     ' Visible as the form sets it (Mono's own field): the hidden main window hides every child.
     Public Function Mostrato(c As Control) As Boolean
         Return CBool(GetType(Control).GetField("is_visible", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(c))

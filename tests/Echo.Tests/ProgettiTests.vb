@@ -413,12 +413,13 @@ Public Class ProgettiTests
         ae.Show()
         ae.txtFiltro.Text = n
         Assert.Equal({"Solaio " & n}, ae.grdElem.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("colDescr").Value)))
-        ae.grdElem.Rows(0).Cells(2).Value = True
-        Chiama(ae, "BtnApri_Click", ae.btnApri, EventArgs.Empty)
+        Ambiente.Spunta(ae.grdElem, 0, "colChk")
+        Assert.Equal({True, True}, {ae.btnApri.Enabled, ae.btnElim.Enabled})
+        Ambiente.Alza(ae.btnApri, "Click")
         ae.RbtPartizLnw.Checked = True
         Assert.Equal({"Calpestio " & n}, ae.grdElem.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("colDescr").Value)))
-        ae.grdElem.Rows(0).Cells(2).Value = True
-        Chiama(ae, "BtnApri_Click", ae.btnApri, EventArgs.Empty)
+        Ambiente.Spunta(ae.grdElem, 0, "colChk")
+        Ambiente.Alza(ae.btnApri, "Click")
 
         Dim lista = modEcho.Prog.calcoli(0)
         Assert.Equal({"Solaio " & n, "Calpestio " & n}, lista.Select(Function(c) c.Descr))
@@ -426,9 +427,9 @@ Public Class ProgettiTests
         Assert.Equal(35.0, CType(lista(0), ClsDivisorio).Vol)
         Assert.Equal({"Solaio " & n, "Calpestio " & n}, Testi(main.TrvProg.Nodes("ndCalc").Nodes("ndRwSol")))
 
-        ae.grdElem.Rows(0).Cells(2).Value = True
+        Assert.True(ae.btnElim.Enabled)
         Ambiente.Risposte.Enqueue(DialogResult.Yes)
-        Chiama(ae, "BtnElim_Click", ae.btnElim, EventArgs.Empty)
+        Ambiente.Alza(ae.btnElim, "Click")
         ae.Close()
         Assert.Equal(0, ae.grdElem.Rows.Count)
         Assert.Equal(0L, CLng(Archivio("SELECT COUNT(*) FROM calpestio WHERE descr=@d", "Calpestio " & n)))
@@ -491,11 +492,11 @@ Public Class ProgettiTests
         ae.tipoRap = 1
         ae.Show()
         ae.txtFiltro.Text = n
-        ae.grdElem.Rows(0).Cells(2).Value = True
-        Chiama(ae, "BtnApri_Click", ae.btnApri, EventArgs.Empty)
-        ae.grdElem.Rows(0).Cells(2).Value = True
+        Ambiente.Spunta(ae.grdElem, 0, "colChk")
+        Assert.Equal({True, True}, {ae.btnApri.Enabled, ae.btnElim.Enabled})
+        Ambiente.Alza(ae.btnApri, "Click")
         Ambiente.Risposte.Enqueue(DialogResult.Yes)
-        Chiama(ae, "BtnElim_Click", ae.btnElim, EventArgs.Empty)
+        Ambiente.Alza(ae.btnElim, "Click")
         ae.Close()
 
         Assert.Equal(0L, CLng(Archivio("SELECT COUNT(*) FROM calc WHERE descr=@d", "Facciata " & n)))
