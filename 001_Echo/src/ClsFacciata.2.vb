@@ -947,9 +947,7 @@ Public Class ClsFacciata
         comm.Connection = cnn
         comm.ExecuteNonQuery
 
-        ' elementi must hold at least one element here, since FirstOrDefault returns Nothing on an
-        ' empty list.
-        elementi.FirstOrDefault(Function(x) TypeOf x Is ClsPareteAcu).CreaTabella(cnn, "faccElem")
-        elementi.FirstOrDefault(Function(x) TypeOf x Is ClsPareteAcu).CreaTabella(cnn, "faccAdd")
+        elementi.DefaultIfEmpty(New ClsPareteAcu).First.CreaTabella(cnn, "faccElem")
+        elementi.DefaultIfEmpty(New ClsPareteAcu).First.CreaTabella(cnn, "faccAdd")
     End Sub
 End Class

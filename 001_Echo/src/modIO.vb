@@ -57,10 +57,9 @@ Module modIO
                         .Value += 1
                         calc.Salva(ZenvozoIO.connUte, risp)
                         If risp > 0 Then msg = True
-                        ' Exit For leaves only the inner loop, and the remaining lists in the
-                        ' index array are still saved.
                         If risp = ZenvozoIO.Salva.EscludiTutti Then Exit For
                     Next
+                    If risp = ZenvozoIO.Salva.EscludiTutti Then Exit For
                 Next
 
                 .Visible = False

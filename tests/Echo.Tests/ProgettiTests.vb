@@ -419,11 +419,11 @@ Public Class ProgettiTests
     End Function
 
     ' Job 11: the calculations go to the user archive; names already there are asked through FrmSalvaProgToArch
-    ' (yes, yes to all, no, no to all); no to all leaves one list, and the remaining lists are still saved.
+    ' (yes, yes to all, no, no to all); no to all stops the save, the later lists included.
     <Theory>
     <InlineData("Sì,No", 60.0, 30.0, 2)>
     <InlineData("Sì a tutti", 60.0, 50.0, 1)>
-    <InlineData("No a tutti", 40.0, 50.0, 1)>
+    <InlineData("No a tutti", 40.0, 30.0, 1)>
     Public Sub CalcoliInArchivio(risposte As String, volFacciata As Double, volParete As Double, domande As Integer)
         Avvia()
         Dim n = Guid.NewGuid().ToString("N").Substring(0, 8)
@@ -507,6 +507,40 @@ Public Class ProgettiTests
         ae.Close()
         Assert.Equal(0, ae.grdElem.Rows.Count)
         Assert.Equal(0L, CLng(Archivio("SELECT COUNT(*) FROM calpestio WHERE descr=@d", "Calpestio " & n)))
+    End Sub
+
+    ' Job 15 for façades in a new user's archive (no façade tables yet): a façade with no elements is saved
+    ' first, and a façade with a window saved after it comes back from the archive with its element.
+    <Fact>
+    Public Sub FacciateInArchivioNuovo()
+        Dim main = Avvia()
+        Dim tabelle = New SQLite.SQLiteCommand("SELECT group_concat('DROP TABLE ' || name || ';', '') FROM sqlite_master WHERE type='table' AND name LIKE 'facc%'", ZenvozoIO.connUte).ExecuteScalar()
+        If tabelle IsNot DBNull.Value Then Call New SQLite.SQLiteCommand(CStr(tabelle), ZenvozoIO.connUte).ExecuteNonQuery()
+        Chiama(main, "RapProgToolStripMenuItem_Click", Nothing, EventArgs.Empty)
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim f = ApriCategoria(main, "ndD2mn")
+        f.Aggiungi(New ClsFacciata With {.Descr = "Vuota " & n})
+        Chiama(f, "GrdRap_CellClick", f.GrdRap, New DataGridViewCellEventArgs(7, 0))
+        Dim facc As New ClsFacciata With {.Descr = "Facciata " & n, .Vol = 40}
+        facc.elementi.Add(New ClsPareteAcu With {.cat = "SE", .Descr = "Finestra", .Area = 2})
+        facc.elemAddEst.Add(New ClsPareteAcu) : facc.elemAddInt.Add(New ClsPareteAcu)
+        f.Aggiungi(facc)
+        Chiama(f, "GrdRap_CellClick", f.GrdRap, New DataGridViewCellEventArgs(7, 1))
+        Assert.Equal({"Salvataggio completato", "Salvataggio completato"}, Ambiente.Messaggi)
+
+        modEcho.Prog.calcoli(1).Clear()
+        Dim ae = Forms.FrmApriElem
+        ae.tipoRap = 1
+        ae.Show()
+        ae.txtFiltro.Text = n
+        Assert.Equal({"Facciata " & n, "Vuota " & n}, ae.grdElem.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("colDescr").Value)).OrderBy(Function(d) d))
+        Ambiente.Spunta(ae.grdElem, ae.grdElem.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("colDescr").Value) = facc.Descr).Index, "colChk")
+        Ambiente.Alza(ae.btnApri, "Click")
+        ae.Close()
+
+        Dim letto = CType(modEcho.Prog.calcoli(1).Single(), ClsFacciata)
+        Assert.Equal({"Facciata " & n, "Finestra"}, {letto.Descr, letto.elementi.Single().Descr})
+        Assert.Equal(2.0, letto.elementi(0).Area)
     End Sub
 
     ' Job 8: when the chosen file cannot be written, the project is kept in a time-stamped file beside it.
