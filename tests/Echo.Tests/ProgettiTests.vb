@@ -533,8 +533,8 @@ Public Class ProgettiTests
         ae.tipoRap = 1
         ae.Show()
         ae.txtFiltro.Text = n
-        Assert.Equal({"Facciata " & n, "Vuota " & n}, ae.grdElem.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("colDescr").Value)).OrderBy(Function(d) d))
-        Ambiente.Spunta(ae.grdElem, ae.grdElem.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.Cells("colDescr").Value) = facc.Descr).Index, "colChk")
+        Assert.Equal({"Vuota " & n, "Facciata " & n}, ae.grdElem.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("colDescr").Value)))
+        Ambiente.Spunta(ae.grdElem, 1, "colChk")
         Ambiente.Alza(ae.btnApri, "Click")
         ae.Close()
 
