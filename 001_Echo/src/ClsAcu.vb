@@ -76,11 +76,13 @@ Public Class ClsAcu
     }
 
     ''' <summary>
-    ''' FormRw and FormLnw share these coefficients. Whichever of them was set last supplies the
-    ''' coefficients used by both CalcRw and CalcLnw, so any later recalculation uses those values.
+    ''' FormRw supplies the coefficients used by CalcRw, and FormLnw keeps its own for CalcLnw.
+    ''' The mass limits are shared, so whichever of them was set last supplies Mmin and Mmax.
     ''' </summary>
     Private mc0 As Double
     Private mc1 As Double
+    Private mc0Lnw As Double
+    Private mc1Lnw As Double
     Private mMmin As Double
     Private mMmax As Double
     Public Mep As Double 'massa equivalente piastrella, cioè piastrella di spessore 10 trattandosi pavimenti su piastrella
@@ -101,6 +103,7 @@ Public Class ClsAcu
         ' copied; the coefficients and mass limits are, so a new mass recomputes with the formula.
         Dim clo As New ClsAcu
         clo.mc0 = mc0 : clo.mc1 = mc1 : clo.mMmin = mMmin : clo.mMmax = mMmax
+        clo.mc0Lnw = mc0Lnw : clo.mc1Lnw = mc1Lnw
         clo.descrMatRes = descrMatRes
         clo.mMassaSup = mMassaSup
         clo.mH = mH
@@ -313,8 +316,8 @@ Public Class ClsAcu
             mFormLnw = value
             If TabellaLnw.ContainsKey(mFormLnw) Then
                 Dim form = TabellaLnw(mFormLnw)
-                mc0 = form.c0  'intercetta
-                mc1 = form.c1
+                mc0Lnw = form.c0  'intercetta
+                mc1Lnw = form.c1
                 mMmin = form.mMinimo
                 mMmax = form.mMassmax
                 ' Mep is taken from the current MassaSup, H and HTot, so those must be set before
@@ -322,8 +325,8 @@ Public Class ClsAcu
                 ' H/HTot = 0.5 gives Mep = 260.
                 If form.Mep IsNot Nothing Then Mep = form.Mep(mMassaSup, mH / mHTot)
             Else
-                mc0 = 0
-                mc1 = 0
+                mc0Lnw = 0
+                mc1Lnw = 0
             End If
             CalcLnw()
         End Set
@@ -390,9 +393,9 @@ Public Class ClsAcu
         End If
         If mFormLnw = 0 Then Exit Sub
         If mFormLnw < 4 Or mFormLnw > 5 Then
-            mLnw = mc0 - mc1 * Math.Log10(mMassaSup)
+            mLnw = mc0Lnw - mc1Lnw * Math.Log10(mMassaSup)
         Else
-            mLnw = mc0 - mc1 * Math.Log10(Mep)
+            mLnw = mc0Lnw - mc1Lnw * Math.Log10(Mep)
         End If
     End Sub
 
@@ -507,7 +510,11 @@ Public Class ClsAcu
                     mRw = 0
                 End If
             Case Is = 25, 26 'legno
-                mRw = mc1 * Math.Log10(mMassaSup) + 10 * Math.Log10(mSpessD) + mSpessE + mc0
+                If mSpessD > 0 Then
+                    mRw = mc1 * Math.Log10(mMassaSup) + 10 * Math.Log10(mSpessD) + mSpessE + mc0
+                Else
+                    mRw = 0
+                End If
             Case Else
                 mRw = mc1 * Math.Log10(mMassaSup) + mc0
         End Select
@@ -654,7 +661,7 @@ Public Class ClsAcu
         If headers.Contains("BdeltaRwCorr") Then BdeltaRwCorr = DR("BdeltaRwCorr")
         If headers.Contains("TipoIso") Then TipoIso = DR("TipoIso")
         If headers.Contains("Bancor") Then Bancor = DR("Bancor")
-        If headers.Contains("S0") Then S0 = CByte(DR("S0"))
+        If headers.Contains("S0") Then S0 = CDbl(DR("S0"))
 
     End Sub
 
@@ -691,9 +698,16 @@ Public Class ClsAcu
                 .AddWithValue("@Bancor", Bancor)
                 .AddWithValue("@S0", S0)
             End With
-            .ExecuteNonQuery()
+            Try
+                .ExecuteNonQuery()
+                Trans.Commit()
+            Catch
+                Trans.Rollback()
+                Throw
+            Finally
+                Trans.Dispose()
+            End Try
         End With
-        Trans.Commit()
     End Sub
 
     Public Sub Salva(ByVal cnn As SQLite.SQLiteConnection, ByVal tabAcu As String, ByVal ID As Integer, ByVal IDpar As Integer)
@@ -752,18 +766,39 @@ Public Class ClsAcu
                     Try
                         cmd2.CommandText = String.Format("ALTER TABLE {0} ADD Rw DOUBLE DEFAULT 0", tabAcu)
                         cmd2.ExecuteNonQuery()
+                    Catch
+                    End Try
+                    Try
                         cmd2.CommandText = String.Format("ALTER TABLE {0} ADD Lnw DOUBLE DEFAULT 0", tabAcu)
                         cmd2.ExecuteNonQuery()
+                    Catch
+                    End Try
+                    Try
                         cmd2.CommandText = String.Format("ALTER TABLE {0} ADD rigDin DOUBLE DEFAULT 0", tabAcu)
                         cmd2.ExecuteNonQuery()
+                    Catch
+                    End Try
+                    Try
                         cmd2.CommandText = String.Format("ALTER TABLE {0} ADD spessD DOUBLE DEFAULT 0", tabAcu)
                         cmd2.ExecuteNonQuery()
+                    Catch
+                    End Try
+                    Try
                         cmd2.CommandText = String.Format("ALTER TABLE {0} ADD tipoDeltaL BYTE DEFAULT 0", tabAcu)
                         cmd2.ExecuteNonQuery()
+                    Catch
+                    End Try
+                    Try
                         cmd2.CommandText = String.Format("ALTER TABLE {0} ADD tipoDeltaR BYTE DEFAULT 0", tabAcu)
                         cmd2.ExecuteNonQuery()
+                    Catch
+                    End Try
+                    Try
                         cmd2.CommandText = String.Format("ALTER TABLE {0} ADD descrMatRes VARCHAR(255)", tabAcu)
                         cmd2.ExecuteNonQuery()
+                    Catch
+                    End Try
+                    Try
                         cmd2.CommandText = String.Format("ALTER TABLE {0} ADD DeltaRw DOUBLE DEFAULT 0", tabAcu)
                         cmd2.ExecuteNonQuery()
                     Catch
@@ -776,10 +811,19 @@ Public Class ClsAcu
                     Try
                         cmd2.CommandText = String.Format("ALTER TABLE {0} ADD S0 DOUBLE DEFAULT 0", tabAcu)
                         cmd2.ExecuteNonQuery()
+                    Catch
+                    End Try
+                    Try
                         cmd2.CommandText = String.Format("ALTER TABLE {0} ADD BdeltaRwCorr TINYINT DEFAULT 0", tabAcu)
                         cmd2.ExecuteNonQuery()
+                    Catch
+                    End Try
+                    Try
                         cmd2.CommandText = String.Format("ALTER TABLE {0} ADD TipoIso TINYINT DEFAULT 0", tabAcu)
                         cmd2.ExecuteNonQuery()
+                    Catch
+                    End Try
+                    Try
                         cmd2.CommandText = String.Format("ALTER TABLE {0} ADD Bancor TINYINT DEFAULT 0", tabAcu)
                         cmd2.ExecuteNonQuery()
                     Catch
