@@ -630,6 +630,16 @@ Public Class ClsAssorb
                 .ElemAss.Add(ea.Clone)
             Next
 
+            For Each em As ClsElemAssorb In ElemAssMis
+                .ElemAssMis.Add(em.Clone)
+            Next
+
+            For i = 0 To 5
+                For j As Integer = 0 To 5
+                    .mDelta(i, j) = mDelta(i, j)
+                Next
+            Next
+
             .STI = STI.Clone
             .CalcVolN()
             .CalcIndice()
@@ -1792,7 +1802,7 @@ Public Class ClsAssorb
                     r(i).MergeDown = n - 1
                 Next
             End If
-            iStartRow += n
+            iStartRow += Math.Max(n, 1)
             n = 0
         Next
 
@@ -2063,14 +2073,15 @@ Public Class ClsAssorb
         ' ORDER BY nr interleaves normal and measured rows, since both lists are numbered from 1.
         ' The bMis flag, not the order, sends each row back to its list.
         cmd.CommandText = String.Format("SELECT * FROM assElem WHERE ID={0} ORDER BY nr", ID)
-        ' An error anywhere in the element loop is swallowed and stops the loading of the
-        ' remaining elements.
+        ' An error on one element row is swallowed and that row is skipped; the remaining
+        ' elements are still loaded.
         Try
             DR = cmd.ExecuteReader()
             Dim a As ClsElemAssorb
             Dim i1 As Integer, i As Integer
 
             While DR.Read
+                Try
                 a = New ClsElemAssorb
                 With a
                     .Tipo = CByte(DR("tipo"))
@@ -2115,6 +2126,8 @@ Public Class ClsAssorb
                 Catch ex As Exception
                     ElemAss.Add(a)
                 End Try
+                Catch
+                End Try
             End While : DR.Close()
 
 
@@ -2155,7 +2168,7 @@ Public Class ClsAssorb
     ''' </summary>
     Private Sub ApriDelta(cnn As OleDb.OleDbConnection, ID As Integer, lato As Integer)
         Dim cmd As New OleDb.OleDbCommand("", cnn)
-        Dim DR As OleDb.OleDbDataReader
+        Dim DR As OleDb.OleDbDataReader = Nothing
         Dim i As Integer
 
         cmd.CommandText = String.Format("SELECT * FROM assDelta WHERE ID={0} And lato={1}", ID, lato)
@@ -2167,6 +2180,8 @@ Public Class ClsAssorb
             Next
             DR.Close()
         Catch
+        Finally
+            If DR IsNot Nothing Then DR.Close()
         End Try
     End Sub
     ''' <summary>
@@ -2191,6 +2206,7 @@ Public Class ClsAssorb
             Dim i1 As Integer, i As Integer
 
             While DR.Read
+                Try
                 a = New ClsElemAssorb
                 With a
                     .Tipo = CByte(DR("tipo"))
@@ -2223,6 +2239,8 @@ Public Class ClsAssorb
                     End If
                 Catch ex As Exception
                     ElemAss.Add(a)
+                End Try
+                Catch
                 End Try
             End While : DR.Close()
 
@@ -2300,7 +2318,7 @@ Public Class ClsAssorb
     End Sub
     Public Sub ApriDelta(cnn As SQLite.SQLiteConnection, ID As Integer, lato As Integer)
         Dim cmd As New SQLite.SQLiteCommand("", cnn)
-        Dim DR As SQLite.SQLiteDataReader
+        Dim DR As SQLite.SQLiteDataReader = Nothing
         Dim i As Integer
 
         cmd.CommandText = String.Format("SELECT * FROM assDelta WHERE ID={0} And lato={1}", ID, lato)
@@ -2312,6 +2330,8 @@ Public Class ClsAssorb
             Next
             DR.Close()
         Catch
+        Finally
+            If DR IsNot Nothing Then DR.Close()
         End Try
     End Sub
     ''' <summary>
@@ -2320,6 +2340,7 @@ Public Class ClsAssorb
     ''' </summary>
     Public Overrides Sub Salva(cnn As OleDb.OleDbConnection, ID As Integer)
         Dim tr As OleDb.OleDbTransaction = cnn.BeginTransaction
+        Try
         Dim cmd As New OleDb.OleDbCommand("", cnn, tr)
 
         cmd.CommandText = "INSERT INTO assorb (ID, descr, tipo, vol, indice, destUso, tipoScuola, tipoCam, sttCatA6, L, B, H, IndTemp, IndUr, Tmis0, Tmis1, Tmis2, Tmis3, Tmis4, Tmis5) VALUES (@ID, @descr, @tipo, @vol, @indice, @destUso, @tipoScuola, @tipoCam, @sttCatA6, @L, @B, @H, @IndTemp, @IndUr, @Tmis0, @Tmis1, @Tmis2, @Tmis3, @Tmis4, @Tmis5)"
@@ -2415,6 +2436,12 @@ Public Class ClsAssorb
         Next
 
         tr.Commit()
+        Catch
+            tr.Rollback()
+            Throw
+        Finally
+            tr.Dispose()
+        End Try
 
         STI.Salva(cnn, ID)
     End Sub
@@ -2590,14 +2617,17 @@ Public Class ClsAssorb
                     .AddWithValue("@Hz" & ii, Delta(lato, ii))
                 Next
             End With
-            ' A missing assDelta table is created, but the failing row is not inserted again, so
-            ' that side's deltas are not saved on this run. Other errors are swallowed.
+            ' A missing assDelta table is created and the failing row is inserted again. Other
+            ' errors propagate.
             Try
                 cmd.ExecuteNonQuery()
             Catch ex As Exception
                 ' gestisce versioni vecchie
                 If ex.Message Like "*no such table*" Then
                     CreaTabellaAssDelta(cnn)
+                    cmd.ExecuteNonQuery()
+                Else
+                    Throw
                 End If
             End Try
         Next
@@ -2652,8 +2682,9 @@ Public Class ClsAssorb
                     FR.lblSalva.Text = $"Elemento '{Descr}' già presente, sovrascrivere?"
                     FR.ShowDialog()
                     bSalva = FR.DR
+                    FR.Dispose()
                     ' A negative answer stops here without saving.
-                    If bSalva < 0 Then Return
+                    If bSalva < 0 Then DR.Close() : Return
                 ElseIf bSalva = 0 Then
                     If MessageBox.Show($"Elemento '{Descr}' già presente, sovrascrivere?", "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                         DR.Close() : Exit Sub
