@@ -52,8 +52,11 @@ Public Class ClsCalpestio
             For i = 1 To 4
                 For j = 1 To 3
                     .Lnfw(i, j) = Lnfw(i, j)
+                    .Kij(i, j) = Kij(i, j)
                 Next
             Next
+            .Vol = Vol
+            .BKijLab = BKijLab
             .DestUso = DestUso
             .bDPCM = bDPCM
             .bCAM = bCAM
@@ -305,7 +308,7 @@ Public Class ClsCalpestio
         mC(0) = 1
         ' A layer counts as present unless its ΔLw, its mass and its description are all empty. A
         ' layer with only a name still gets the -1 coefficient.
-        If Not (strAdd(0).Acu.DeltaLw = 0 And strAdd(0).Acu.MassaSup = 0 And strAdd(0).Descr = "") Then
+        If Not (strAdd(2 * (Tipo \ 10)).Acu.DeltaLw = 0 And strAdd(2 * (Tipo \ 10)).Acu.MassaSup = 0 And strAdd(2 * (Tipo \ 10)).Descr = "") Then
             mC(1) = -1
         End If
         If Tipo \ 10 = 0 AndAlso
@@ -339,6 +342,8 @@ Public Class ClsCalpestio
                 mC(8) = -Math.Exp(mLij(2, 1) * Math.Log(10) / 10)
                 If strAdd(2).Acu.DeltaLw > 0 Then mC(8) = 0.5 * mC(8)
                 mC(8) /= dvar
+            End If
+            If Not (strAdd(0).Acu.DeltaRw = 0 And strAdd(0).Acu.MassaSup = 0 And strAdd(0).Descr = "") Then
                 mC(9) = -Math.Exp(mLij(2, 2) * Math.Log(10) / 10)
                 If strAdd(2).Acu.DeltaLw > 0 Then mC(9) = 0.5 * mC(9)
                 mC(9) /= dvar
@@ -523,10 +528,10 @@ Public Class ClsCalpestio
                         str = My.Application.Info.DirectoryPath & "\IMG\giunti\giunto_tipo_" & giunto(2).Tipo & ".png"
                     End If
                 Catch
-                    str = My.Resources.ResourceManager.GetObject("Image_error").ToString
+                    str = Nothing
                 End Try
 
-                ZenvozoRtfRep.P(row(2).AddParagraph(), System.Drawing.Image.FromFile(str), 1.4)
+                ZenvozoRtfRep.P(row(2).AddParagraph(), If(str Is Nothing, CType(My.Resources.ResourceManager.GetObject("Image_error"), System.Drawing.Image), System.Drawing.Image.FromFile(str)), 1.4)
                 row(3).AddParagraph(giunto(2).Descr)
                 row(4).AddParagraph(giunto(2).Lungh.ToString("0.0"))
                 ' s' and load are shown only for junction types 5 to 12.
@@ -559,10 +564,10 @@ Public Class ClsCalpestio
                             str = My.Application.Info.DirectoryPath & "\IMG\giunti\giunto_tipo_" & giunto(i).Tipo & ".png"
                         End If
                     Catch
-                        str = My.Resources.ResourceManager.GetObject("Image_error").ToString
+                        str = Nothing
                     End Try
 
-                    ZenvozoRtfRep.P(row(2).AddParagraph(), System.Drawing.Image.FromFile(str), 1.4)
+                    ZenvozoRtfRep.P(row(2).AddParagraph(), If(str Is Nothing, CType(My.Resources.ResourceManager.GetObject("Image_error"), System.Drawing.Image), System.Drawing.Image.FromFile(str)), 1.4)
                     row(3).AddParagraph(giunto(i).Descr)
                     row(4).AddParagraph(giunto(i).Lungh.ToString("0.0"))
                     If giunto(i).Tipo > 4 And giunto(i).Tipo < 13 Then
@@ -839,9 +844,9 @@ Public Class ClsCalpestio
                 Dim cat As String = DR("cat").ToString
                 Dim Descr As String = DR("descr").ToString
                 Dim nr As Integer = DR("nr")
-                par(nr) = modEcho.CreaParete(cat, Descr)
-                par(nr).Apri(cnn, "calpAdd", "calpAddMat", ID, nr, "")
-                par(nr).Area = DR("area")
+                strAdd(nr) = modEcho.CreaParete(cat, Descr)
+                strAdd(nr).Apri(cnn, "calpAdd", "calpAddMat", ID, nr, "")
+                strAdd(nr).Area = DR("area")
             End While
             DR.Close()
         End Try
@@ -1096,7 +1101,10 @@ Public Class ClsCalpestio
                         bSalva = .DR
                     End With
                     ' A negative dialog result means cancel; nothing is written.
-                    If bSalva < 0 Then Return
+                    If bSalva < 0 Then
+                        DR.Close()
+                        Return
+                    End If
                 ElseIf bSalva = ZenvozoIO.Salva.NoConferma Then
                     If MessageBox.Show(String.Format("Elemento '{0}' già presente, sovrascrivere?", Descr), "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         DR.Close()
