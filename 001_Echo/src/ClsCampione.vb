@@ -33,6 +33,7 @@ Public Class ClsCampione
             .Mh = Mh
             .Ch = Ch
             .Mui = Mui
+            .bTipoAmb = bTipoAmb
             For i As Integer = 1 To .Ch
                 .X(i) = mX(i)
             Next
@@ -557,7 +558,7 @@ Public Class ClsCampione
                     frm.ShowDialog()
                     bSalva = frm.DR
                     frm = Nothing
-                    If bSalva < 0 Then Exit Sub
+                    If bSalva < 0 Then rd.Close() : Exit Sub
                 ElseIf bSalva = 0 Then
                     If MessageBox.Show(String.Format("Elemento '{0}' già presente, sovrascrivere?", Descr),
                                        "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
