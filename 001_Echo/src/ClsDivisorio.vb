@@ -33,6 +33,7 @@ Public Class ClsDivisorio
             For i As Integer = 1 To 4
                 For j As Integer = 1 To 3
                     .Dnfw(i, j) = Dnfw(i, j)
+                    .Kij(i, j) = Kij(i, j)
                 Next
             Next
 
@@ -435,7 +436,7 @@ Public Class ClsDivisorio
         ' Fills slots 19 to 30, one for each pair of i = 1..4 and j = 1..3.
         For i As Integer = 1 To 4
             For j As Integer = 1 To 3
-                mC(18 + 4 * (j - 1) + i) = Math.Exp(-mRij(i, 1) * Math.Log(10) / 10) / k
+                mC(18 + 4 * (j - 1) + i) = Math.Exp(-mRij(i, j) * Math.Log(10) / 10) / k
             Next
         Next
 
@@ -695,6 +696,7 @@ Public Class ClsDivisorio
                 Immagine = My.Application.Info.DirectoryPath & "\IMG\lati\lato" & CStr(i) & SDir
                 P(Riga(1).AddParagraph, Drawing.Image.FromFile(Immagine), 1)
 
+                Dim imgGiunto As Drawing.Image = Nothing
                 Try
                     ' A joint of type 100 is looked up in the user database by its description.
                     ' The image path is then built from the company folder and the row ID.
@@ -712,10 +714,10 @@ Public Class ClsDivisorio
                         Immagine = My.Application.Info.DirectoryPath & "\IMG\giunti\giunto_tipo_" & CStr(giunto(i).Tipo) & ".png"
                     End If
                 Catch ex As Exception
-                    Immagine = My.Resources.ResourceManager.GetObject("Image_error").ToString
+                    imgGiunto = DirectCast(My.Resources.ResourceManager.GetObject("Image_error"), Drawing.Image)
                 End Try
 
-                P(Riga(2).AddParagraph, Drawing.Image.FromFile(Immagine), 1.4)
+                P(Riga(2).AddParagraph, If(imgGiunto, Drawing.Image.FromFile(Immagine)), 1.4)
                 Riga(3).AddParagraph(If(giunto(i).Descr, ""))
                 Riga(4).AddParagraph(giunto(i).Lungh.ToString("0.0"))
                 ' s' and n are printed only for joint types 5 to 12.
@@ -1567,7 +1569,10 @@ Public Class ClsDivisorio
                     bSalva = salvaForm.DR
                     salvaForm = Nothing
 
-                    If bSalva < 0 Then Exit Sub
+                    If bSalva < 0 Then
+                        DR.Close()
+                        Exit Sub
+                    End If
                 ElseIf bSalva = it.zenvozo.base.ZenvozoIO.Salva.Niente Then
 
                     ' With Niente, answering Yes sets bSalva to Tutti. bSalva is ByRef, so the
