@@ -271,11 +271,14 @@ Public Class ClsFacciata
         If mIndForma >= 0 Then
             Dim cmd As New OleDbCommand(String.Format("SELECT * FROM DeltaLfs WHERE tipo={0} AND h={1}", mIndForma, mIndH), connAcu)
             Dim dr As OleDbDataReader = cmd.ExecuteReader
-            dr.Read()
-            ' The columns after the first three hold one value per absorption index, hence the
-            ' offset of 3. If no row matches tipo and h, reading the item throws.
-            mDeltaLfs = CInt(dr.Item(mIndAlpha + 3))
-            dr.Close()
+            Try
+                dr.Read()
+                ' The columns after the first three hold one value per absorption index, hence the
+                ' offset of 3. If no row matches tipo and h, reading the item throws.
+                mDeltaLfs = CInt(dr.Item(mIndAlpha + 3))
+            Finally
+                dr.Close()
+            End Try
             CalcIndice()
         End If
     End Sub
@@ -295,7 +298,12 @@ Public Class ClsFacciata
 
     Public Overrides Sub CalcIndice()
         CalcRw()
-        CalcD2mnTw()
+        ' With no facade area mRw was not recomputed, so no correction is applied and the index is 0.
+        If mArea = 0 Then
+            mIndice = 0
+        Else
+            CalcD2mnTw()
+        End If
     End Sub
 
     Public Overrides Sub ScriviCalc(sec As Section)
@@ -643,6 +651,7 @@ Public Class ClsFacciata
         Dim CMD As New OleDbCommand
         CMD.Connection = cnn
         CMD.Transaction = tr
+        Try
 
         CMD.CommandText = "INSERT INTO rap (ID, tipo, destUso, bDPCM, bCAM, bUte, Mui, indiceUte) VALUES (@ID, @tipo, @destUso, @bDPCM, @bCAM, @bUte, @Mui, @indiceUte)"
         With CMD.Parameters
@@ -673,6 +682,12 @@ Public Class ClsFacciata
         CMD.ExecuteNonQuery()
 
         tr.Commit()
+        Catch
+            tr.Rollback()
+            Throw
+        Finally
+            tr.Dispose()
+        End Try
 
         For Each par As ClsPareteAcu In elementi
             par.Salva(cnn, "faccElem", "faccElemMat", ID, elementi.IndexOf(par) + 1)
@@ -735,7 +750,10 @@ Public Class ClsFacciata
                         .lblSalva.Text = String.Format("Elemento '{0}' già presente, sovrascrivere?", Descr)
                         .ShowDialog()
                         bSalva = .DR
-                        If bSalva < 0 Then Exit Sub
+                        If bSalva < 0 Then
+                            DR.Close()
+                            Exit Sub
+                        End If
                     End With
                 ElseIf bSalva = 0 Then
                     ' With 0, answering Yes switches to SalvaTutto for the saves that follow. Any
@@ -769,6 +787,8 @@ Public Class ClsFacciata
             ' A missing table is created, and the save goes on with id 1.
             If ex.Message Like "*no such table*" Then
                 CreaTabella(cnn)
+            Else
+                Throw
             End If
             If bSalva <= 0 Then
                 bSalva = ZenvozoIO.Salva.SalvaTutto
@@ -810,9 +830,9 @@ Public Class ClsFacciata
         CMD.Connection = cnn
         CMD.ExecuteNonQuery()
 
-        ' Uses the first element to create the element tables, so elementi must not be empty.
-        elementi.FirstOrDefault(Function(x) TypeOf x Is ClsPareteAcu).CreaTabella(cnn, "faccElem")
-        elementi.FirstOrDefault(Function(x) TypeOf x Is ClsPareteAcu).CreaTabella(cnn, "faccAdd")
+        ' Uses the first element, or an empty one when elementi is empty, to create the element tables.
+        If(elementi.FirstOrDefault(Function(x) TypeOf x Is ClsPareteAcu), New ClsPareteAcu()).CreaTabella(cnn, "faccElem")
+        If(elementi.FirstOrDefault(Function(x) TypeOf x Is ClsPareteAcu), New ClsPareteAcu()).CreaTabella(cnn, "faccAdd")
 
     End Sub
 
