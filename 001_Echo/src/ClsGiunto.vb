@@ -155,6 +155,12 @@ Public Class ClsGiunto
             .mS1 = mS1
             .mCarico = mCarico
             .mDeltaL = mDeltaL
+            If mTipo = 100 Then
+                .Descr = Descr
+                For j As Integer = 1 To 3
+                    .Kij(j) = Kij(j)
+                Next
+            End If
         End With
         Return i
     End Function
@@ -329,8 +335,13 @@ Public Class ClsGiunto
                 .AddWithValue("@Kij", 0)
             End If
         End With
-        cmd.ExecuteNonQuery()
-        tr.Commit()
+        Try
+            cmd.ExecuteNonQuery()
+            tr.Commit()
+        Catch
+            tr.Rollback()
+            Throw
+        End Try
     End Sub
     Sub Salva(ByVal cnn As SQLiteConnection, ByRef tabella As String, ByVal IDdiv As Integer, ByVal j As Integer)
         Dim cmd As New SQLiteCommand("", cnn)
