@@ -32,7 +32,7 @@ Public Class ClsImpianto
 	End Sub
 
 	''' <summary>
-	''' Every limit check in ScriviCalc compares this value, which is Li.
+	''' The Li limit checks in ScriviCalc compare this value, which is Li.
 	''' </summary>
 	Public Overrides Property Indice As Double
 		Get
@@ -84,7 +84,7 @@ Public Class ClsImpianto
 		Dim colNames As HashSet(Of String) = Enumerable.Range(0, dr.FieldCount) _
 											.Select(Function(i) dr.GetName(i)) _
 											.ToHashSet(StringComparer.OrdinalIgnoreCase)
-		Mui = dr("Mui")
+		If colNames.Contains("Mui") Then Mui = dr("Mui")
 		Descr = dr("descr").ToString
 		Li = dr("Li")
 		If colNames.Contains("LA") AndAlso colNames.Contains("destUso") Then
@@ -121,11 +121,13 @@ Public Class ClsImpianto
 				bDPCM = True
 			End If
 		End If
+		dr.Close()
 	End Sub
 
 	Public Overrides Sub Salva(cnn As OleDb.OleDbConnection, ID As Integer)
 		' Both inserts commit together in one transaction.
 		Dim trn As OleDb.OleDbTransaction = cnn.BeginTransaction
+		Try
 		Dim cmd As New OleDb.OleDbCommand
 		cmd.Connection = cnn
 		cmd.Transaction = trn
@@ -155,6 +157,12 @@ Public Class ClsImpianto
 		End With
 		cmd.ExecuteNonQuery()
 		trn.Commit()
+		Catch
+			trn.Rollback()
+			Throw
+		Finally
+			trn.Dispose()
+		End Try
 	End Sub
 
 	Public Overrides Sub ScriviCalc(sec As MigraDoc.DocumentObjectModel.Section)
@@ -194,7 +202,7 @@ Public Class ClsImpianto
 			row.Cells(0).AddParagraph("Verifica limite DPCM 5/12/97")
 			' The check passes when the value equals the limit, and V gets 1 for a pass, 0 for a
 			' fail.
-			ZenvozoRtfRep.V(row.Cells(1).AddParagraph(), Convert.ToInt32(Indice <= Me.IndiceRif(DestUso, 0)))
+			ZenvozoRtfRep.V(row.Cells(1).AddParagraph(), Convert.ToInt32(LA <= Me.IndiceRif(DestUso, 0)))
 		End If
 		If bCAM Then
 			row = tbl.AddRow
@@ -210,7 +218,7 @@ Public Class ClsImpianto
 			row.Cells(1).AddParagraph(Me.IndiceRif(DestUso, 2).ToString("0.0"))
 			row = tbl.AddRow
 			ZenvozoRtfRep.T(ZenvozoRtfRep.FT(row.Cells(0).AddParagraph("Verifica limite L"), If(Tipo = 4, "A,eq", "A,S,max"), "ped"), " utente [dBA]")
-			ZenvozoRtfRep.V(row.Cells(1).AddParagraph(), Convert.ToInt32(Indice <= Me.IndiceRif(DestUso, 2)))
+			ZenvozoRtfRep.V(row.Cells(1).AddParagraph(), Convert.ToInt32(LA <= Me.IndiceRif(DestUso, 2)))
 			row = tbl.AddRow
 			ZenvozoRtfRep.T(ZenvozoRtfRep.FT(row.Cells(0).AddParagraph("L"), If(Tipo = 4, "i,c", "i,d"), "ped"), " massimo utente [dBA]")
 			row.Cells(1).AddParagraph(Me.IndiceRif(DestUso, 3).ToString("0.0"))
