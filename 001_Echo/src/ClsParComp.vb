@@ -190,7 +190,7 @@ Public Class ClsParComp
         End With
 
         t.AddRow()
-        t.AddRow().Cells(0).AddParagraph("Parete principale").Format.Font.Italic = True
+        t.AddRow().Cells(0 + nc).AddParagraph("Parete principale").Format.Font.Italic = True
         With t.AddRow()
             .Borders.Width = "1pt"
             .Cells(0 + nc).Shading.Color = ZenvozoRtfRep.lightGray
@@ -296,6 +296,7 @@ Public Class ClsParComp
             End Try
         End Try
 
+        Try
         While myReader.Read()
             Dim id0 As Integer
             Try
@@ -325,8 +326,9 @@ Public Class ClsParComp
                     Me.Elem.Add(par)
             End Select
         End While
-
-        myReader.Close()
+        Finally
+            myReader.Close()
+        End Try
         ' Runs after the header row has set Area. Without an area, CalcRwM leaves Rw unchanged.
         Me.CalcRwM()
 
@@ -423,6 +425,7 @@ Public Class ClsParComp
                     bSalva = frm.DR
                     frm = Nothing
                     If bSalva < 0 Then
+                        myReader.Close()
                         Return
                     End If
                 ElseIf bSalva = 0 Then
@@ -462,6 +465,8 @@ Public Class ClsParComp
         Catch ex As Exception
             If ex.Message Like "*no such table*" Then
                 Me.CreaTabella(cnn, "pareti")
+            Else
+                Throw
             End If
             If bSalva <= 0 Then
                 bSalva = it.zenvozo.base.ZenvozoIO.Salva.Forza
