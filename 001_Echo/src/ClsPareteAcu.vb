@@ -419,7 +419,7 @@ Public Class ClsPareteAcu
             Dim par As Paragraph = row(0 + bconGraf).AddParagraph("R")
 
             ' Category "GU" labels the index R_sw; every other category uses R_w.
-            par.AddFormattedText(If(cat.Equals("GU"), "sw", "w"), "ped")
+            par.AddFormattedText(If(cat = "GU", "sw", "w"), "ped")
             par.AddText(" [dB]")
             row(1).MergeRight = 1 - bconGraf
             row(1 + bconGraf).AddParagraph(Acu.Rw.ToString("0.0")).Format.Alignment = ParagraphAlignment.Center
@@ -430,7 +430,7 @@ Public Class ClsPareteAcu
             row(0 + bconGraf).Shading.Color = ZenvozoRtfRep.lightGray
             Dim par As Paragraph = row(0 + bconGraf).AddParagraph
             ' Categories starting with "P" label this value D_new; the others use L_nw.
-            If cat.StartsWith("P") Then
+            If Not String.IsNullOrEmpty(cat) AndAlso cat.StartsWith("P") Then
                 par.AddText("D")
                 par.AddFormattedText("new", "ped")
             Else
@@ -524,6 +524,7 @@ Public Class ClsPareteAcu
             tbl(ixRicIni, 0).MergeDown = tbl.Rows.Count - ixRicIni - 1
             tbl(ixRicIni, 0).Borders.Width = 0
             ZenvozoRtfRep.AddImageToParagraph(img, tbl(ixRicIni, 0).AddParagraph, 3, ParagraphAlignment.Center)
+            img.Dispose()
         End If
 
         If materiali.Any Then
@@ -749,8 +750,15 @@ Public Class ClsPareteAcu
             .AddWithValue("@azienda", If(Not String.IsNullOrEmpty(azienda), azienda, ""))
             .AddWithValue("@file", If(Not String.IsNullOrEmpty(file), file, ""))
         End With
-        cmd.ExecuteNonQuery()
-        trn.Commit()
+        Try
+            cmd.ExecuteNonQuery()
+            trn.Commit()
+        Catch
+            trn.Rollback()
+            Throw
+        Finally
+            trn.Dispose()
+        End Try
 
         If tabellaMat.EndsWith("Mat") Then
             For i = 0 To materiali.Count - 1
@@ -833,6 +841,10 @@ Public Class ClsPareteAcu
                 Try
                     cmdA.CommandText = $"ALTER TABLE {tabella} ADD massaSup DOUBLE DEFAULT 0"
                     cmdA.ExecuteNonQuery()
+                Catch
+
+                End Try
+                Try
                     cmdA.CommandText = $"ALTER TABLE {tabella} ADD orient TINYINT DEFAULT 0"
                     cmdA.ExecuteNonQuery()
                 Catch
