@@ -468,14 +468,16 @@ Public Class ClsPareteAcuFreq : Inherits ClsPareteAcu
                 Dim datapointRbase As New DataVisualization.Charting.DataPoint()
                 datapointRbase.SetValueXY(Acu.ValuesFreq(i).ToString, Acu.IndiceFreq("Rwbase")(i))
                 chartR.Series(0).Points.Add(datapointRbase)
-                Dim datapointRtot As New DataVisualization.Charting.DataPoint()
-                ' Rtot for each band is Rbase + ΔR, for example 40.0 + 5.5 = 45.5. Only Rwbase is
-                ' checked for Nothing.
-                datapointRtot.SetValueXY(Acu.ValuesFreq(i).ToString, Acu.IndiceFreq("Rwbase")(i) + Acu.IndiceFreq("DRw")(i))
-                chartR.Series(1).Points.Add(datapointRtot)
+                ' Rtot for each band is Rbase + ΔR, for example 40.0 + 5.5 = 45.5. Without a ΔR
+                ' value no Rtot point is added and "-" is shown.
+                If Acu.IndiceFreq("DRw")(i) IsNot Nothing Then
+                    Dim datapointRtot As New DataVisualization.Charting.DataPoint()
+                    datapointRtot.SetValueXY(Acu.ValuesFreq(i).ToString, Acu.IndiceFreq("Rwbase")(i) + Acu.IndiceFreq("DRw")(i))
+                    chartR.Series(1).Points.Add(datapointRtot)
+                End If
 
                 row.Cells(1).AddParagraph($"{Acu.IndiceFreq("Rwbase")(i):0.0}")
-                row.Cells(2).AddParagraph($"{Acu.IndiceFreq("Rwbase")(i) + Acu.IndiceFreq("DRw")(i):0.0}")
+                row.Cells(2).AddParagraph(If(Acu.IndiceFreq("DRw")(i) IsNot Nothing, $"{Acu.IndiceFreq("Rwbase")(i) + Acu.IndiceFreq("DRw")(i):0.0}", "-"))
             Else
                 row.Cells(1).AddParagraph($"-")
                 row.Cells(2).AddParagraph($"-")
@@ -711,9 +713,9 @@ Public Class ClsPareteAcuFreq : Inherits ClsPareteAcu
     End Sub
 
     Public Overrides Sub Apri(cnn As SQLiteConnection, tabella As String, tabellaMat As String, ID As Integer, IDpar As Integer, Optional ct As String = "")
-        ' cnn and ct are not passed on. The OleDb overload runs with connAcuFreq and the default
-        ' ct.
-        Apri(connAcuFreq, tabella, tabellaMat, ID, IDpar)
+        ' ct is passed on. The OleDb overload runs with connAcuFreq, as its data is read from
+        ' there.
+        Apri(connAcuFreq, tabella, tabellaMat, ID, IDpar, ct)
     End Sub
 
     Public Overrides Sub Salva(cnn As SQLiteConnection, ByRef bSalva As ZenvozoIO.Salva)
