@@ -360,9 +360,9 @@ Public Class ClsPareteAcuFreq
       riga(0).AddParagraph($"{Acu.ValuesFreq(i)}")
       If Acu.IndiceFreq("Rwbase")(i) IsNot Nothing Then
         chartR.Series(0).Points.AddXY($"{Acu.ValuesFreq(i)}", CType(Acu.IndiceFreq("Rwbase")(i), Object))
-        ' Rtot per band is Rbase + ΔR, for example 40.0 + 5.5 = 45.5. Only Rbase is checked for a
-        ' value.
-        chartR.Series(1).Points.AddXY($"{Acu.ValuesFreq(i)}", CType(Acu.IndiceFreq("Rwbase")(i) + Acu.IndiceFreq("DRw")(i), Object))
+        ' Rtot per band is Rbase + ΔR, for example 40.0 + 5.5 = 45.5. The Rtot point is added only
+        ' when ΔR also has a value.
+        If Acu.IndiceFreq("DRw")(i) IsNot Nothing Then chartR.Series(1).Points.AddXY($"{Acu.ValuesFreq(i)}", CType(Acu.IndiceFreq("Rwbase")(i) + Acu.IndiceFreq("DRw")(i), Object))
         riga(1).AddParagraph($"{Acu.IndiceFreq("Rwbase")(i):0.0}")
         riga(2).AddParagraph($"{Acu.IndiceFreq("Rwbase")(i) + Acu.IndiceFreq("DRw")(i):0.0}")
       Else
