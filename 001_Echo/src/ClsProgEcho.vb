@@ -143,10 +143,10 @@ Public Class ClsProgEcho
                 mClasse(a) = 0
             Else
                 Dim cond As Func(Of Integer, Boolean)
-                ' Indices 2..4 are levels, where lower is better, so a class passes when its
+                ' Indices 2..4 and 6 are levels, where lower is better, so a class passes when its
                 ' threshold is at or above the value. The other indices are insulations, where a
                 ' class passes when the threshold is at or below the value.
-                If a >= 2 AndAlso a <= 4 Then
+                If (a >= 2 AndAlso a <= 4) OrElse a = 6 Then
                     cond = Function(v) v >= mReq(a)
                 Else
                     cond = Function(v) v <= mReq(a)
@@ -186,12 +186,12 @@ Public Class ClsProgEcho
 
         ' Items with bTipoAmb = 2 are kept out of mReq(1) and feed mReq(5) and mReq(6) instead,
         ' which the report shows in the two "Stessa U.I." columns.
-        lista = (From x In calcoli(0) Where x.Indice > 0 And (TypeOf x Is ClsPartizione AndAlso CType(x, ClsPartizione).bTipoAmb <> 2) OrElse TypeOf x Is ClsCampione AndAlso CType(x, ClsCampione).bTipoAmb <> 2)
+        lista = (From x In calcoli(0) Where x.Indice > 0 And ((TypeOf x Is ClsPartizione AndAlso CType(x, ClsPartizione).bTipoAmb <> 2) OrElse (TypeOf x Is ClsCampione AndAlso CType(x, ClsCampione).bTipoAmb <> 2)))
         sum = lista.Sum(Function(x) x.Mui * 10 ^ (-x.Indice / 10))
         rapp = sum / lista.Sum(Function(x) x.Mui)
         Dim m1 = If(rapp = 0 OrElse Double.IsNaN(rapp), 0, Math.Round(-10 * Math.Log10(rapp), 1))
 
-        lista = (From x In calcoli(2) Where x.Indice > 0 And (TypeOf x Is ClsPartizione AndAlso CType(x, ClsPartizione).bTipoAmb <> 2) OrElse TypeOf x Is ClsCampione AndAlso CType(x, ClsCampione).bTipoAmb <> 2)
+        lista = (From x In calcoli(2) Where x.Indice > 0 And ((TypeOf x Is ClsPartizione AndAlso CType(x, ClsPartizione).bTipoAmb <> 2) OrElse (TypeOf x Is ClsCampione AndAlso CType(x, ClsCampione).bTipoAmb <> 2)))
         sum = lista.Sum(Function(x) x.Mui * 10 ^ (-x.Indice / 10))
         rapp = sum / lista.Sum(Function(x) x.Mui)
         Dim m2 = If(rapp = 0 OrElse Double.IsNaN(rapp), 0, Math.Round(-10 * Math.Log10(rapp), 1))
@@ -208,7 +208,7 @@ Public Class ClsProgEcho
             mReq(1) = -10 * Math.Log10(((10 ^ (-m1 / 10)) + (10 ^ (-m2 / 10))) / 2)
         End If
 
-        lista = (From x In calcoli(3) Where x.Indice > 0 And (TypeOf x Is ClsPartizione AndAlso CType(x, ClsPartizione).bTipoAmb <> 2) OrElse TypeOf x Is ClsCampione AndAlso CType(x, ClsCampione).bTipoAmb <> 2)
+        lista = (From x In calcoli(3) Where x.Indice > 0 And ((TypeOf x Is ClsPartizione AndAlso CType(x, ClsPartizione).bTipoAmb <> 2) OrElse (TypeOf x Is ClsCampione AndAlso CType(x, ClsCampione).bTipoAmb <> 2)))
         sum = lista.Sum(Function(x) x.Mui * 10 ^ (x.Indice / 10))
         rapp = sum / lista.Sum(Function(x) x.Mui)
         mReq(2) = If(rapp = 0 OrElse Double.IsNaN(rapp), 0, Math.Round(10 * Math.Log10(rapp), 1))
@@ -223,12 +223,12 @@ Public Class ClsProgEcho
         rapp = sum / lista.Sum(Function(x) x.Mui)
         mReq(4) = If(rapp = 0 OrElse Double.IsNaN(rapp), 0, Math.Round(10 * Math.Log10(rapp), 1))
 
-        lista = (From x In calcoli(0) Where x.Indice > 0 And (TypeOf x Is ClsPartizione AndAlso CType(x, ClsPartizione).bTipoAmb = 2) OrElse TypeOf x Is ClsCampione AndAlso CType(x, ClsCampione).bTipoAmb = 2)
+        lista = (From x In calcoli(0) Where x.Indice > 0 And ((TypeOf x Is ClsPartizione AndAlso CType(x, ClsPartizione).bTipoAmb = 2) OrElse (TypeOf x Is ClsCampione AndAlso CType(x, ClsCampione).bTipoAmb = 2)))
         sum = lista.Sum(Function(x) x.Mui * 10 ^ (-x.Indice / 10))
         rapp = sum / lista.Sum(Function(x) x.Mui)
         Dim m3 = If(rapp = 0 OrElse Double.IsNaN(rapp), 0, Math.Round(-10 * Math.Log10(rapp), 1))
 
-        lista = (From x In calcoli(2) Where x.Indice > 0 And (TypeOf x Is ClsPartizione AndAlso CType(x, ClsPartizione).bTipoAmb = 2) OrElse TypeOf x Is ClsCampione AndAlso CType(x, ClsCampione).bTipoAmb = 2)
+        lista = (From x In calcoli(2) Where x.Indice > 0 And ((TypeOf x Is ClsPartizione AndAlso CType(x, ClsPartizione).bTipoAmb = 2) OrElse (TypeOf x Is ClsCampione AndAlso CType(x, ClsCampione).bTipoAmb = 2)))
         sum = lista.Sum(Function(x) x.Mui * 10 ^ (-x.Indice / 10))
         rapp = sum / lista.Sum(Function(x) x.Mui)
         Dim m4 = If(rapp = 0 OrElse Double.IsNaN(rapp), 0, Math.Round(-10 * Math.Log10(rapp), 1))
@@ -240,7 +240,7 @@ Public Class ClsProgEcho
             mReq(5) = -10 * Math.Log10(((10 ^ (-m3 / 10)) + (10 ^ (-m4 / 10))) / 2)
         End If
 
-        lista = (From x In calcoli(3) Where x.Indice > 0 And (TypeOf x Is ClsPartizione AndAlso CType(x, ClsPartizione).bTipoAmb = 2) OrElse TypeOf x Is ClsCampione AndAlso CType(x, ClsCampione).bTipoAmb = 2)
+        lista = (From x In calcoli(3) Where x.Indice > 0 And ((TypeOf x Is ClsPartizione AndAlso CType(x, ClsPartizione).bTipoAmb = 2) OrElse (TypeOf x Is ClsCampione AndAlso CType(x, ClsCampione).bTipoAmb = 2)))
         sum = lista.Sum(Function(x) x.Mui * 10 ^ (x.Indice / 10))
         rapp = sum / lista.Sum(Function(x) x.Mui)
         mReq(6) = If(rapp = 0 OrElse Double.IsNaN(rapp), 0, Math.Round(10 * Math.Log10(rapp), 1))
@@ -309,7 +309,7 @@ Public Class ClsProgEcho
                             End Function) Then
                         If MessageBox.Show($"Struttura '{OldVal.Descr}' utilizzata nel progetto, modificarla ovunque?", "Modifica", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                             For Each calc In calcoli.SelectMany(Function(lista) lista)
-                                calc.ForEachParete(Sub(pareti) ReplaceAll(pareti, Function(x) Not String.IsNullOrEmpty(x.Descr) AndAlso x.Descr = OldVal.Descr, newVal))
+                                calc.ForEachParete(Sub(pareti) ReplaceAll(pareti, Function(x) Not String.IsNullOrEmpty(x?.Descr) AndAlso x.Descr = OldVal.Descr, newVal))
                             Next
                         Else
                             undo = True
@@ -346,11 +346,11 @@ Public Class ClsProgEcho
                                     calc.ForEachParete(
                                             Sub(pareti)
                                                 For a = 0 To pareti.Count - 1
-                                                    If Not String.IsNullOrEmpty(pareti(a).Descr) AndAlso pareti(a).Descr = remVal.Descr Then pareti(a) = New ClsPareteAcu
+                                                    If Not String.IsNullOrEmpty(pareti(a)?.Descr) AndAlso pareti(a).Descr = remVal.Descr Then pareti(a) = New ClsPareteAcu
                                                 Next
                                             End Sub)
                                 Else
-                                    calc.ForEachParete(Sub(pareti) pareti.RemoveAll(Function(x) Not String.IsNullOrEmpty(x.Descr) AndAlso x.Descr = remVal.Descr))
+                                    calc.ForEachParete(Sub(pareti) pareti.RemoveAll(Function(x) Not String.IsNullOrEmpty(x?.Descr) AndAlso x.Descr = remVal.Descr))
                                 End If
                             Next
                         Else
@@ -369,6 +369,7 @@ Public Class ClsProgEcho
             End Select
 
         Catch ex As Exception
+            MessageBox.Show($"Errore durante l'aggiornamento dei calcoli: {ex.Message}", "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -397,7 +398,7 @@ Public Class ClsProgEcho
             Dim paretiSimili As List(Of ClsPareteAcu) = calcoli.SelectMany(Function(lista) lista).SelectMany(
                 Function(calc)
                     Dim trovate As New List(Of ClsPareteAcu)
-                    calc.ForEachParete(Sub(lista) trovate.AddRange(From p In lista Where Not String.IsNullOrEmpty(p.Descr) AndAlso p.Descr = prevValue))
+                    calc.ForEachParete(Sub(lista) trovate.AddRange(From p In lista Where Not String.IsNullOrEmpty(p?.Descr) AndAlso p.Descr = prevValue))
                     Return trovate
                 End Function).ToList
             If paretiSimili.Any Then
@@ -602,7 +603,7 @@ Public Class ClsProgEcho
             Dim testo = "Misurazione di tutti gli elementi"
             If Bfiducia > 0 Then
                 ' Same level formula as the classification table.
-                testo = $"Campionamento con livello di fiducia {45 + 5 * Bfiducia}%"
+                testo = $"Campionamento con livello di fiducia {If(45 + 5 * Bfiducia = 100, 99, 45 + 5 * Bfiducia)}%"
             End If
             riga.Cells(1).AddParagraph(testo)
         End If
@@ -1059,8 +1060,8 @@ Public Class ClsProgEcho
         DR.Close()
         'CalcFaccAngoli
         Cmd.CommandText = "SELECT * FROM faccAngoli ORDER BY ID"
-        ' Ordering by ID is tried first, then by IDa. If both queries fail, the method returns at
-        ' this point.
+        ' Ordering by ID is tried first, then by IDa. If both queries fail, no corner facade is
+        ' read.
         Try
             DR = Cmd.ExecuteReader()
         Catch ex As Exception
@@ -1068,11 +1069,11 @@ Public Class ClsProgEcho
             Try
                 DR = Cmd.ExecuteReader()
             Catch ex2 As Exception
-                Exit Sub
+                DR = Nothing
             End Try
         End Try
         Dim cnt = 0
-        While DR.Read
+        While DR IsNot Nothing AndAlso DR.Read
             cnt += 1
             Dim facc As New ClsFaccAngolo()
             ' The row counter, not the stored ID, is passed in. This matches SalvaProg, which
@@ -1085,7 +1086,7 @@ Public Class ClsProgEcho
                 calcoli(10).Add(facc)
             End If
         End While
-        DR.Close()
+        DR?.Close()
 
         ' For files without a pareti table, the catalog is rebuilt from the walls referenced by
         ' calculations. Only the first wall per description is kept, and it is cloned so catalog
@@ -1142,10 +1143,8 @@ Public Class ClsProgEcho
         For Each GruppoCalc In calcoli.SelectMany(Function(lista) lista).GroupBy(Function(item) item.GetType)
             For Each calc In GruppoCalc
                 calc.Salva(cnn, GruppoCalc.ToList.IndexOf(calc) + 1)
-                With FrmMainEcho.prbCalc
-                    .Value += 1
-                    My.Application.DoEvents()
-                End With
+                Dim frm = Application.OpenForms.OfType(Of FrmMainEcho)().FirstOrDefault
+                If frm IsNot Nothing Then frm.Invoke(Sub() frm.prbCalc.Value += 1)
             Next
         Next
         For Each par In Abaco
@@ -1158,10 +1157,8 @@ Public Class ClsProgEcho
         For a = 0 To 8
             For Each campione As ClsCampione In calcoli(a)
                 campione.Salva(cnn, calcoli(a).IndexOf(campione) + 1)
-                With FrmMainEcho.prbCalc
-                    .Value += 1
-                    My.Application.DoEvents()
-                End With
+                Dim frm = Application.OpenForms.OfType(Of FrmMainEcho)().FirstOrDefault
+                If frm IsNot Nothing Then frm.Invoke(Sub() frm.prbCalc.Value += 1)
             Next
         Next
     End Sub
