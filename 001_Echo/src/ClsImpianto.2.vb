@@ -167,9 +167,9 @@ Public Class ClsImpianto
             bDPCM = Convert.ToBoolean(hd("bDPCM"))
             bCAM = Convert.ToBoolean(hd("bCAM"))
             bUte = Convert.ToBoolean(hd("bUte"))
-            ' This goes through the default indexer, which writes row DestUso-1 whatever the first
-            ' argument is. It must follow the DestUso assignment above, and it is dropped when
-            ' DestUso is 0.
+            ' This goes through the default indexer, which writes the row of its first argument,
+            ' DestUso. It must follow the DestUso assignment above, and it is dropped when DestUso
+            ' is 0.
             Me(DestUso, 2) = CDbl(hd("indiceUte"))
             Me(DestUso, 3) = CDbl(hd("DnTwUte"))
         Else

@@ -35,21 +35,20 @@ Public Class ClsRap
     End Property
 
     ''' <summary>
-    ''' The getter checks this object's DestUso but reads the row of _destUso, and the setter always
-    ''' writes row DestUso-1. Destinations run from 1 to the row count; index 0 with a nonzero
-    ''' DestUso falls outside the list.
+    ''' The getter and the setter both check and use the row of _destUso. Destinations run from
+    ''' 1 to the row count; index 0 reads as 0 and is not written.
     ''' </summary>
     Default Public Overridable Overloads Property Item(_destUso As Byte, _tipoAmb As Byte) As Double
         Get
-            If DestUso = 0 Then
+            If _destUso = 0 Then
                 Return 0
             Else
                 Return mIndiceRif(_destUso - 1)(_tipoAmb)
             End If
         End Get
         Set(value As Double)
-            If DestUso > 0 Then
-                mIndiceRif(DestUso - 1)(_tipoAmb) = value
+            If _destUso > 0 Then
+                mIndiceRif(_destUso - 1)(_tipoAmb) = value
             End If
         End Set
     End Property
