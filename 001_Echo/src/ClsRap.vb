@@ -42,15 +42,15 @@ Public Class ClsRap
 		Get
 			' DestUso 0 means no use is set. The getter then returns 0 and the setter writes
 			' nothing. Otherwise uses count from 1, so use 1 is row 0.
-			If DestUso = 0 Then
+			If _destUso = 0 Then
 				Return 0
 			Else
 				Return mIndiceRif(_destUso - 1)(_tipoAmb)
 			End If
 		End Get
 		Set(ByVal Value As Double)
-			If DestUso > 0 Then
-				mIndiceRif(DestUso - 1)(_tipoAmb) = Value
+			If _destUso > 0 Then
+				mIndiceRif(_destUso - 1)(_tipoAmb) = Value
 			End If
 		End Set
 	End Property
