@@ -530,11 +530,13 @@ Public Class ClsSTI
             ' on both sides) and 67 dB (-26.3). Levels below 0 or from 100 up fall to a fixed -10
             ' dB.
             Select Case mL(i - 1)
-                Case 0 To 62.99
+                Case Is >= 100
+                    mAmdB(i) = -10
+                Case 0 To 63
                     mAmdB(i) = 0.5 * mL(i - 1) - 65
-                Case 63 To 66.99
+                Case 63 To 67
                     mAmdB(i) = 1.8 * mL(i - 1) - 146.9
-                Case 67 To 99.99
+                Case 67 To 100
                     mAmdB(i) = 0.5 * mL(i - 1) - 59.8
                 Case Else
                     mAmdB(i) = -10
@@ -783,6 +785,7 @@ Public Class ClsSTI
     Public Sub Salva(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer)
         ' Both tables are written in one transaction, committed only after all eight inserts.
         Dim dbTrans As OleDbTransaction = cnn.BeginTransaction
+        Try
         Dim dbCmd As OleDbCommand
         dbCmd = New OleDbCommand("", cnn, dbTrans)
         ' OleDb binds parameters by position, not by name, so the AddWithValue order must follow
@@ -811,6 +814,12 @@ Public Class ClsSTI
             dbCmd.ExecuteNonQuery()
         Next i
         dbTrans.Commit()
+        Catch
+            dbTrans.Rollback()
+            Throw
+        Finally
+            dbTrans.Dispose()
+        End Try
     End Sub
 
     Public Sub Salva(ByVal cnn As System.Data.SQLite.SQLiteConnection, ByVal ID As Integer)
@@ -883,7 +892,7 @@ Public Class ClsSTI
         Try
             Dim cmd As New OleDbCommand("SELECT * FROM STI WHERE ID=@ID", cnn)
             cmd.Parameters.AddWithValue("@ID", ID)
-            Dim dbR As OleDbDataReader = cmd.ExecuteReader
+            Using dbR As OleDbDataReader = cmd.ExecuteReader
             If dbR.HasRows Then
                 dbR.Read()
                 ' IndSforzo sets a preset LsA, which the stored LsA read next then overrides.
@@ -893,9 +902,9 @@ Public Class ClsSTI
                 LsA = CDbl(dbR("LsA"))
                 R = CDbl(dbR("r"))
             End If
-            dbR.Close()
+            End Using
         Catch ex As Exception
-            If ex.Message Like "*r*" Then
+            If ex.Message Like "*STI*" Then
                 Dim cmd As New OleDbCommand("SELECT * FROM assorb WHERE ID=@ID", cnn)
                 cmd.Parameters.AddWithValue("@ID", ID)
                 Dim dbR As OleDbDataReader = cmd.ExecuteReader
@@ -908,14 +917,12 @@ Public Class ClsSTI
                     R = CDbl(dbR("r"))
                 End If
                 dbR.Close()
-            Else
-                MessageBox.Show(ex.Message)
             End If
         End Try
         Try
             Dim cmd As New OleDbCommand("SELECT * FROM STIfreq WHERE ID=@ID ORDER BY freq", cnn)
             cmd.Parameters.AddWithValue("@ID", ID)
-            Dim dbR As OleDbDataReader = cmd.ExecuteReader
+            Using dbR As OleDbDataReader = cmd.ExecuteReader
             Do While dbR.Read
                 Try
                     ' A row whose T cannot be read leaves that band's T as it was.
@@ -927,7 +934,7 @@ Public Class ClsSTI
                 Me.IDf(CInt(dbR("freq"))) = CDbl(dbR("IDf"))
                 Me(CInt(dbR("freq"))) = CDbl(dbR("Ln"))
             Loop
-            dbR.Close()
+            End Using
         Catch ex As Exception
             If ex.Message Like "*STIfreq*" Then
                 ' If STIfreq is missing, band rows are read from the STI table instead; IDf and Ln
@@ -948,6 +955,8 @@ Public Class ClsSTI
                     End Try
                 Loop
                 dbR.Close()
+            Else
+                MessageBox.Show(ex.Message)
             End If
         End Try
     End Sub
@@ -956,7 +965,7 @@ Public Class ClsSTI
         Try
             Dim sqlc As New System.Data.SQLite.SQLiteCommand("SELECT * FROM STI WHERE ID=@ID", cnn)
             sqlc.Parameters.AddWithValue("@ID", ID)
-            Dim sqlr As System.Data.SQLite.SQLiteDataReader = sqlc.ExecuteReader
+            Using sqlr As System.Data.SQLite.SQLiteDataReader = sqlc.ExecuteReader
             If sqlr.HasRows Then
                 sqlr.Read()
                 ' R is read first, and IndSforzo precedes LsA so the stored level overrides the
@@ -967,25 +976,29 @@ Public Class ClsSTI
                 IndSforzo = CByte(sqlr("indSforzo"))
                 LsA = CDbl(sqlr("LsA"))
             End If
-            sqlr.Close()
-        Catch
+            End Using
+        Catch ex As Exception
+            If Not ex.Message Like "*no such table*" Then MessageBox.Show(ex.Message)
         End Try
         Try
             Dim sqlc As New System.Data.SQLite.SQLiteCommand("SELECT * FROM STIfreq WHERE ID=@ID ORDER BY freq", cnn)
             sqlc.Parameters.AddWithValue("@ID", ID)
-            Dim sqlr As System.Data.SQLite.SQLiteDataReader = sqlc.ExecuteReader
+            Using sqlr As System.Data.SQLite.SQLiteDataReader = sqlc.ExecuteReader
             Do While sqlr.Read
                 Try
-                    mT(CInt(sqlr("freq"))) = CDbl(sqlr("T"))
+                    T(CInt(sqlr("freq"))) = CDbl(sqlr("T"))
                 Catch
                 End Try
                 Q(CInt(sqlr("freq"))) = CDbl(sqlr("Q"))
-                IDf(CInt(sqlr("freq"))) = CDbl(sqlr("IDf"))
+                Try
+                    IDf(CInt(sqlr("freq"))) = CDbl(sqlr("IDf"))
+                Catch
+                End Try
                 Me(CInt(sqlr("freq"))) = CDbl(sqlr("Ln"))
             Loop
-            sqlr.Close()
-        Catch
-
+            End Using
+        Catch ex As Exception
+            If Not ex.Message Like "*no such table*" Then MessageBox.Show(ex.Message)
         End Try
     End Sub
 
