@@ -1334,8 +1334,8 @@ Public Class ClsUnitaImm
                 Bclass = myReader("bClass")
                 ApriProg(cnn)
             End If
-            myReader.Close()
         End If
+        myReader.Close()
 
 
     End Sub
