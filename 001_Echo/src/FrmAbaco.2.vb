@@ -156,7 +156,7 @@ Public Class FrmAbaco
             swFile.Close()
             ' A file whose first line starts with "SQLite" is opened as SQLite. Any other file is
             ' treated as an OleDb database.
-            If sRiga.StartsWith("SQLite") Then
+            If sRiga IsNot Nothing AndAlso sRiga.StartsWith("SQLite") Then
                 'è un file SQLite
 
                 '************ apri connessione al database pan
