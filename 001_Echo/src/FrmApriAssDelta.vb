@@ -22,9 +22,12 @@ Public Class FrmApriAssDelta
         Try
             R = sq.ExecuteReader
         Catch ex As Exception
+            ' A missing table is an archive with no saved coefficients: the list stays empty.
+            If Not ex.Message Like "*no such table*" Then MessageBox.Show(ex.Message)
             Exit Sub
         End Try
         GrdDelta.Rows.Clear()
+        Try
         While R.Read()
             GrdDelta.Rows.Add()
             With GrdDelta.Rows(GrdDelta.Rows.Count - 1)
@@ -39,7 +42,10 @@ Public Class FrmApriAssDelta
                 .Cells(7).Value = "Elimina"
             End With
         End While
-        R.Close()
+        Finally
+            R.Close()
+            sq.Dispose()
+        End Try
         GrdDelta.ClearSelection()
         If GrdDelta.Rows.Count = 0 Then BtnSel.Enabled = False
         ' With a single row its ID is preselected, so Seleziona works without a click.
