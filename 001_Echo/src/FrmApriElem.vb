@@ -113,6 +113,7 @@ Public Class FrmApriElem
             btnElim.Enabled = False
             Cursor.Current = Cursors.Default
             Application.DoEvents()
+            If Not ex.Message Like "*no such table*" Then MessageBox.Show(ex.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
         End Try
         grdElem.DataSource = Nothing
@@ -145,10 +146,9 @@ Public Class FrmApriElem
 
     Private Sub BtnApri_Click(sender As Object, e As EventArgs) Handles btnApri.Click
         Cursor.Current = Cursors.WaitCursor
-        ' Column 2 is the tick column. The ID is read from the row header, which only
-        ' GrdElem_CellFormatting fills.
+        ' Column 2 is the tick column. The ID is read from the bound data row.
         For Each r As DataGridViewRow In grdElem.Rows.Cast(Of DataGridViewRow).Where(Function(x As DataGridViewRow) CBool(x.Cells(2).Value))
-            Dim ID As Integer = CInt(r.HeaderCell.Value)
+            Dim ID As Integer = CInt(CType(r.DataBoundItem, DataRowView).Row("ID"))
             If (Prog.TipoCalc = 2) Then
                 Dim camp As New ClsCampione(Prog.Bfiducia) With {.Tipo = tipoRap}
                 camp.Apri(ZenvozoIO.connUte, tipoRap, ID)
@@ -194,7 +194,7 @@ Public Class FrmApriElem
                         Case 0, 2, 6, 8
                             rap = New ClsDivisorio(tr, CType(rap, ClsCalpestio))
                         Case 3, 7, 13, 17
-                            rap = New ClsCalpestio(tr, CType(rap, ClsDivisorio))
+                            If TypeOf rap Is ClsDivisorio Then rap = New ClsCalpestio(tr, CType(rap, ClsDivisorio))
                     End Select
                 End If
                 rap.CalcIndice()
@@ -208,7 +208,7 @@ Public Class FrmApriElem
         Dim ris As DialogResult = MessageBox.Show("Eliminare gli elementi selezionati?", "Elimina", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If (ris = DialogResult.No) Then Return
         For Each r As DataGridViewRow In grdElem.Rows.Cast(Of DataGridViewRow).Where(Function(x As DataGridViewRow) CBool(x.Cells(2).Value))
-            Dim ID As Integer = CInt(r.HeaderCell.Value)
+            Dim ID As Integer = CInt(CType(r.DataBoundItem, DataRowView).Row("ID"))
             If (Prog.TipoCalc = 2) Then
                 Dim camp As New ClsCampione(Prog.Bfiducia) With {.Tipo = tipoRap}
                 camp.Elimina(ZenvozoIO.connUte, ID)
