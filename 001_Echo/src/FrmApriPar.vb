@@ -27,7 +27,7 @@ Partial Public Class FrmApriPar
             comma &= " AND descr LIKE @filtro"
         End If
         comma &= " ORDER BY IDpar"
-        Dim cmd As New SQLiteCommand(comma, ZenvozoIO.connUte)
+        Using cmd As New SQLiteCommand(comma, ZenvozoIO.connUte)
         If catPar <> "" Then
             cmd.Parameters.AddWithValue("@cat", catPar)
         End If
@@ -45,6 +45,7 @@ Partial Public Class FrmApriPar
             Exit Sub
         End Try
         Dim i As Integer = 0
+        Try
         With grdPar
             grdPar.Rows.Clear()
             btnApri.Enabled = False
@@ -62,7 +63,10 @@ Partial Public Class FrmApriPar
             'Metto al minimo la visualizzazione delle celle
             .CurrentCell = Nothing
         End With
-        r.Close()
+        Finally
+            r.Close()
+        End Try
+        End Using
         ' The previously shown element may no longer be listed, so its layers and drawing are
         ' cleared.
         grdMat.Rows.Clear()
