@@ -89,7 +89,9 @@ Public Class FrmArchCertifDett
 
         'ricerca l'immagine di rifermento nella cartella prevista
         strFile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Software ZENVOZO\ECHO\Immagini_certificati\" & parete.azienda
+        Dim oldImg As Image = PicPar.Image
         PicPar.Image = Bitmap.FromFile(strFile & "\" & parete.file)
+        If oldImg IsNot Nothing Then oldImg.Dispose()
         ' If there is no resource with the company's name, GetObject returns Nothing and the logo
         ' box stays empty.
         PicAzienda.Image = My.Resources.ResourceManager.GetObject(parete.azienda)
