@@ -379,7 +379,7 @@ Public Class FrmArchElem
     End Sub
 
     Private Sub TxtArea_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtArea.Validated
-        elem.Area = Val(txtArea.Text)
+        elem.Area = Val(txtArea.Text.Replace(",", "."))
     End Sub
 
     Private Sub TxtRw_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtRw.Validated
@@ -524,8 +524,8 @@ Public Class FrmArchElem
                 Next
             End With
 
-        Catch
-
+        Catch ex As Exception
+            MessageBox.Show("Errore nel caricamento delle aziende: " & ex.Message, "!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 
         ' This is reached even when a query fails. The list then holds only the names read before
