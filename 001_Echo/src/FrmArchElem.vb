@@ -498,14 +498,16 @@ Public Class FrmArchElem
         ' shown.
         Try '' Elenco aziende 
             ' Companies with an empty name are left out.
-            Dim cm As New SQLiteCommand("SELECT DISTINCT azienda FROM pareti WHERE cat=@cat AND azienda<>'' ORDER BY azienda", connUte)
-            cm.Parameters.AddWithValue("@cat", cat)
-            Dim dr As SQLiteDataReader = cm.ExecuteReader
+            Using cm As New SQLiteCommand("SELECT DISTINCT azienda FROM pareti WHERE cat=@cat AND azienda<>'' ORDER BY azienda", connUte)
+                cm.Parameters.AddWithValue("@cat", cat)
+                Using dr As SQLiteDataReader = cm.ExecuteReader
 
-            While dr.Read
-                lItems.Add(dr("azienda").ToString)
-            End While
-            dr.Close()
+                    While dr.Read
+                        lItems.Add(dr("azienda").ToString)
+                    End While
+                    dr.Close()
+                End Using
+            End Using
 
             Dim dv As DataView
             dv = dsCertif.Tables("pareti").DefaultView
@@ -693,7 +695,7 @@ Public Class FrmArchElem
     Private Sub TxtArea_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) _
         Handles txtArea.Validating
         ' This only warns; validation is not cancelled.
-        If elem.cat.StartsWith("P") AndAlso elem.Area > 1 Then
+        If elem.cat.StartsWith("P") AndAlso Val(txtArea.Text.Replace(",", ".")) > 1 Then
             MessageBox.Show("Superficie del piccolo elemento superiore a 1 m².", "!", MessageBoxButtons.OK, _
                             MessageBoxIcon.Exclamation)
         End If
