@@ -28,10 +28,10 @@ Public Class FrmArchMat
 
     Private Sub FrmArchMat_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim strRes = "RES - Materiale resiliente"
-        Dim idx As Integer = 0
+        Dim idx As Integer = UcArchMat1.cboCat.Items.Count
         For i = 1 To UcArchMat1.cboCat.Items.Count - 1
             ' Starts at 1 so item 0 keeps its place. The entry goes before the first item that
-            ' sorts after it. If none does, idx stays 0 and it goes first.
+            ' sorts after it. If none does, idx stays at the item count and it goes last.
             If String.Compare(UcArchMat1.cboCat.Items(i).ToString, strRes, StringComparison.OrdinalIgnoreCase) > 0 Then
                 idx = i
                 Exit For
@@ -63,6 +63,8 @@ Public Class FrmArchMat
         If Not UcArchMat1.grpMat.Visible Then
             pnlRigDin.Visible = False
             BtnMulti.Visible = False
+        Else
+            pnlRigDin.Visible = True
         End If
     End Sub
 End Class
