@@ -140,7 +140,7 @@ Public Class FrmAssUte
             Exit Sub
         End If
         elem.Salva(ZenvozoIO.connUte)
-        CaricaMat(cboCat.SelectedIndex)
+        CaricaMat(If(cboCat.SelectedIndex < 0, 2, cboCat.SelectedIndex))
     End Sub
 
     Private Sub BtnNuovo_Click(sender As Object, e As EventArgs) Handles btnNuovo.Click
