@@ -1145,7 +1145,7 @@ Partial Class FrmAssorb
         'BtnDettIrreg
         '
         Me.BtnDettIrreg.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.BtnDettIrreg.Location = New System.Drawing.Point(928, 19)
+        Me.BtnDettIrreg.Location = New System.Drawing.Point(650, 19)
         Me.BtnDettIrreg.Name = "BtnDettIrreg"
         Me.BtnDettIrreg.Size = New System.Drawing.Size(80, 40)
         Me.BtnDettIrreg.TabIndex = 10
