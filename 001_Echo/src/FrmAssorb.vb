@@ -54,13 +54,16 @@ Partial Public Class FrmAssorb
     Private Sub GrdVol_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles GrdVol.CellClick
 
         ' Column 3 works as the delete button for the row; the other columns are edited in place.
-        If e.ColumnIndex = 3 Then
+        If e.ColumnIndex = 3 AndAlso e.RowIndex >= 0 Then
             ' The row header is read as a 1-based position in assorb.Oggetti, so numob - 1 is the
             ' list index for both the prompt and RemoveAt.
             Dim numob As Integer = grdVol.Rows(e.RowIndex).HeaderCell.Value
             If MessageBox.Show($"Eliminare '{assorb.Oggetti(numob - 1).descr}'?", "Elimina", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 assorb.Oggetti.RemoveAt(numob - 1)
                 grdVol.Rows.RemoveAt(e.RowIndex)
+                For i = e.RowIndex To assorb.Oggetti.Count - 1
+                    assorb.Oggetti(i).ScriviRiga(grdVol, i)
+                Next
                 ' Net volume is recomputed after the removal and before the labels are refreshed.
                 assorb.CalcVolN()
                 AggiornaVol()
@@ -106,10 +109,10 @@ Partial Public Class FrmAssorb
                     assorb.Oggetti(numob - 1).descr = grdVol.Rows(e.RowIndex).Cells(0).Value.ToString
                 End If
             ElseIf e.ColumnIndex = 2 Then
-                Dim nrs = grdVol.Rows(e.RowIndex).Cells(2).Value.ToString
+                Dim nrs = Convert.ToString(grdVol.Rows(e.RowIndex).Cells(2).Value)
                 assorb.Oggetti(numob - 1).Nr = ZenvozoUtil.Val(nrs)
             Else
-                Dim vols = grdVol.Rows(e.RowIndex).Cells(1).Value.ToString
+                Dim vols = Convert.ToString(grdVol.Rows(e.RowIndex).Cells(1).Value)
                 assorb.Oggetti(numob - 1).Vol = ZenvozoUtil.Val(vols)
             End If
             assorb.CalcVolN()
