@@ -21,7 +21,7 @@ Partial Public Class FrmCalpestio
         'Se è stata cliccata una cella nella prima colonna, visualizza parametri...
         If e.ColumnIndex < 0 Then
             'Sposta elemento e visualizza i parametri
-            elem = calp.par(i)
+            If i < 9 Then elem = calp.par(i)
             Me.StileTasti()
             Me.RiempiCampiElem()
             Exit Sub
@@ -393,7 +393,7 @@ Partial Public Class FrmCalpestio
         'Nome delle aziende
         CboGiuntiAz.Items.Clear()
         Dim oCmd As New SQLiteCommand("SELECT DISTINCT azienda FROM giunti", ZenvozoIO.connUte)
-        Dim oDrd As SQLiteDataReader
+        Dim oDrd As SQLiteDataReader = Nothing
         ' Any read error is swallowed and leaves the list empty or partial. The button below is
         ' disabled only when the list is empty.
         Try
@@ -402,6 +402,9 @@ Partial Public Class FrmCalpestio
                 CboGiuntiAz.Items.Add(CType(oDrd("azienda"), Object).ToString)
             End While
         Catch
+        Finally
+            If oDrd IsNot Nothing Then oDrd.Close()
+            oCmd.Dispose()
         End Try
         Me.RbtGiuntiAziende.Enabled = (CboGiuntiAz.Items.Count > 0)
 
