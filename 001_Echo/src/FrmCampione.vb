@@ -81,9 +81,10 @@ Public Class FrmCampione
                     .Value = campione.Mh
                     .Enabled = False
                 Else
+                    Dim mui As Decimal = campione.Mui
                     .Maximum = campione.Mh
                     .Minimum = 1
-                    .Value = 1
+                    .Value = Math.Min(.Maximum, Math.Max(.Minimum, mui))
                     .Enabled = True
                 End If
 
