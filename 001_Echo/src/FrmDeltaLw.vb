@@ -23,6 +23,7 @@ Public Class FrmDeltaLw
                 End While
                 myReader.Close()
             Catch ex As Exception
+                If Not ex.Message Like "*no such table*" Then MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End With
 
