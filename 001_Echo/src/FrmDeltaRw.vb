@@ -209,7 +209,7 @@ Public Class FrmDeltaRw
                 PnlAX.Visible = True
                 PnlRef.Visible = True
             Else
-                If strAdd.Acu.TipoDeltaR > 10 Then strAdd.Acu.TipoDeltaR -= 10
+                If strAdd.Acu.TipoDeltaR >= 10 Then strAdd.Acu.TipoDeltaR -= 10
                 PnlAX.Visible = False
                 PnlRef.Visible = False
             End If
