@@ -130,10 +130,12 @@ Partial Public Class FrmDivInt
         ' row's wall the current element.
         If e.ColumnIndex < 0 Then
 
-            elem = div.par(ind)
-            StileTasti()
-            PnlRw.Visible = Not elem.cat.StartsWith("A")
-            RiempiCampiElem()
+            If ind < 9 Then
+                elem = div.par(ind)
+                StileTasti()
+                PnlRw.Visible = elem.cat IsNot Nothing AndAlso Not elem.cat.StartsWith("A")
+                RiempiCampiElem()
+            End If
 
         Else
 
