@@ -99,7 +99,9 @@ Public Class FrmFaccAngolo
                 imglistN.Images.Add(ImgSorgenti.Images(indexSorgenti(LstPiano.SelectedIndex, LstAmbiente.SelectedIndex)))
             End If
 
+            Dim oldList As ImageList = LvwSorgente.LargeImageList
             LvwSorgente.LargeImageList = imglistN
+            If oldList IsNot Nothing AndAlso oldList IsNot ImgSorgenti Then oldList.Dispose()
             LvwSorgente.LargeImageList.ImageSize = New Size(150, 150)
 
             For i = 0 To imglistN.Images.Count - 1
@@ -177,10 +179,11 @@ Public Class FrmFaccAngolo
     End Sub
 
     Private Sub BtnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOk.Click
+        TxtRis.Text = ""
         Call CalcolaD2mnTw()
 
-        ' An index of 0 is taken as not computed, and the dialog stays open.
-        If ang.Indice = 0 Then
+        ' An empty result box or an index of 0 is taken as not computed, and the dialog stays open.
+        If TxtRis.Text = "" OrElse ang.Indice = 0 Then
             Exit Sub
         End If
 
