@@ -280,6 +280,7 @@ Public Class FrmFacciata
                 MessageBox.Show("Seleziona la destinazione d'uso")
                 Exit Sub
             End If
+            ScriviRwMin()
         Else
             grpRwFin.Visible = False
         End If
