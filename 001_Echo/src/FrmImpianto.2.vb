@@ -100,18 +100,21 @@ Public Class FrmImpianto
         'DPCM
         RemoveHandler chkDPCM.CheckedChanged, AddressOf ChkDPCM_CheckedChanged
         chkDPCM.Checked = False
+        pnlDPCM.Visible = False
         AddHandler chkDPCM.CheckedChanged, AddressOf ChkDPCM_CheckedChanged
         chkDPCM.Checked = imp.bDPCM
 
         'CAM
         RemoveHandler chkCAM.CheckedChanged, AddressOf ChkCAM_CheckedChanged
         chkCAM.Checked = False
+        pnlCAM.Visible = False
         AddHandler chkCAM.CheckedChanged, AddressOf ChkCAM_CheckedChanged
         chkCAM.Checked = imp.bCAM
 
         'UTENTE
         RemoveHandler chkUte.CheckedChanged, AddressOf ChkUte_CheckedChanged
         chkUte.Checked = False
+        pnlUte.Visible = False
         AddHandler chkUte.CheckedChanged, AddressOf ChkUte_CheckedChanged
         chkUte.Checked = imp.bUte
     End Sub
