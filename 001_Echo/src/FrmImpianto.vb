@@ -42,7 +42,7 @@ Public Class FrmImpianto
         txtDescr.Text = n
         imp.Descr = n
         'Aggiorna il nome nell'albero
-        FrmMainEcho.TrvProg.Nodes("ndCalc").Nodes(imp.Tipo).Nodes(nIndex).Text = imp.Descr
+        FrmMainEcho.TrvProg.Nodes("ndCalc").Nodes(SelNodo(imp.Tipo)).Nodes(nIndex).Text = imp.Descr
     End Sub
 
     Private Sub TxtLA_Validated(sender As Object, e As EventArgs) Handles txtLA.Validated
