@@ -131,7 +131,7 @@ Partial Public Class FrmImporta
             Application.UseWaitCursor = False
             Application.DoEvents()
             grdImp.CurrentCell = Nothing
-            btnImporta.Enabled = True
+            btnImporta.Enabled = grdImp.Rows.OfType(Of DataGridViewRow).Any
 
         End If
 
@@ -140,11 +140,21 @@ Partial Public Class FrmImporta
     Private Sub BtnImporta_Click(sender As Object, e As EventArgs) Handles btnImporta.Click
 
         BtnAnnulla.Enabled = True
+        btnImporta.Enabled = False
+        cboImporta.Enabled = False
+        grdImp.Enabled = False
+        chkSel.Enabled = False
 
         Application.UseWaitCursor = True
         Application.DoEvents()
 
-        CType(cboImporta.SelectedItem, ComboAction).Action(1).Invoke()
+        Try
+            CType(cboImporta.SelectedItem, ComboAction).Action(1).Invoke()
+        Finally
+            cboImporta.Enabled = True
+            grdImp.Enabled = True
+            chkSel.Enabled = True
+        End Try
 
         Application.UseWaitCursor = False
         Application.DoEvents()
@@ -181,6 +191,7 @@ Partial Public Class FrmImporta
 
         iRow = 0
 
+        Try
         With grdImp.Rows
 
             .Clear()
@@ -264,8 +275,9 @@ Partial Public Class FrmImporta
             Loop
 
         End With
-
-        rdr.Close()
+        Finally
+            rdr.Close()
+        End Try
 
     End Sub
 
@@ -964,7 +976,7 @@ Partial Public Class FrmImporta
 
                     ' The second character of the category sets the orientation: "TPU" gives 1 and
                     ' "TSU" gives 0. This matches the orient>0 test for walls in CaricaPar.
-                    Select Case cat(1)
+                    Select Case If(cat.Length > 1, cat(1), " "c)
                         Case "P"
                             .AddWithValue("@orient", 1)
                         Case Else
@@ -977,7 +989,7 @@ Partial Public Class FrmImporta
 
                         ' Without a spess column, the thickness is the sum of the layer
                         ' thicknesses in paretiMat with the same ID.
-                        Dim iSpess = myView.Table.Select(String.Format("ID={0}", iEc)).Sum(Function(x) x.Field(Of Double)("spess"))
+                        Dim iSpess = If(myView.Table Is Nothing, 0.0, myView.Table.Select(String.Format("ID={0}", iEc)).Sum(Function(x) x.Field(Of Double)("spess")))
                         .AddWithValue("@spess", iSpess)
                     End Try
 
@@ -987,7 +999,7 @@ Partial Public Class FrmImporta
 
                         ' Surface mass is the sum of spess times rho over the layers, e.g.
                         ' 0.10×1800 + 0.02×900 = 198.
-                        Dim iMassaSup = myView.Table.Select(String.Format("ID={0}", iEc)).Sum(Function(x) x.Field(Of Double)("spess") * x.Field(Of Double)("rho"))
+                        Dim iMassaSup = If(myView.Table Is Nothing, 0.0, myView.Table.Select(String.Format("ID={0}", iEc)).Sum(Function(x) x.Field(Of Double)("spess") * x.Field(Of Double)("rho")))
                         .AddWithValue("@massaSup", iMassaSup)
 
                     End Try
