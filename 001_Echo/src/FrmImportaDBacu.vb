@@ -35,6 +35,7 @@ Public Class FrmImportaDBacu
 
             dt.Columns.Add(New DataColumn("chk", GetType(Boolean)) With {.DefaultValue = True})
             dt.Columns.Add("cat_descr", GetType(String))
+            lstAzienda = New List(Of String)
             For Each r As DataRow In dt.Rows
                 ' Every loaded row starts ticked, so by default the whole table is imported.
                 r("chk") = True
@@ -235,11 +236,11 @@ Public Class FrmImportaDBacu
 
         Using trans = ZenvozoIO.connUte.BeginTransaction()
             Dim dtToImp = CType(grdImp.DataSource, DataTable)
-            Dim pSelIns = New SQLite.SQLiteCommand("INSERT INTO pareti (IDpar, azienda, cat, descr, orient, spess, massaSup) VALUES (@ID, @azienda, @cat, @descr, @orient, @spess, @massaSup)", ZenvozoIO.connUte, trans)
+            Using pSelIns = New SQLite.SQLiteCommand("INSERT INTO pareti (IDpar, azienda, cat, descr, orient, spess, massaSup) VALUES (@ID, @azienda, @cat, @descr, @orient, @spess, @massaSup)", ZenvozoIO.connUte, trans)
             ' epsInt and epsEst are always written as 0.9, because the legacy layers carry no such
             ' values.
-            Dim pMatIns = New SQLite.SQLiteCommand("INSERT INTO paretiMat (IDpar, nr, cat, descr, spess, lambda, rho, c, mu, epsInt, epsEst) VALUES (@ID, @nr, @cat, @descr, @spess, @lambda, @rho, @c, @mu, 0.9, 0.9)", ZenvozoIO.connUte, trans)
-            Dim pAcuIns = New SQLite.SQLiteCommand("INSERT INTO paretiAcu (IDpar, Rw, Lnw, DeltaLw) VALUES (@ID, @Rw, @Lnw, @DeltaLw)", ZenvozoIO.connUte, trans)
+            Using pMatIns = New SQLite.SQLiteCommand("INSERT INTO paretiMat (IDpar, nr, cat, descr, spess, lambda, rho, c, mu, epsInt, epsEst) VALUES (@ID, @nr, @cat, @descr, @spess, @lambda, @rho, @c, @mu, 0.9, 0.9)", ZenvozoIO.connUte, trans)
+            Using pAcuIns = New SQLite.SQLiteCommand("INSERT INTO paretiAcu (IDpar, Rw, Lnw, DeltaLw) VALUES (@ID, @Rw, @Lnw, @DeltaLw)", ZenvozoIO.connUte, trans)
             With pSelIns.Parameters
                 .Add("@ID", DbType.Int32)
                 .Add("@azienda", DbType.String)
@@ -332,6 +333,9 @@ Public Class FrmImportaDBacu
                     pAcuIns.ExecuteNonQuery()
                 End If
             Next
+            End Using
+            End Using
+            End Using
             ' All inserts share one transaction, so an exception before Commit leaves none of the
             ' selected rows in place.
             trans.Commit()
