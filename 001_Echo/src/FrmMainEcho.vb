@@ -274,7 +274,7 @@ Public Class FrmMainEcho
     End Sub
 
     Private Sub ImportaArchivioCertificatiToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportaArchivioCertificatiToolStripMenuItem.Click
-        MessageBox.Show("Selezionare la cartella contenente i certificati aziendali da importare", "Importa", MessageBoxButtons.OKCancel)
+        If MessageBox.Show("Selezionare la cartella contenente i certificati aziendali da importare", "Importa", MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.Cancel Then Return
         'selezione cartella
         Dim FBD = New FolderBrowserDialog
         FBD.ShowDialog()
@@ -556,13 +556,15 @@ Public Class FrmMainEcho
             sFile = Command.Replace("""", "")
             Await ApriProgEcho()
             CaricaAlbero()
-            ' Any TipoCalc other than 1 gets the Collaudo title here.
+            ' Any TipoCalc other than 0 or 1 gets the Collaudo title here.
             If Prog.TipoCalc = 1 Then
                 If Prog.Bclass = 1 Then
                     Text = String.Format("ECHO 8 - Classificazione acustica - Progettazione - {0}", sFile)
                 Else
                     Text = String.Format("ECHO 8 - Progettazione requisiti acustici passivi - {0}", sFile)
                 End If
+            ElseIf Prog.TipoCalc = 0 Then
+                Text = String.Format("ECHO 8 - Caratteristiche acustiche interne di ambienti confinanti (UNI 11532) - {0}", sFile)
             Else
                 Text = String.Format("ECHO 8 - Classificazione acustica - Collaudo - {0}", sFile)
             End If
