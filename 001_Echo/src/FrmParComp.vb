@@ -107,23 +107,31 @@ Public Class FrmParComp
 
     Private Sub TxtRwP_Validated(sender As Object, e As EventArgs) Handles TxtRwP.Validated
 
-        pc.ParPrinc.Acu.Rw = Val(TxtRwP.Text)
+        pc.ParPrinc.Acu.Rw = LeggiNumero(TxtRwP.Text)
         Aggiorna()
 
     End Sub
 
     Private Sub TxtAreaTot_Validated(sender As Object, e As EventArgs) Handles TxtAreaTot.Validated
 
-        pc.Area = Val(TxtAreaTot.Text)
+        pc.Area = LeggiNumero(TxtAreaTot.Text)
         Aggiorna()
 
     End Sub
 
     Private Sub TxtMsP_Validated(sender As Object, e As EventArgs) Handles TxtMsP.Validated
 
-        pc.ParPrinc.MassaSup = Val(TxtMsP.Text)
+        pc.ParPrinc.MassaSup = LeggiNumero(TxtMsP.Text)
 
     End Sub
+
+    Private Shared Function LeggiNumero(testo As String) As Double
+
+        Dim v As Double
+        If Double.TryParse(testo, System.Globalization.NumberStyles.Float, System.Globalization.CultureInfo.CurrentCulture, v) Then Return v
+        Return Val(testo)
+
+    End Function
 
     ''' <summary>
     ''' The labels are read after CalcRwM so they show the values of the latest calculation.
@@ -252,9 +260,9 @@ Public Class FrmParComp
 
             Else
 
-                ' Val reads the leading number with a period as decimal mark, e.g. "12.5 dB" gives
-                ' 12.5, and text with no number gives 0.
-                Dim valore = Val(GrdElem.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString)
+                ' A plain number is read in the current culture; otherwise Val reads the leading number
+                ' with a period as decimal mark, e.g. "12.5 dB" gives 12.5, and text with no number gives 0.
+                Dim valore = LeggiNumero(GrdElem.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString)
 
                 Select Case e.ColumnIndex
 
