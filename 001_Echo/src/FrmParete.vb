@@ -33,6 +33,7 @@ Public Class FrmParete
             While cDR.Read
                 .Items.Add(cDR("cat").ToString & " - " & cDR("descr").ToString)
             End While
+            cDR.Close()
         End With
 
         GrdStrati.DefaultCellStyle.BackColor = Color.White
@@ -265,13 +266,19 @@ Public Class FrmParete
             Exit Sub
         End If
 
+        If materiali.Skip(If(materiali.Count = 1, 0, 1)).Any(Function(m) m.Rho = 0) Then
+            MessageBox.Show("Selezionare un materiale con densità maggiore di zero")
+            Exit Sub
+        End If
+
         'Elimina gli strati
+        ' After the descending sort, the last row holds the lowest position among the deleted ones.
+        Dim nr As Integer = CInt(selRows.Last.HeaderCell.Value)
         For Each row In selRows
             parete.materiali.RemoveAt(row.Index)
         Next
 
         'Inserisce gli strati
-        Dim nr As Integer = CInt(Me.updNr.Value)
         AggiungiMateriali(nr, materiali)
         AggiornaDati()
     End Sub
