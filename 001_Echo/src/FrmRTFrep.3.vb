@@ -113,7 +113,7 @@ Partial Public Class FrmRTFrep
                 ' Empty row separating the average Rw from the composite wall details.
                 tabella.AddRow()
                 r = tabella.AddRow
-                r(0).AddParagraph("Parete principale")
+                r(0 + img).AddParagraph("Parete principale")
                 r = tabella.AddRow
                 r.Borders.Width = 1
                 r(0 + img).Shading.Color = lightGray
@@ -133,20 +133,20 @@ Partial Public Class FrmRTFrep
                 r(0 + img).AddParagraph("Rw [dB]")
                 r(1 + img).AddParagraph(Format(parcomp.ParPrinc.acu.Rw, "0.0")).Format.Alignment = ParagraphAlignment.Center
                 r = tabella.AddRow
-                r(0).AddParagraph("Altri elementi")
+                r(0 + img).AddParagraph("Altri elementi")
                 If parcomp.Elem.Any Then
                     r = tabella.AddRow
-                    r(0).MergeRight = 2
-                    Dim u As Shapes.TextFrame = r(0).AddTextFrame
+                    r(0 + img).MergeRight = 2 - img
+                    Dim u As Shapes.TextFrame = r(0 + img).AddTextFrame
                     u.WrapFormat.DistanceLeft = "0.03cm"
-                    u.Width = "16.9cm"
+                    u.Width = If(img = 1, "10.9cm", "16.9cm")
 
                     Dim tabellaParCom As Table = u.AddTable
                     tabellaParCom.Rows.VerticalAlignment = VerticalAlignment.Center
                     tabellaParCom.Borders.Width = 1
                     tabellaParCom.Format.Alignment = ParagraphAlignment.Center
                     tabellaParCom.AddColumn("1cm").Shading.Color = lightGray
-                    tabellaParCom.AddColumn("11cm").Format.Alignment = ParagraphAlignment.Left
+                    tabellaParCom.AddColumn(If(img = 1, "5cm", "11cm")).Format.Alignment = ParagraphAlignment.Left
                     tabellaParCom.AddColumn("2.5cm")
                     tabellaParCom.AddColumn("2.5cm")
                     r = tabellaParCom.AddRow
