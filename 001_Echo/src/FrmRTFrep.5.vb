@@ -302,7 +302,7 @@ Partial Public Class FrmRTFrep
             Else
                 .Item(.Rows.Count - 2, 1).MergeRight = 1
                 .Item(.Rows.Count - 2, 1).MergeDown = 1
-                .Item(.Rows.Count - 2, 2).AddParagraph("Verifica T ottimale non prevista")
+                .Item(.Rows.Count - 2, 1).AddParagraph("Verifica T ottimale non prevista")
             End If
 
             riga = .AddRow()
@@ -488,7 +488,7 @@ Partial Public Class FrmRTFrep
                 riga.Cells(5).MergeRight = 1
                 riga = .AddRow()
                 riga.Cells(0).AddParagraph("T massimo (UNI 11367) [s]")
-                riga.Cells(2).MergeRight = 3
+                riga.Cells(2).MergeRight = 4
                 riga.Cells(2).AddParagraph(Format(ass.Tmax, "0.00"))
             End If
             If ass.IndiceRif > 0 Then
