@@ -135,7 +135,7 @@ Partial Public Class FrmRTFrep
                     Next
                 End If
                 ' j advances by the rows this surface used, then i resets for the next surface.
-                j += i
+                j += Math.Max(i, 1)
                 i = 0
             Next
             ' Elements with supAss = 0 belong to the central space; they get no Delta values, only
