@@ -243,6 +243,7 @@ Partial Public Class FrmRTFrep
                 sBico.Points.Add(dp)
             End If
         Next
+        ChrRw.SaveImage(My.Computer.FileSystem.SpecialDirectories.Temp & "\pareteChr.png", ChartImageFormat.Png)
         ' IndexOf returns -1 when there is no "C" column, and then colIni is 0. The names
         ' collected here label C(2) onward at the end of the report.
         Dim colIni As Integer = dsCertif.Tables("RwParSol").Columns.IndexOf("C") + 1
