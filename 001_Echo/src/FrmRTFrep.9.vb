@@ -183,10 +183,10 @@ Partial Public Class FrmRTFrep
                 ' text, the last one read wins. If none match, img keeps the side image set for
                 ' this row.
                 If div.giunto(i).Tipo = 100 Then  'giunto personalizzato
-                    Dim cmd As New SQLiteCommand("SELECT ID,azienda FROM giunti WHERE testo = @testo", ZenvozoIO.connUte)
+                    Using cmd As New SQLiteCommand("SELECT ID,azienda FROM giunti WHERE testo = @testo", ZenvozoIO.connUte)
                     ' A missing description is queried as an empty string.
                     cmd.Parameters.AddWithValue("@testo", If(div.giunto(i).Descr, String.Empty))
-                    Dim readerGiunto As SQLiteDataReader = cmd.ExecuteReader
+                    Using readerGiunto As SQLiteDataReader = cmd.ExecuteReader
                     Dim id As Integer
                     Dim az As String
                     While readerGiunto.Read
@@ -196,6 +196,8 @@ Partial Public Class FrmRTFrep
                         img = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Software Fonoris\ECHO\GIUNTI\" & az & "\" & id.ToString & ".jpg"
                     End While
                     readerGiunto.Close()
+                    End Using
+                    End Using
                 Else
                     img = My.Application.Info.DirectoryPath & "\IMG\giunti\giunto_tipo_" & div.giunto(i).Tipo & ".png"
                 End If
@@ -461,8 +463,8 @@ Partial Public Class FrmRTFrep
         r = tab.AddRow()
         r(0).AddParagraph("Verifica limite")
         Dim res As Tuple(Of Char, System.Drawing.Color, System.Drawing.Font)
-        ' The comparison is strict, so an index equal to the minimum gives the BelowLimit result.
-        If div.Indice > div.IndiceRif Then
+        ' The comparison is inclusive, so an index equal to the minimum gives the AboveLimit result.
+        If div.Indice >= div.IndiceRif Then
             res = SetComparisonResult(ComparisonResult.AboveLimit)
         Else
             res = SetComparisonResult(ComparisonResult.BelowLimit)
