@@ -53,7 +53,7 @@ Public Class FrmRap
                     Valore = GrdRap.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
                 End If
 
-                If e.ColumnIndex = 2 Then calcolo.Mui = If(IsNumeric(Valore), CInt(Valore), 0)
+                If e.ColumnIndex = 2 AndAlso ((TipoRap = 4) Or (TipoRap = 5)) Then calcolo.Mui = If(IsNumeric(Valore), CInt(Valore), 0)
                     
                 ' Se sono impianti discontinui e nella colonna 2 vi sono i valori del rumore normalizzato, allora carico
                 If (TipoRap = 4) Or (TipoRap = 5) Then
@@ -70,6 +70,7 @@ Public Class FrmRap
                 Else
                     Dim Val As Int32 = If(IsNumeric(Valore), CInt(Valore), 0)
                     If e.ColumnIndex = 2 AndAlso calcolo.Mui <> Val Then
+                        calcolo.Mui = Val
                         Carica()
                     End If
                 End If
@@ -129,6 +130,7 @@ Public Class FrmRap
                     .Columns(3).ReadOnly = False
                     .Columns(7).Visible = False
                 ElseIf TipoRap = 1 Then
+                    .Columns(3).ReadOnly = True
                     grpFaccAng.Visible = True
                 Else
                     .Columns(3).ReadOnly = True
@@ -175,11 +177,11 @@ Public Class FrmRap
                     c.ScriviRiga(GrdRap, Prog.calcoli(TipoRap).IndexOf(c))
                 Next
 
-                If (TipoRap = 1) Then CaricaFaccAng()
 
                 ' Imposto cursore su cella A1
                 GrdRap.CurrentCell = Nothing
             End If
+            If (TipoRap = 1) Then CaricaFaccAng()
         End With
 
         bLoading = False
