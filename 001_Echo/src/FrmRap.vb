@@ -39,6 +39,7 @@ Public Class FrmRap
             End If
             '
             Dim v As Object = GrdRap.Rows.Item(e.RowIndex).Cells.Item(e.ColumnIndex).Value
+            Dim oldMui As Integer = calc.Mui
             If e.ColumnIndex = 2 Then
                 calc.Mui = If(IsNumeric(v), CInt(v), 0)
             End If
@@ -55,8 +56,8 @@ Public Class FrmRap
                     End If
                 End If
             Else
-                Dim oldMui As Integer = If(IsNumeric(v), CInt(v), 0)
-                If e.ColumnIndex = 2 AndAlso calc.Mui <> oldMui Then
+                Dim newMui As Integer = If(IsNumeric(v), CInt(v), 0)
+                If e.ColumnIndex = 2 AndAlso newMui <> oldMui Then
                     Call Carica()
                 End If
             End If
