@@ -9,10 +9,12 @@ Public Class FrmRwMassa
     Dim bIsChecked As Boolean = True
     ''' <summary>
     ''' Activated also fires whenever the form becomes active again, e.g. after one of its message
-    ''' boxes closes, so both fields are reloaded from acu each time.
+    ''' boxes closes, so lblRw is reloaded from acu each time and TxtMassa only when its value differs.
     ''' </summary>
     Private Sub FrmRw_Activated(sender As Object, e As EventArgs) Handles Me.Activated
-        TxtMassa.Text = acu.MassaSup.ToString("0.0")
+        If TxtMassa.Text = "" OrElse ZenvozoUtil.Val(TxtMassa.Text) <> acu.MassaSup Then
+            TxtMassa.Text = acu.MassaSup.ToString("0.0")
+        End If
         lblRw.Text = acu.Rw.ToString("0.0")
     End Sub
     Private Sub FrmRw_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -204,6 +206,7 @@ Public Class FrmRwMassa
             ' still selected.
             acu.Rw = 0
             If .SelectedRows.Count = 1 Then
+                acu.FormRw = CByte(.SelectedRows(0).Tag)
                 acu.Rw = CDbl(.SelectedCells(.Columns.Count - 1).Value)
             End If
         End With
@@ -224,7 +227,7 @@ Public Class FrmRwMassa
     Private Sub TxtSpess_TextChanged(sender As Object, e As EventArgs) Handles txtSpess.TextChanged
         ' acu(1) is the same slot that txtD writes in TxtDE_TextChanged.
         acu(1) = ZenvozoUtil.Val(txtSpess.Text)
-        acu.FormRw = 22
+        acu.FormRw = 24
         CheckMinMax()
     End Sub
     Private Sub RbtGesso_CheckedChanged(sender As Object, e As EventArgs) Handles rbtGessoDopp.CheckedChanged, rbtGessoSing.CheckedChanged
