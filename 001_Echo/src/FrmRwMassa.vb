@@ -195,8 +195,8 @@ Public Class FrmRwMassa
     Private Sub Grd_Update(grd As DataGridView)
         With grd
             For i As Int32 = 0 To grd.Rows.Count - 1
-                ' Every row is evaluated by switching FormRw to its code, so afterwards FormRw
-                ' holds the last row's code and not the user's choice.
+                ' Every row is evaluated by switching FormRw to its code, so FormRw is set back
+                ' to the selected row's code below.
                 acu.FormRw = .Rows(i).Tag
                 .Rows(i).Cells(.Columns.Count - 1).Value = acu.Rw.ToString("0.0")
             Next
@@ -205,6 +205,7 @@ Public Class FrmRwMassa
             ' needs a row click unless exactly one row is still selected.
             acu.Rw = 0
             If .SelectedRows.Count = 1 Then
+                acu.FormRw = .SelectedRows(0).Tag
                 acu.Rw = .SelectedCells(.Columns.Count - 1).Value
             End If
         End With
@@ -318,6 +319,7 @@ Public Class FrmRwMassa
             ' Radio-button formulas are unchecked rather than recomputed, so the user has to pick
             ' again, and the range check runs against the new mass.
             For Each rb0 As RadioButton In g.Controls.OfType(Of RadioButton)
+                If rb0.Checked Then acu.Rw = 0
                 rb0.Checked = False
             Next
         End If
