@@ -134,6 +134,7 @@ Partial Public Class FrmSupAss
             Area(0) = Val(s)
             ' Mode 0 keeps the typed remainder, so the total changes instead of the surfaces.
             CalcAreaRes(0)
+            GrdSupAss.Rows(6).Cells(0).Value = Area(0).ToString
         Else
             If el.Tipo = 0 Then
                 Area(e.RowIndex + 1) = Val(s)
