@@ -180,8 +180,8 @@ Public Class UcAbaco
             Dim val As Double
 
             If Double.TryParse(e.Value.ToString.Replace(",", "."), NumberStyles.Any,
-                      CultureInfo.InvariantCulture, val) OrElse Double.TryParse(e.Value.ToString.Replace(".", ","),
-                      NumberStyles.Any, CultureInfo.InvariantCulture, val) Then
+                      CultureInfo.InvariantCulture, val) OrElse Double.TryParse(e.Value.ToString,
+                      NumberStyles.Any, CultureInfo.CurrentCulture, val) Then
                 e.ParsingApplied = True
                 e.Value = val
             Else
