@@ -59,7 +59,12 @@ Public Class clsElemento
         If Not pic Is Nothing Then pic.Image = Nothing
         With strati
             ' An element with no layers leaves the picture cleared and writes no file.
-            If .Count = 0 Then Exit Sub
+            If .Count = 0 Then
+                f.Dispose()
+                gr.Dispose()
+                bmp.Dispose()
+                Exit Sub
+            End If
             gr.FillRectangle(Brushes.White, 0, 0, L, H)
             ' A 10 px margin on the top and left, plus 20 px on the right and bottom for the layer
             ' numbers.
@@ -105,13 +110,13 @@ Public Class clsElemento
                     Case Else
                         s = st.Spess * (H - 30) / mSpessTot
                         If st.bUte = 1 Then
-                            gr.FillRectangle(bH, 10, 240 - sp2 - s, h2, s)
+                            gr.FillRectangle(bH, 10, H - 10 - sp2 - s, h2, s)
                         Else
-                            gr.FillRectangle(b, 10, 240 - sp2 - s, h2, s)
+                            gr.FillRectangle(b, 10, H - 10 - sp2 - s, h2, s)
                         End If
 
-                        gr.DrawRectangle(Pens.Black, 10, 240 - sp2 - s, h2, s)
-                        gr.DrawString(i.ToString, f, Brushes.Black, L - 20, H - 10 - sp2 + s / 2)
+                        gr.DrawRectangle(Pens.Black, 10, H - 10 - sp2 - s, h2, s)
+                        gr.DrawString(i.ToString, f, Brushes.Black, L - 20, H - 10 - sp2 - s / 2)
                 End Select
                 b.Dispose()
                 bH.Dispose()
@@ -125,6 +130,7 @@ Public Class clsElemento
             End If
             gr.Dispose()
             bmp.Dispose()
+            f.Dispose()
         End With
     End Sub
 
