@@ -85,8 +85,9 @@ Partial Public Class FrmRTFrep
         Next
 
         '' Tempo di riverberazione
+        Dim tabHdr As MigraDoc.DocumentObjectModel.Tables.Table = tab
         sez.AddParagraph().AddFormattedText("Tempo di riverberazione", TextFormat.Bold)
-        sez.Add(tab.Clone())
+        sez.Add(tabHdr.Clone())
         ' Rows added after this go to the copy just placed in the section, not to the template.
         tab = sez.LastTable
         row = tab.AddRow()
@@ -98,7 +99,7 @@ Partial Public Class FrmRTFrep
         '' Direttività della sorgente
         sez.AddParagraph()
         sez.AddParagraph().AddFormattedText("Direttività della sorgente", TextFormat.Bold)
-        sez.Add(tab.Clone())
+        sez.Add(tabHdr.Clone())
         tab = sez.LastTable
         row = tab.AddRow()
         row.Cells(0).AddParagraph("Q")
@@ -114,7 +115,7 @@ Partial Public Class FrmRTFrep
         '' livello di rumore di fondo
         sez.AddParagraph()
         sez.AddParagraph().AddFormattedText("Livello del rumore di fondo", TextFormat.Bold)
-        sez.Add(tab.Clone())
+        sez.Add(tabHdr.Clone())
         tab = sez.LastTable
         row = tab.AddRow()
         par = row.Cells(0).AddParagraph("L")
@@ -127,7 +128,7 @@ Partial Public Class FrmRTFrep
         '' Chiarezza
         sez.AddParagraph()
         sez.AddParagraph().AddFormattedText("Chiarezza", TextFormat.Bold)
-        sez.Add(tab.Clone())
+        sez.Add(tabHdr.Clone())
         tab = sez.LastTable
         row = tab.AddRow()
         row.Cells(0).AddParagraph("C50")
