@@ -269,7 +269,7 @@ Module modEcho
                 Else
                     dgr("colRw") = If(IsDBNull(dr("Rw")), 0.0, CDbl(dr("Rw")))
                 End If
-                dgr("colLnw") = If(dt.Columns.Contains("Lnw"), CDbl(dr("Lnw")), 0.0)
+                dgr("colLnw") = If(dt.Columns.Contains("Lnw") AndAlso Not IsDBNull(dr("Lnw")), CDbl(dr("Lnw")), 0.0)
                 dgt.Rows.Add(dgr)
                 idx += 1
             Next
@@ -293,6 +293,7 @@ Module modEcho
             grd.Columns("colMassaSup").DataPropertyName = "colMassaSup"
             grd.Columns("colRw").DataPropertyName = "colRw"
             grd.Columns("colLnw").DataPropertyName = "colLnw"
+            If hasDataImg Then grd.RowTemplate.Height = 80
             grd.DataSource = dgt
         Catch ex As Exception
             grd.DataSource = Nothing
@@ -456,12 +457,17 @@ Module modEcho
                 If par IsNot Nothing Then
                     Return par.Clone()
                 Else
-                    Dim reader = New SQLiteCommand(
-                        String.Format("SELECT * FROM pareti WHERE cat='SCU' AND descr='{0}'", ZenvozoUtil.Apo2(descr)), connUte).ExecuteReader()
-                    ' descr must match an SCU row, or reading IDpar fails.
-                    reader.Read()
+                    Dim idPar As Integer
+                    Using cmd As New SQLiteCommand(
+                        String.Format("SELECT * FROM pareti WHERE cat='SCU' AND descr='{0}'", ZenvozoUtil.Apo2(descr)), connUte)
+                        Using reader = cmd.ExecuteReader()
+                            ' descr must match an SCU row, or reading IDpar fails.
+                            reader.Read()
+                            idPar = CInt(reader("IDpar"))
+                        End Using
+                    End Using
                     Dim pc As New ClsParComp()
-                    pc.Apri(connUte, "pareti", "paretiMat", -1, CInt(reader("IDpar")))
+                    pc.Apri(connUte, "pareti", "paretiMat", -1, idPar)
                     Return pc
                 End If
             Else
