@@ -25,6 +25,7 @@ Module modIO
         End Try
     End Sub
     Private Sub CopyFolder(sourceFolderPath As String, destinationFolderPath As String)
+        IO.Directory.CreateDirectory(destinationFolderPath) ' Crea la cartella di destinazione se non esiste
         ' Copia tutti i file nella cartella sorgente
         For Each file In IO.Directory.GetFiles(sourceFolderPath)
             Dim fileName As String = IO.Path.GetFileName(file)
@@ -186,6 +187,8 @@ Module modIO
             My.Computer.FileSystem.CopyFile(ZenvozoIO.percorsoAppl & "\PROG\progEcho.mdb", sFileTemp)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Salva", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Application.UseWaitCursor = False
+            Exit Function
         End Try
 
         Using connProg As New OleDb.OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.Access, sFileTemp, ""))
