@@ -135,14 +135,14 @@ Public Class ClsTrasmLat
     ''' the correction Cd.
     ''' </summary>
     Public Sub CalcDns()
-        ' Dns keeps its previous value when both areas are zero or Ah is not positive. RhS and RhR
+        ' Dns keeps its previous value when either area is zero or Ah is not positive. RhS and RhR
         ' are still refreshed whenever the area sum is positive.
         If mParCompS.Area + mParCompR.Area > 0 Then
             mParCompS.CalcRwM()
             mParCompR.CalcRwM()
             mRhS = mParCompS.Acu.Rw
             mRhR = mParCompR.Acu.Rw
-            If mAh > 0 Then
+            If mAh > 0 AndAlso mParCompS.Area * mParCompR.Area > 0 Then
                 ' Worked example: RhS 50, RhR 52, Ah 2, areas 10 and 10 give 10*log10(2*10/100) =
                 ' -7.0, so Dns is about 95.0, or 93.0 with Cd = -2.
                 mDns = mRhS + mRhR + 10 * Math.Log10(mAh * 10 / (mParCompS.Area * mParCompR.Area)) + mCd
@@ -289,7 +289,7 @@ Public Class ClsTrasmLat
 
         ' All rows of this path are written in one transaction and committed only after the last
         ' element insert.
-        Dim tr As OleDb.OleDbTransaction = cnn.BeginTransaction
+        Using tr As OleDb.OleDbTransaction = cnn.BeginTransaction
 
         Dim cmd As OleDb.OleDbCommand
         cmd = New OleDb.OleDbCommand("", cnn, tr)
@@ -386,6 +386,7 @@ Public Class ClsTrasmLat
         Next
 
         tr.Commit()
+        End Using
     End Sub
 
     Public Sub Salva(ByVal cnn As SQLite.SQLiteConnection, ByVal IDdiv As Integer, ByVal IDtl As Integer)
