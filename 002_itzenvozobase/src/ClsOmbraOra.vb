@@ -511,13 +511,18 @@ Public Class ClsOmbraOra
         Try
             DR = cmd.ExecuteReader
         Catch
+            cmd.Dispose()
             Exit Sub
         End Try
-        If DR.HasRows Then
-            DR.Read()
-            Apri(DR)
+        Try
+            If DR.HasRows Then
+                DR.Read()
+                Apri(DR)
+            End If
+        Finally
             DR.Close()
-        End If
+            cmd.Dispose()
+        End Try
     End Sub
 
     Public Overrides Sub Apri(cnn As OleDb.OleDbConnection, ID As Integer)
@@ -526,13 +531,18 @@ Public Class ClsOmbraOra
         Try
             DR = cmd.ExecuteReader
         Catch
+            cmd.Dispose()
             Exit Sub
         End Try
-        If DR.HasRows Then
-            DR.Read()
-            Apri(DR)
+        Try
+            If DR.HasRows Then
+                DR.Read()
+                Apri(DR)
+            End If
+        Finally
             DR.Close()
-        End If
+            cmd.Dispose()
+        End Try
     End Sub
 
     Public Overrides Sub Salva(cnn As OleDb.OleDbConnection, ID As Integer)
