@@ -474,7 +474,7 @@ Public Class ClsCampione
 
     Public Overrides Sub Salva(ByVal cnn As OleDbConnection, ByVal ID As Integer)
         ' Header and measurement rows are committed together.
-        Dim trn As OleDbTransaction = cnn.BeginTransaction
+        Using trn As OleDbTransaction = cnn.BeginTransaction
         Dim cmd As New OleDbCommand("", cnn, trn)
         cmd.CommandText = "INSERT INTO calc (tipo, ID, descr, Mh, Ch, mui, Xh, bTipoAmb) VALUES (@tipo, @ID, @descr, @Mh, @Ch, @mui, @Xh, @bTipoAmb)"
         With cmd.Parameters
@@ -504,6 +504,7 @@ Public Class ClsCampione
             cmd.ExecuteNonQuery()
         Next
         trn.Commit()
+        End Using
     End Sub
     Public Overrides Sub Salva(ByVal cnn As SQLiteConnection, ByVal ID As Integer)
         Dim cmd As New SQLiteCommand("", cnn)
