@@ -287,7 +287,8 @@ Public Class FrmArchElemFreq
             GrdRwbase.Rows(idx).Cells(0).Value = parete.Acu.ValuesFreq(idx)
             GrdDeltaRw.Rows(idx).Cells(0).Value = parete.Acu.ValuesFreq(idx)
 
-            ' Only the Rwbase entry is tested; the DRw entry at the same index is used as is.
+            ' Rtot and ΔR points are added only where the DRw entry at the same index has a value;
+            ' otherwise the Rtot cell shows "-".
             If parete.Acu.IndiceFreq("Rwbase")(idx) IsNot Nothing Then
                 Dim dpt As New DataVisualization.Charting.DataPoint,
                     dptb As New DataVisualization.Charting.DataPoint,
@@ -295,13 +296,16 @@ Public Class FrmArchElemFreq
                 dpt.SetValueXY(parete.Acu.ValuesFreq(idx).ToString, parete.Acu.IndiceFreq("Rwbase")(idx))
                 crvRwb.Points.Add(dpt)
                 ' Rtot per band is Rbase plus ΔR: 40.0 + 5.5 = 45.5.
-                dptb.SetValueXY(parete.Acu.ValuesFreq(idx).ToString, parete.Acu.IndiceFreq("Rwbase")(idx) + parete.Acu.IndiceFreq("DRw")(idx))
-                crvRw.Points.Add(dptb)
-                dptd.SetValueXY(parete.Acu.ValuesFreq(idx).ToString, parete.Acu.IndiceFreq("DRw")(idx))
-                crvDRw.Points.Add(dptd)
+                Dim bDRw As Boolean = parete.Acu.IndiceFreq("DRw")(idx) IsNot Nothing
+                If bDRw Then
+                    dptb.SetValueXY(parete.Acu.ValuesFreq(idx).ToString, parete.Acu.IndiceFreq("Rwbase")(idx) + parete.Acu.IndiceFreq("DRw")(idx))
+                    crvRw.Points.Add(dptb)
+                    dptd.SetValueXY(parete.Acu.ValuesFreq(idx).ToString, parete.Acu.IndiceFreq("DRw")(idx))
+                    crvDRw.Points.Add(dptd)
+                End If
 
                 GrdRwbase.Rows(idx).Cells(1).Value = String.Format("{0:0.0}", parete.Acu.IndiceFreq("Rwbase")(idx))
-                GrdRwbase.Rows(idx).Cells(2).Value = String.Format("{0:0.0}", parete.Acu.IndiceFreq("Rwbase")(idx) + parete.Acu.IndiceFreq("DRw")(idx))
+                GrdRwbase.Rows(idx).Cells(2).Value = If(bDRw, String.Format("{0:0.0}", parete.Acu.IndiceFreq("Rwbase")(idx) + parete.Acu.IndiceFreq("DRw")(idx)), "-")
                 GrdDeltaRw.Rows(idx).Cells(1).Value = String.Format("{0:0.0}", parete.Acu.IndiceFreq("DRw")(idx))
             Else
                 GrdRwbase.Rows(idx).Cells(1).Value = "-"
