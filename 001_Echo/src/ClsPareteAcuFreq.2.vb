@@ -139,7 +139,9 @@ Public Class ClsPareteAcuFreq : Inherits ClsPareteAcu
         ' The logo cell spans both header rows, and the description in row 1 spans the first two
         ' columns.
         tab.Item(0, 2).MergeDown = 1
-        ZenvozoRtfRep.AddImageToParagraph(Image.FromFile(System.IO.Path.Combine(bfCert, "Logo.png")), tab.Item(0, 2).AddParagraph, 3, ParagraphAlignment.Right)
+        Using logo As Image = Image.FromFile(System.IO.Path.Combine(bfCert, "Logo.png"))
+            ZenvozoRtfRep.AddImageToParagraph(logo, tab.Item(0, 2).AddParagraph, 3, ParagraphAlignment.Right)
+        End Using
 
 
         sec.PageSetup.FooterDistance = "0.5cm"
@@ -170,7 +172,9 @@ Public Class ClsPareteAcuFreq : Inherits ClsPareteAcu
         tab.Item(2, 0).MergeRight = 3
         tab.Item(2, 0).Shading.Color = Colors.Transparent
 
-        ZenvozoRtfRep.AddImageToParagraph(Grafico(), sec.AddParagraph, 4, ParagraphAlignment.Center)
+        Using img As Image = Grafico()
+            ZenvozoRtfRep.AddImageToParagraph(img, sec.AddParagraph, 4, ParagraphAlignment.Center)
+        End Using
 
         sec.AddParagraph()
         ' descrDett is built in Apri as "descr - descrDett". This cuts at the first " - " and
