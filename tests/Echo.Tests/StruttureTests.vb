@@ -406,6 +406,21 @@ Public Class StruttureTests
         End Using
     End Sub
 
+    ' Rw from its formula, then Lnw from another: a new mass recomputes each with its own coefficients.
+    <Fact>
+    Public Sub RwELnwDaMassaConFormuleDistinte()
+        Ambiente.Avvia()
+        Using f As New FrmLnwMassa With {.acu = New ClsAcu With {.MassaSup = 300, .FormRw = 1}}
+            f.Show()
+            GetType(Form).GetMethod("OnActivated", Priv).Invoke(f, {EventArgs.Empty})
+            f.GrpSolaio.Controls.OfType(Of RadioButton).First(Function(r) r.Tag = "1").Checked = True
+            f.TxtMassa.Text = "200"
+            f.btnOk.PerformClick()
+            Assert.Equal(44.29, f.acu.Rw, 2)    ' 37.5 log10(200) − 42
+            Assert.Equal(83.46, f.acu.Lnw, 2)   ' 164 − 35 log10(200)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SelezionaDaAbacoRestituisceUnaCopia()
         Ambiente.Avvia()
