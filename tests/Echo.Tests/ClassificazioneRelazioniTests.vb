@@ -99,6 +99,21 @@ Public Class ClassificazioneRelazioniTests
         f.Close()
     End Sub
 
+    ' Opening one sample after another in the form keeps each one's stored number of units (Mui).
+    <Fact>
+    Public Sub CampioniApertiConservanoMui()
+        Collaudo(10)
+        Dim a = Campione(2, "Parete A"), b = Campione(2, "Parete B")
+        a.Mh = 10 : a.Mui = 4
+        b.Mh = 12 : b.Mui = 6
+        Principale.CaricaAlbero()
+        Seleziona(Of FrmCampione)("ndCalc", "ndRwPar", 0)
+        Dim f = Seleziona(Of FrmCampione)("ndCalc", "ndRwPar", 1)
+        Assert.Equal(6D, CType(f.Controls.Find("numMui", True).Single(), NumericUpDown).Value)
+        Assert.Equal((4, 6), (a.Mui, b.Mui))
+        f.Close()
+    End Sub
+
     ' The room-type choice belongs to the tests of walls, floors and impact noise, the lists
     ' CalcReq splits by bTipoAmb.
     <Theory>
