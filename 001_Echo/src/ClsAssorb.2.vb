@@ -463,6 +463,16 @@ Public Class ClsAssorb
                 .ElemAss.Add(El.Clone)
             Next
 
+            For Each El In ElemAssMis
+                .ElemAssMis.Add(El.Clone)
+            Next
+
+            For i = 0 To 5
+                For j = 0 To 5
+                    .mDelta(i, j) = mDelta(i, j)
+                Next
+            Next
+
             .STI = STI.Clone
             .CalcVolN()
             .CalcIndice()
