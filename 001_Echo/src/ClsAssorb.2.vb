@@ -1670,7 +1670,7 @@ Public Class ClsAssorb
                 Next
             End If
 
-            jj += nEl
+            jj += Math.Max(nEl, 1)
             nEl = 0
         Next
 
