@@ -1931,10 +1931,11 @@ Public Class ClsAssorb
 
         ' ORDER BY nr restores the list order saved by Salva.
         cmd.CommandText = String.Format("SELECT * FROM assElem WHERE ID={0} ORDER BY nr", ID)
-        ' Any other read error ends the loop silently, keeping the elements read so far.
+        ' A read error on one element row skips that row; the remaining elements are still loaded.
         Try
             DR = cmd.ExecuteReader
             While DR.Read
+                Try
                 Dim Elem As New ClsElemAssorb()
                 With Elem
                     .Tipo = CByte(DR("tipo"))
@@ -1968,6 +1969,8 @@ Public Class ClsAssorb
                     End If
                 Catch ex As Exception
                     Me.ElemAss.Add(Elem)
+                End Try
+                Catch
                 End Try
             End While
             DR.Close()
@@ -2038,6 +2041,7 @@ Public Class ClsAssorb
         Try
             DR = cmd.ExecuteReader
             While DR.Read
+                Try
                 Dim Elem As New ClsElemAssorb()
                 With Elem
                     .Tipo = CByte(DR("tipo"))
@@ -2064,6 +2068,8 @@ Public Class ClsAssorb
                     End If
                 Catch ex As Exception
                     Me.ElemAss.Add(Elem)
+                End Try
+                Catch
                 End Try
             End While
             DR.Close()
