@@ -2009,9 +2009,9 @@ Public Class ClsAssorb
 
     End Sub
     Private Sub ApriDelta(cnn As OleDbConnection, ID As Integer, lt As Integer)
-        Dim cmd As New OleDbCommand("", cnn) With {.CommandText = String.Format("SELECT * FROM assDelta WHERE ID={0} And lato={1}", ID, lt)}
+        Dim cmd As New OleDbCommand("", cnn) With {.CommandText = String.Format("SELECT * FROM assDelta WHERE ID={0} And lato={1}", ID, lt)}, DR As OleDbDataReader = Nothing
         Try
-            Dim DR As OleDbDataReader = cmd.ExecuteReader
+            DR = cmd.ExecuteReader
             DR.Read()
             For i = 0 To 5
                 ' Writes the field, not the Delta property, so that loading 36 values does not set
@@ -2022,6 +2022,8 @@ Public Class ClsAssorb
             Next
             DR.Close()
         Catch
+        Finally
+            If DR IsNot Nothing Then DR.Close()
         End Try
     End Sub
     ''' <summary>
@@ -2150,7 +2152,7 @@ Public Class ClsAssorb
     End Sub
 
     Public Sub ApriDelta(cnn As SQLiteConnection, ID As Integer, lt As Integer)
-        Dim cmd As New SQLiteCommand("", cnn), DR As SQLiteDataReader
+        Dim cmd As New SQLiteCommand("", cnn), DR As SQLiteDataReader = Nothing
         cmd.CommandText = String.Format("SELECT * FROM assDelta WHERE ID={0} And lato={1}", ID, lt)
         Try
             DR = cmd.ExecuteReader
@@ -2162,6 +2164,8 @@ Public Class ClsAssorb
             Next
             DR.Close()
         Catch
+        Finally
+            If DR IsNot Nothing Then DR.Close()
         End Try
     End Sub
     ''' <summary>
