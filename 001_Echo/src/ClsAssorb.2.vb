@@ -2459,8 +2459,8 @@ Public Class ClsAssorb
             Try
                 Cmd.ExecuteNonQuery()
             Catch ex As Exception
-                ' Creates assDelta when it does not exist; other errors are ignored.
-                If ex.Message Like "*no such table*" Then CreaTabellaAssDelta(cnn)
+                ' Creates assDelta when it does not exist and inserts the row again; other errors propagate.
+                If ex.Message Like "*no such table*" Then CreaTabellaAssDelta(cnn) : Cmd.ExecuteNonQuery() Else Throw
             End Try
         Next
 
