@@ -2518,9 +2518,9 @@ Public Class ClsAssorb
                     FrmSalva.lblSalva.Text = String.Format("Elemento '{0}' già presente, sovrascrivere?", Me.Descr)
                     FrmSalva.ShowDialog()
                     bSalva = FrmSalva.DR
-                    FrmSalva = Nothing
+                    FrmSalva.Dispose()
                     ' A negative answer from the dialog cancels the save.
-                    If bSalva < 0 Then Exit Sub
+                    If bSalva < 0 Then DR.Close() : Exit Sub
                 ElseIf bSalva = ZenvozoIO.Salva.dom Then
                     If MessageBox.Show(String.Format("Elemento '{0}' già presente, sovrascrivere?", Me.Descr), "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         DR.Close()
