@@ -320,4 +320,22 @@ Public Class AssorbTests
         Assert.Equal(0.3, b.Delta(4, 2))
         Assert.Equal(2.0, b.STI.Q(3))
     End Sub
+
+    ' A duplicated room (FrmRap's Duplica) keeps its measured-correction elements and the
+    ' scattering coefficients, so its corrected and irregular-room times are the original's.
+    <Fact>
+    Public Sub CopiaDelVanoConElementiMisuratiEDispersione()
+        Dim a As New ClsAssorb With {.Descr = "Aula", .L = 8, .B = 5, .H = 3}
+        Dim el As New ClsElemAssorb With {.Area = 40, .supAss = 5}
+        Dim em As New ClsElemAssorb With {.Area = 20}
+        For i = 0 To 5 : el.Alpha(i) = 0.5 : em.Alpha(i) = 0.5 : a.Tmis(i) = 1.2 : Next
+        a.ElemAss.Add(el) : a.ElemAssMis.Add(em)
+        a.Delta(4, 2) = 0.3
+        a.CalcIndice()
+        Dim b = a.Clone()
+        Assert.Equal(10.0, b.Amis(2))
+        Assert.Equal(a.Tcalc, b.Tcalc)
+        Assert.Equal(0.3, b.Delta(4, 2))
+        Assert.Equal(a.Tx(2), b.Tx(2))
+    End Sub
 End Class
