@@ -338,4 +338,18 @@ Public Class AssorbTests
         Assert.Equal(0.3, b.Delta(4, 2))
         Assert.Equal(a.Tx(2), b.Tx(2))
     End Sub
+
+    ' IEC 60268-16 masking slope from the level of the band below: continuous at 63 dB, so a
+    ' 125 Hz level of 62.995 dB masks the 250 Hz band as 62.98 dB does.
+    <Fact>
+    Public Sub MascheramentoAlLimiteDei63dB()
+        Dim sti = Function(l1 As Double)
+                      Dim s As New ClsSTI With {.Vol = 180, .LsA = 60}
+                      For i = 1 To 7 : s.T(i) = 0.5 : s.Q(i) = 2 : s(i) = 20 : Next
+                      ' Noise in the 125 Hz band brings its total level to l1.
+                      s(1) = 10 * Math.Log10(10 ^ (l1 / 10) - 10 ^ (s.Lsr(1) / 10))
+                      Return s.STI
+                  End Function
+        Assert.Equal(sti(62.98), sti(62.995), 3)
+    End Sub
 End Class
