@@ -352,4 +352,21 @@ Public Class AssorbTests
                   End Function
         Assert.Equal(sti(62.98), sti(62.995), 3)
     End Sub
+
+    ' A room saved to the user archive and opened again gives the same STI: the reverberation
+    ' times read back set the critical distances.
+    <Fact>
+    Public Sub ArchivioSTIRiaperto()
+        Ambiente.Avvia()
+        Dim a As New ClsAssorb With {.Descr = "Aula STI", .VolL = 180, .TipoAmb = 2}
+        For i = 1 To 7 : a.STI.T(i) = 0.8 : a.STI.Q(i) = 2 : a.STI(i) = 30 : Next
+        Dim r As it.zenvozo.base.ZenvozoIO.Salva = CType(2, it.zenvozo.base.ZenvozoIO.Salva)
+        a.Salva(it.zenvozo.base.ZenvozoIO.connUte, r)
+        Dim cmd As New SQLiteCommand("SELECT ID FROM assorb WHERE descr='Aula STI'", it.zenvozo.base.ZenvozoIO.connUte)
+        Dim b As New ClsAssorb
+        b.Apri(it.zenvozo.base.ZenvozoIO.connUte, CInt(cmd.ExecuteScalar()))
+        Assert.Equal(0.8, b.STI.T(3))
+        Assert.Equal(a.STI.Rc(3), b.STI.Rc(3))
+        Assert.Equal(a.STI.STI, b.STI.STI, 9)
+    End Sub
 End Class
