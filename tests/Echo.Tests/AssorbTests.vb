@@ -369,4 +369,26 @@ Public Class AssorbTests
         Assert.Equal(a.STI.Rc(3), b.STI.Rc(3))
         Assert.Equal(a.STI.STI, b.STI.STI, 9)
     End Sub
+
+    ' Deleting an object row that is not the last renumbers the rows below it, so an edit there
+    ' reaches its own object.
+    <Fact>
+    Public Sub OggettoEliminatoRigheRinumerate()
+        Avvia("Pannello", 0, 0.5)
+        Dim a As New ClsAssorb With {.Descr = "Aula", .VolL = 180}
+        Dim f = Apri(a)
+        Pagina(f, "TabAmb")
+        Dim g = C(Of DataGridView)(f, "grdVol")
+        For r = 0 To 1
+            Clic(C(Of Button)(f, "BtnAdd"))
+            Scrivi(g, r, 1, "1")
+            Scrivi(g, r, 2, "1")
+        Next
+        Ambiente.Risposte.Enqueue(DialogResult.Yes)
+        Alza(g, "CellClick", New DataGridViewCellEventArgs(3, 0))
+        Scrivi(g, 0, 1, "2")
+        Assert.Equal(2.0, a.Oggetti.Single().Vol)
+        Assert.Equal(178.ToString("0.000"), Testo(f, "LblVn"))
+        f.Close()
+    End Sub
 End Class
