@@ -497,13 +497,15 @@ Public Class FrmArchElem
 
         Try
             ' Aggiungo, in coda, la ragione sociale delle aziende produttrici del database utente
-            Dim cmd As New SQLiteCommand("SELECT DISTINCT azienda FROM pareti WHERE cat=@cat AND azienda<>'' ORDER BY azienda", ZenvozoIO.connUte)
+            Using cmd As New SQLiteCommand("SELECT DISTINCT azienda FROM pareti WHERE cat=@cat AND azienda<>'' ORDER BY azienda", ZenvozoIO.connUte)
             cmd.Parameters.AddWithValue("@cat", If(cat, ""))
-            Dim dtrAzi As SQLiteDataReader = cmd.ExecuteReader
+            Using dtrAzi As SQLiteDataReader = cmd.ExecuteReader
             While dtrAzi.Read
                 myAziende.Add(dtrAzi("azienda").ToString)
             End While
             dtrAzi.Close()
+            End Using
+            End Using
         Catch
         End Try
         Try
