@@ -747,7 +747,7 @@ Public Class FrmArchElem
     Private Sub TxtArea_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles txtArea.Validating
         ' La porzione di elemento idoneo ad essere trattata resta stabilita sui 10 cm² (0.1 m²) corrispondenti alla dimensione di una ipotetica
         ' apertura di area sufficientemente ridotta, ma non tale da consentire la formalizzazione di una componente diretta.
-        If elem.cat.StartsWith("P") And elem.Area > 1 Then MessageBox.Show("Superficie del piccolo elemento superiore a 1 m².", "!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        If elem.cat.StartsWith("P") And Val(txtArea.Text.Replace(",", ".")) > 1 Then MessageBox.Show("Superficie del piccolo elemento superiore a 1 m².", "!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
     End Sub
 
     Private Sub TxtDescr_Validated(sender As Object, e As EventArgs) Handles txtDescr.Validated
