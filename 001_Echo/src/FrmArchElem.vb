@@ -404,7 +404,7 @@ Public Class FrmArchElem
     End Sub
 
     Private Sub TxtArea_Validated(sender As Object, e As EventArgs) Handles txtArea.Validated
-        elem.Area = Val(txtArea.Text)
+        elem.Area = Val(txtArea.Text.Replace(",", "."))
     End Sub
 
     Private Sub TxtRw_Validated(sender As Object, e As EventArgs) Handles txtRw.Validated
