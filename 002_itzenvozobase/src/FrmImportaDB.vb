@@ -130,7 +130,7 @@ Partial Public Class FrmImportaDB
             Application.UseWaitCursor = False
             Application.DoEvents()
             grdImp.CurrentCell = Nothing
-            btnImporta.Enabled = True
+            btnImporta.Enabled = grdImp.Rows.OfType(Of DataGridViewRow).Any
 
         End If
 
