@@ -139,11 +139,21 @@ Partial Public Class FrmImportaDB
     Private Sub BtnImporta_Click(sender As Object, e As EventArgs) Handles btnImporta.Click
 
         BtnAnnulla.Enabled = True
+        btnImporta.Enabled = False
+        cboImporta.Enabled = False
+        grdImp.Enabled = False
+        chkSel.Enabled = False
 
         Application.UseWaitCursor = True
         Application.DoEvents()
 
-        AzioniSel()(1).Invoke()
+        Try
+            AzioniSel()(1).Invoke()
+        Finally
+            cboImporta.Enabled = True
+            grdImp.Enabled = True
+            chkSel.Enabled = True
+        End Try
 
         Application.UseWaitCursor = False
         Application.DoEvents()
