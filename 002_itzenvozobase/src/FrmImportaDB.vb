@@ -206,6 +206,7 @@ Partial Public Class FrmImportaDB
 
         iRow = 0
 
+        Try
         With grdImp.Rows
 
             .Clear()
@@ -236,8 +237,9 @@ Partial Public Class FrmImportaDB
             Loop
 
         End With
-
-        rdr.Close()
+        Finally
+            rdr.Close()
+        End Try
 
     End Sub
 
