@@ -224,7 +224,12 @@ Public Class FrmImportaDBacu
 
         Dim dtMatPar As New DataTable
         Using daSelMat As New OleDbDataAdapter("SELECT * FROM paretiMat ORDER BY ID, nr", connImpMdb)
-            daSelMat.Fill(dtMatPar)
+            Try
+                daSelMat.Fill(dtMatPar)
+            Catch
+                ' A source without paretiMat gives walls without layers.
+                dtMatPar.Columns.Add("ID", GetType(Integer))
+            End Try
         End Using
         ' The maximum is read after the deletion. New IDs are the legacy ID plus this maximum,
         ' e.g. legacy 5 with max 120 gives 125. They stay clear of existing rows only while legacy
