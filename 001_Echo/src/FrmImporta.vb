@@ -321,6 +321,7 @@ Partial Public Class FrmImporta
 
         iRow = 0
 
+        Try
         With grdImp.Rows
 
             .Clear()
@@ -351,8 +352,9 @@ Partial Public Class FrmImporta
             Loop
 
         End With
-
-        rdr.Close()
+        Finally
+            rdr.Close()
+        End Try
 
     End Sub
 
@@ -380,6 +382,7 @@ Partial Public Class FrmImporta
         grdImp.Columns(1).Visible = False
         Dim iRow As Integer = 0
 
+        Try
         With grdImp.Rows
 
             .Clear()
@@ -403,8 +406,9 @@ Partial Public Class FrmImporta
             Loop
 
         End With
-
-        rdr.Close()
+        Finally
+            rdr.Close()
+        End Try
 
     End Sub
 
@@ -432,6 +436,7 @@ Partial Public Class FrmImporta
         grdImp.Columns(1).Visible = False
         Dim iRow As Integer = 0
 
+        Try
         With grdImp.Rows
 
             .Clear()
@@ -457,8 +462,9 @@ Partial Public Class FrmImporta
             Loop
 
         End With
-
-        rdr.Close()
+        Finally
+            rdr.Close()
+        End Try
 
     End Sub
 
