@@ -289,7 +289,7 @@ Public Class FrmArchElem
         ' della proprietà Tag.
         Cursor.Current = Cursors.WaitCursor
         For Each ro As DataGridViewRow In (From x As DataGridViewRow In GrdElem.Rows Where x.Cells("colChk").Value)
-            Dim IDparete As Integer = ro.HeaderCell.Value
+            Dim IDparete As Integer = CType(ro.DataBoundItem, DataRowView).Row("colIDpar")
             Dim parete As ClsPareteAcu = modEcho.CreaParete(cat, "")
             parete.cat = cat
             parete.azienda = azienda
@@ -331,7 +331,7 @@ Public Class FrmArchElem
         ' Deletion always works on the user database by IDpar. The button is enabled only for A
         ' and U categories.
         For Each row As DataGridViewRow In (From x As DataGridViewRow In GrdElem.Rows Where x.Cells("colChk").Value)
-            Dim IDparete As Integer = row.HeaderCell.Value
+            Dim IDparete As Integer = CType(row.DataBoundItem, DataRowView).Row("colIDpar")
             Dim parete As New ClsPareteAcu
             parete.Elimina(ZenvozoIO.connUte, IDparete, "pareti", "IDpar")
         Next
@@ -778,7 +778,7 @@ Public Class FrmArchElem
             Doc = New MigraDoc.DocumentObjectModel.Document With {.UseCmykColor = True}
             Sezione = Doc.AddSection
             For Each ro As DataGridViewRow In (From x As DataGridViewRow In GrdElem.Rows Where x.Cells("colChk").Value)
-                Dim IDparete As Integer = ro.HeaderCell.Value
+                Dim IDparete As Integer = CType(ro.DataBoundItem, DataRowView).Row("colIDpar")
                 elem = modEcho.CreaParete(cat, "")
                 elem.cat = cat
                 elem.azienda = azienda
@@ -870,7 +870,7 @@ Public Class FrmArchElem
             Dim dataItem As DataRowView = TryCast(row.DataBoundItem, DataRowView)
             If dataItem IsNot Nothing Then
                 Dim idPar As String = dataItem.Row("colIDpar").ToString()
-                ' The header cell is the only place the grid handlers read the element ID from. It
+                ' The header cell shows the element ID, which the selection handler reads. It
                 ' is written only when it differs, so the formatting pass does not keep
                 ' invalidating the row.
                 If row.HeaderCell.Value Is Nothing OrElse row.HeaderCell.Value.ToString() <> idPar Then
