@@ -304,7 +304,7 @@ Public Class FrmArchElem
         Cursor.Current = Cursors.WaitCursor
         For Each r As DataGridViewRow In GrdElem.Rows.OfType(Of DataGridViewRow).Where( _
                 Function(x) CBool(x.Cells("colChk").Value))
-            Dim idPar As Integer = r.HeaderCell.Value
+            Dim idPar As Integer = CType(r.DataBoundItem, DataRowView).Row("colIDpar")
             Dim cur As ClsPareteAcu = CreaParete(cat, "")
             cur.cat = cat
             cur.azienda = azienda
@@ -348,7 +348,7 @@ Public Class FrmArchElem
 
             For Each r As DataGridViewRow In GrdElem.Rows.OfType(Of DataGridViewRow).Where( _
                     Function(x) CBool(x.Cells("colChk").Value))
-                Dim idPar As Integer = r.HeaderCell.Value
+                Dim idPar As Integer = CType(r.DataBoundItem, DataRowView).Row("colIDpar")
                 Dim cur As ClsPareteAcu = New ClsPareteAcu
                 ' Deletion always targets the user database connUte.
                 cur.Elimina(connUte, idPar)
@@ -732,7 +732,7 @@ Public Class FrmArchElem
             For Each r As DataGridViewRow In GrdElem.Rows.OfType(Of DataGridViewRow).Where( _
                     Function(x) CBool(x.Cells("colChk").Value))
 
-                Dim idPar As Integer = r.HeaderCell.Value
+                Dim idPar As Integer = CType(r.DataBoundItem, DataRowView).Row("colIDpar")
                 Dim cur As ClsPareteAcu = CreaParete(cat, "")
                 cur.cat = cat
                 cur.azienda = azienda
@@ -826,8 +826,8 @@ Public Class FrmArchElem
             Dim row As DataGridViewRow = GrdElem.Rows(e.RowIndex)
             Dim drv As DataRowView = TryCast(row.DataBoundItem, DataRowView)
             If drv IsNot Nothing Then
-                ' The element id travels in the row header cell. Every open, delete and report
-                ' action reads it back through HeaderCell.Value.
+                ' The element id is shown in the row header cell, which the selection and Apri1
+                ' handlers read back through HeaderCell.Value.
                 Dim valoreDaVisualizzare As String = drv.Row("colIDpar").ToString()
                 ' The header is written only when it differs, so repeated formatting passes leave
                 ' it unchanged.
