@@ -509,6 +509,27 @@ Public Class ProgettiTests
         Assert.Equal(0L, CLng(Archivio("SELECT COUNT(*) FROM calpestio WHERE descr=@d", "Calpestio " & n)))
     End Sub
 
+    ' Job 16 on a list longer than the window: every calculation ticked with the select-all box is deleted.
+    <Fact>
+    Public Sub EliminaTuttiICalcoliDellArchivio()
+        Avvia()
+        Dim n = Guid.NewGuid().ToString("N").Substring(0, 8)
+        For i = 1 To 25
+            Dim d As New ClsDivisorio(0) With {.Descr = "Solaio " & n & " " & i}
+            d.Salva(ZenvozoIO.connUte, ZenvozoIO.Salva.Yes)
+        Next
+        Dim ae = Forms.FrmApriElem
+        ae.tipoRap = 0
+        ae.Show()
+        ae.txtFiltro.Text = n
+        Assert.Equal(25, ae.grdElem.Rows.Count)
+        ae.ChkSel.Checked = True
+        Ambiente.Risposte.Enqueue(DialogResult.Yes)
+        Ambiente.Alza(ae.btnElim, "Click")
+        ae.Close()
+        Assert.Equal(0L, CLng(Archivio("SELECT COUNT(*) FROM divisori WHERE descr LIKE @d", "Solaio " & n & " %")))
+    End Sub
+
     ' Job 15 for façades in a new user's archive (no façade tables yet): a façade with no elements is saved
     ' first, and a façade with a window saved after it comes back from the archive with its element.
     <Fact>
