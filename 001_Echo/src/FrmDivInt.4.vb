@@ -127,6 +127,7 @@ Partial Public Class FrmDivInt
             While reader.Read()
                 CboGiuntiAz.Items.Add(reader("azienda").ToString())
             End While
+            reader.Close()
         Catch : End Try
         ' If the query fails or the table is empty, the combo stays empty and the company option
         ' is disabled.
