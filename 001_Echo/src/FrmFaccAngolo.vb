@@ -214,14 +214,17 @@ Public Class FrmFaccAngolo
         ' recompared with the current Indice.
         RemoveHandler chkDPCM.CheckedChanged, AddressOf ChkDPCM_CheckedChanged
         chkDPCM.Checked = False
+        pnlDPCM.Visible = False
         AddHandler chkDPCM.CheckedChanged, AddressOf ChkDPCM_CheckedChanged
         chkDPCM.Checked = ang.bDPCM
         RemoveHandler chkCAM.CheckedChanged, AddressOf ChkCAM_CheckedChanged
         chkCAM.Checked = False
+        pnlCAM.Visible = False
         AddHandler chkCAM.CheckedChanged, AddressOf ChkCAM_CheckedChanged
         chkCAM.Checked = ang.bCAM
         RemoveHandler chkUte.CheckedChanged, AddressOf ChkUte_CheckedChanged
         chkUte.Checked = False
+        pnlUte.Visible = False
         AddHandler chkUte.CheckedChanged, AddressOf ChkUte_CheckedChanged
         chkUte.Checked = ang.bUte
     End Sub
