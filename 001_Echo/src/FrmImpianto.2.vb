@@ -37,7 +37,7 @@ Public Class FrmImpianto
         ' The tree node is renamed only when ID is inside the list, so an out-of-range index never
         ' reaches Nodes(ID).
         If Prog.calcoli(TipoRap).Count > ID Then
-            My.Forms.FrmMainEcho.TrvProg.Nodes("ndCalc").Nodes(TipoRap).Nodes(ID).Text = imp.Descr
+            My.Forms.FrmMainEcho.TrvProg.Nodes("ndCalc").Nodes(SelNodo(TipoRap)).Nodes(ID).Text = imp.Descr
         End If
     End Sub
     Private Sub TxtLA_Validated(sender As Object, e As EventArgs) Handles txtLA.Validated
