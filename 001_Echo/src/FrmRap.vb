@@ -97,6 +97,7 @@ Public Class FrmRap
                     .Columns.Item(3).ReadOnly = False 'indice impianto
                     .Columns.Item(7).Visible = False
                 ElseIf TipoRap = 1 Then
+                    .Columns.Item(3).ReadOnly = True
                     grpFaccAng.Visible = True
                     TlpRap.RowStyles(1).SizeType = SizeType.Percent
                     TlpRap.RowStyles(1).Height = 40
