@@ -136,11 +136,11 @@ Public Class FrmRap
                 For Each calc As ClsCalcolo In Prog.calcoli(TipoRap)
                     calc.ScriviRiga(GrdRap, Prog.calcoli(TipoRap).IndexOf(calc))
                 Next
-                If TipoRap = 1 Then
-                    Call CaricaFaccAng()
-                End If
                 '
                 GrdRap.CurrentCell = Nothing
+            End If
+            If TipoRap = 1 Then
+                Call CaricaFaccAng()
             End If
         End With
         bLoading = False
