@@ -306,11 +306,16 @@ Public Class UcParete
             MsgBox("Selezionare almeno uno strato da sostituire")
             Exit Sub
         End If
+        If materiali.Skip(If(materiali.Count = 1, 0, 1)).Any(Function(m) m.Rho = 0) Then
+            MessageBox.Show("Selezionare un materiale con densità maggiore di zero")
+            Exit Sub
+        End If
         ' From the last position down, so the earlier ones do not shift.
         For Each nr In sel
             parete.materiali.RemoveAt(nr - 1)
         Next
-        AggiungiMateriali(CInt(updNr.Value), materiali)
+        ' The new layers start at the first (lowest) position deleted.
+        AggiungiMateriali(sel.Last, materiali)
         AggiornaDati()
     End Sub
 
