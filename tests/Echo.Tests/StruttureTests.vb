@@ -324,6 +324,29 @@ Public Class StruttureTests
         End Using
     End Sub
 
+    ' Replacing a layer with a material of zero density is refused and the layer stays.
+    <Fact>
+    Public Sub SostituzioneConDensitaNullaLasciaLoStrato()
+        Ambiente.Avvia()
+        Materiale(202, "RES", "Senza densità", 0.05, 0)
+        Dim p As New ClsPareteAcu
+        p.materiali.Add(New ClsMateriale With {.cat = "MUR", .Descr = "Mattone", .Spess = 0.12, .Rho = 900})
+        Using f As New FrmPareteAcu With {.Parete = p}
+            f.Show()
+            Dim uc = f.UcParete1
+            uc.cboCat.SelectedItem = "RES - Materiali resilienti"
+            uc.Controls.OfType(Of GroupBox).First(Function(g) g.Text = "Provenienza dei dati").Controls.OfType(Of RadioButton).First(Function(r) r.Tag = "ute").Checked = True
+            Dim riga = uc.grdMat.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(1).Value = "Senza densità").Index
+            Evento(uc, "GrdMat_CellClick", uc.grdMat, New DataGridViewCellEventArgs(1, riga))
+            uc.grdStrati.ClearSelection()
+            uc.grdStrati.Rows.Cast(Of DataGridViewRow).First(Function(r) CStr(r.HeaderCell.Value) = "1").Selected = True
+            Campo(Of Button)(uc, "btnSostituisci").PerformClick()
+            Application.DoEvents()
+            Assert.Equal({"Selezionare un materiale con densità maggiore di zero"}, Ambiente.Messaggi)
+            Assert.Equal({"Mattone"}, f.Parete.materiali.Select(Function(m) m.Descr))
+        End Using
+    End Sub
+
     Private Shared Function RwMassa(massa As Double) As FrmRwMassa
         Dim f As New FrmRwMassa With {.acu = New ClsAcu With {.MassaSup = massa}}
         f.Show()
