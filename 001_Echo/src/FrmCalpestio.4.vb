@@ -289,6 +289,7 @@ Partial Public Class FrmCalpestio
         ' Confronto con limiti (abitazioni residenziali, DPCM 97 e successive modificazioni)
         RemoveHandler chkDPCM.CheckedChanged, AddressOf ChkDPCM_CheckedChanged
         chkDPCM.Checked = False
+        pnlDPCM.Visible = False
         AddHandler chkDPCM.CheckedChanged, AddressOf ChkDPCM_CheckedChanged
         chkDPCM.Checked = calp.bDPCM
         ConfrDnTw()
@@ -299,11 +300,13 @@ Partial Public Class FrmCalpestio
         ' survives, and the comparison is redone even when the box was already checked.
         RemoveHandler chkCAM.CheckedChanged, AddressOf ChkCAM_CheckedChanged
         chkCAM.Checked = False
+        pnlCAM.Visible = False
         AddHandler chkCAM.CheckedChanged, AddressOf ChkCAM_CheckedChanged
         chkCAM.Checked = calp.bCAM
 
         RemoveHandler chkUte.CheckedChanged, AddressOf ChkUte_CheckedChanged
         chkUte.Checked = False
+        pnlUte.Visible = False
         AddHandler chkUte.CheckedChanged, AddressOf ChkUte_CheckedChanged
         chkUte.Checked = calp.bUte
     End Sub
