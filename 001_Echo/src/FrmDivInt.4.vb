@@ -333,6 +333,7 @@ Partial Public Class FrmDivInt
         ' for the new results.
         RemoveHandler chkDPCM.CheckedChanged, AddressOf ChkDPCM_CheckedChanged
         chkDPCM.Checked = False
+        pnlDPCM.Visible = False
         AddHandler chkDPCM.CheckedChanged, AddressOf ChkDPCM_CheckedChanged
         chkDPCM.Checked = div.bDPCM
 
@@ -345,11 +346,13 @@ Partial Public Class FrmDivInt
         ' re-runs the comparison.
         RemoveHandler chkCAM.CheckedChanged, AddressOf ChkCAM_CheckedChanged
         chkCAM.Checked = False
+        pnlCAM.Visible = False
         AddHandler chkCAM.CheckedChanged, AddressOf ChkCAM_CheckedChanged
         chkCAM.Checked = div.bCAM
 
         RemoveHandler chkUte.CheckedChanged, AddressOf ChkUte_CheckedChanged
         chkUte.Checked = False
+        pnlUte.Visible = False
         AddHandler chkUte.CheckedChanged, AddressOf ChkUte_CheckedChanged
         chkUte.Checked = div.bUte
 
