@@ -217,12 +217,12 @@ Public Class ClsParComp
         End With
 
         If Me.Elem.Any Then
-            t.AddRow().Cells(0).AddParagraph("Altri elementi").Format.Font.Italic = True
+            t.AddRow().Cells(0 + nc).AddParagraph("Altri elementi").Format.Font.Italic = True
             With t.AddRow
-                .Cells(0).MergeRight = 2
-                With .Cells(0).AddTextFrame()
+                .Cells(0 + nc).MergeRight = 2 - nc
+                With .Cells(0 + nc).AddTextFrame()
                     .WrapFormat.DistanceLeft = "0.03cm"
-                    .Width = "16.9cm"
+                    .Width = If(nc = 1, "10.9cm", "16.9cm")
                     Dim tel = .AddTable
                     tel.Rows.VerticalAlignment = MigraDoc.DocumentObjectModel.Tables.VerticalAlignment.Center
                     tel.Borders.Width = "1pt"
@@ -230,7 +230,7 @@ Public Class ClsParComp
                     tel.Columns(0).Shading.Color = ZenvozoRtfRep.lightGray
                     tel.Columns(0).Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Center
 
-                    tel.AddColumn("11cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Left
+                    tel.AddColumn(If(nc = 1, "5cm", "11cm")).Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Left
                     tel.AddColumn("2.5cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
                     tel.AddColumn("2.5cm").Format.Alignment = MigraDoc.DocumentObjectModel.ParagraphAlignment.Right
 
