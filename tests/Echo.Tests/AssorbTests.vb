@@ -296,6 +296,26 @@ Public Class AssorbTests
         Assert.Equal(2, (testo.Length - testo.Replace(r(0.65, 1.45), "").Length) \ r(0.65, 1.45).Length)
     End Sub
 
+    ' In the irregular-room report a face without elements keeps its own row, so the two
+    ' elements of the next face (x = L) are merged from their own first row, row 2.
+    <Fact>
+    Public Sub RelazioneIrregolareFacciaSenzaElementi()
+        Ambiente.Avvia()
+        Dim a As New ClsAssorb With {.Descr = "Aula", .L = 8, .B = 5, .H = 3, .TipoAmb = 2}
+        For k = 1 To 2
+            Dim el As New ClsElemAssorb With {.Area = 15, .supAss = 2}
+            For i = 0 To 5 : el.Alpha(i) = 0.5 : Next
+            a.ElemAss.Add(el)
+        Next
+        a.CalcIndice()
+        modEcho.Prog.calcoli(9).Add(a)
+        Dim sec = New MigraDoc.DocumentObjectModel.Document().AddSection()
+        a.ScriviCalc(sec)
+        Dim t = sec.Elements.OfType(Of MigraDoc.DocumentObjectModel.Tables.Table).Single(Function(x) x.Columns.Count = 9)
+        Assert.Equal(0, t.Rows(1).Cells(0).MergeDown)
+        Assert.Equal(1, t.Rows(2).Cells(0).MergeDown)
+    End Sub
+
     ' Elements with their α and surface, measured times, scattering and STI inputs come back from
     ' the project file.
     <Fact>
