@@ -563,9 +563,9 @@ Public Class ClsDivisorio
                 ' from the resources.
                 If giunto(i).Tipo = 100 Then
                     'giunto tipo ZENVOZO
-                    Dim cmdGiunto As New SQLiteCommand("SELECT ID,azienda FROM giunti WHERE testo=@testo", ZenvozoIO.connUte)
+                    Using cmdGiunto As New SQLiteCommand("SELECT ID,azienda FROM giunti WHERE testo=@testo", ZenvozoIO.connUte)
                     cmdGiunto.Parameters.AddWithValue("@testo", If(giunto(i).Descr, ""))
-                    Dim DR As SQLiteDataReader = cmdGiunto.ExecuteReader
+                    Using DR As SQLiteDataReader = cmdGiunto.ExecuteReader
                     Dim ID As Integer
                     Dim azienda As String
                     While DR.Read
@@ -574,6 +574,8 @@ Public Class ClsDivisorio
                         img = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Software ZENVOZO\ECHO\GIUNTI\" & azienda & "\" & ID.ToString & ".jpg"
                     End While
                     DR.Close()
+                    End Using
+                    End Using
                 Else
                     img = My.Application.Info.DirectoryPath & "\IMG\giunti\giunto_tipo_" & giunto(i).Tipo & ".png"
                 End If
