@@ -614,9 +614,9 @@ Public Class ClsCalpestio
                 ' database. When several rows share the text, the last one read decides.
                 If giunto(2).Tipo = 100 Then
                     Dim mycn As SQLite.SQLiteConnection = ZenvozoIO.connUte
-                    Dim mycmd = New SQLite.SQLiteCommand("SELECT ID,azienda FROM giunti WHERE testo=@testo", mycn)
+                    Using mycmd = New SQLite.SQLiteCommand("SELECT ID,azienda FROM giunti WHERE testo=@testo", mycn)
                     mycmd.Parameters.AddWithValue("@testo", If(giunto(2).Descr, ""))
-                    Dim DR As SQLite.SQLiteDataReader = mycmd.ExecuteReader
+                    Using DR As SQLite.SQLiteDataReader = mycmd.ExecuteReader
 
                     Dim ID As Integer
                     Dim sAzienda As String
@@ -627,6 +627,8 @@ Public Class ClsCalpestio
                         sFileImg = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Software ZENVOZO\ECHO\GIUNTI\" & sAzienda & "\" & ID.ToString & ".jpg"
                     Loop
                     DR.Close()
+                    End Using
+                    End Using
                 Else
                     sFileImg = My.Application.Info.DirectoryPath & "\IMG\giunti\giunto_tipo_" & giunto(2).Tipo & ".png"
                 End If
@@ -657,9 +659,9 @@ Public Class ClsCalpestio
                 Try
                     If giunto(k).Tipo = 100 Then
                         Dim mycn As SQLite.SQLiteConnection = ZenvozoIO.connUte
-                        Dim mycmd = New SQLite.SQLiteCommand("SELECT ID,azienda FROM giunti WHERE testo=@testo", mycn)
+                        Using mycmd = New SQLite.SQLiteCommand("SELECT ID,azienda FROM giunti WHERE testo=@testo", mycn)
                         mycmd.Parameters.AddWithValue("@testo", If(giunto(k).Descr, ""))
-                        Dim DR As SQLite.SQLiteDataReader = mycmd.ExecuteReader
+                        Using DR As SQLite.SQLiteDataReader = mycmd.ExecuteReader
 
                         Dim ID As Integer
                         Dim sAzienda As String
@@ -670,6 +672,8 @@ Public Class ClsCalpestio
                             sFileImg = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Software ZENVOZO\ECHO\GIUNTI\" & sAzienda & "\" & ID.ToString & ".jpg"
                         Loop
                         DR.Close()
+                        End Using
+                        End Using
                     Else
                         sFileImg = My.Application.Info.DirectoryPath & "\IMG\giunti\giunto_tipo_" & giunto(k).Tipo & ".png"
                     End If
