@@ -179,11 +179,11 @@ Partial Class FrmRTFrep
                 ' If several rows match, the last one read wins. If none match, ImgPath keeps the
                 ' side picture set above.
                 If calp.giunto(2).Tipo = 100 Then
-                    Dim cmdutn As New SQLiteCommand("SELECT ID,azienda FROM giunti " & "WHERE testo = @testo", ZenvozoIO.connUte)
+                    Using cmdutn As New SQLiteCommand("SELECT ID,azienda FROM giunti " & "WHERE testo = @testo", ZenvozoIO.connUte)
                     ' A missing description is sent as an empty string, so the parameter is never
                     ' null.
                     cmdutn.Parameters.AddWithValue("@testo", If(calp.giunto(2).Descr, ""))
-                    Dim rutnn As SQLiteDataReader = cmdutn.ExecuteReader()
+                    Using rutnn As SQLiteDataReader = cmdutn.ExecuteReader()
                     Dim gidb As Integer
                     Dim aziend As String
                     While rutnn.Read()
@@ -192,6 +192,8 @@ Partial Class FrmRTFrep
                         ImgPath = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Software ZENVOZO\ECHO\GIUNTI\" & aziend & "\" & gidb.ToString & ".jpg"
                     End While
                     rutnn.Close()
+                    End Using
+                    End Using
                 Else
                     ImgPath = My.Application.Info.DirectoryPath & "\IMG\giunti\giunto_tipo_" & calp.giunto(2).Tipo & ".png"
                 End If
@@ -227,9 +229,9 @@ Partial Class FrmRTFrep
                     If calp.giunto(i).Tipo = 100 Then
                         ' Same lookup as for junction 2. It runs once per junction inside the
                         ' loop.
-                        Dim cmdutn As New SQLiteCommand("SELECT ID,azienda FROM giunti " & "WHERE testo = @testo", ZenvozoIO.connUte)
+                        Using cmdutn As New SQLiteCommand("SELECT ID,azienda FROM giunti " & "WHERE testo = @testo", ZenvozoIO.connUte)
                         cmdutn.Parameters.AddWithValue("@testo", If(calp.giunto(i).Descr, ""))
-                        Dim rutnn As SQLiteDataReader = cmdutn.ExecuteReader()
+                        Using rutnn As SQLiteDataReader = cmdutn.ExecuteReader()
                         Dim gidb As Integer
                         Dim aziend As String
                         While rutnn.Read()
@@ -238,6 +240,8 @@ Partial Class FrmRTFrep
                             ImgPath = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Software ZENVOZO\ECHO\GIUNTI\" & aziend & "\" & gidb.ToString & ".jpg"
                         End While
                         rutnn.Close()
+                        End Using
+                        End Using
                     Else
                         ImgPath = My.Application.Info.DirectoryPath & "\IMG\giunti\giunto_tipo_" & calp.giunto(i).Tipo & ".png"
                     End If
@@ -347,9 +351,8 @@ Partial Class FrmRTFrep
         row = tbl.AddRow
         row(0).AddParagraph("Verifica limite")
         Dim ris As Tuple(Of Char, System.Drawing.Color, System.Drawing.Font)
-        ' The check passes only when Indice is strictly below IndiceRif. An index equal to the
-        ' limit gets SetComparisonResult(0).
-        If calp.Indice < calp.IndiceRif Then
+        ' The check is inclusive, so an index equal to the limit gets SetComparisonResult(1).
+        If calp.Indice <= calp.IndiceRif Then
             ris = SetComparisonResult(1)
         Else
             ris = SetComparisonResult(0)
