@@ -149,6 +149,7 @@ Public Class ClsCalpestio
             For i = 1 To 4
                 For j As Integer = 1 To 3
                     .Lnfw(i, j) = Lnfw(i, j)
+                    .Kij(i, j) = Kij(i, j)
                 Next
             Next
             .DestUso = DestUso
@@ -633,9 +634,9 @@ Public Class ClsCalpestio
                     sFileImg = My.Application.Info.DirectoryPath & "\IMG\giunti\giunto_tipo_" & giunto(2).Tipo & ".png"
                 End If
             Catch
-                sFileImg = My.Resources.ResourceManager.GetObject("Image_error").ToString
+                sFileImg = Nothing
             End Try
-            ZenvozoRtfRep.AddImageToParagraph(Image.FromFile(PercorsoImg(sFileImg)), row(2).AddParagraph(), 1.4, ParagraphAlignment.Center)
+            ZenvozoRtfRep.AddImageToParagraph(If(sFileImg Is Nothing, CType(My.Resources.ResourceManager.GetObject("Image_error"), Image), Image.FromFile(PercorsoImg(sFileImg))), row(2).AddParagraph(), 1.4, ParagraphAlignment.Center)
 
             row(3).AddParagraph(If(giunto(2).Descr, ""))
             row(4).AddParagraph(giunto(2).Lungh.ToString("0.0"))
@@ -678,10 +679,10 @@ Public Class ClsCalpestio
                         sFileImg = My.Application.Info.DirectoryPath & "\IMG\giunti\giunto_tipo_" & giunto(k).Tipo & ".png"
                     End If
                 Catch
-                    sFileImg = My.Resources.ResourceManager.GetObject("Image_error").ToString
+                    sFileImg = Nothing
                 End Try
                 'comando per inserire l'elemento immagine nella cella creata
-                ZenvozoRtfRep.AddImageToParagraph(Image.FromFile(PercorsoImg(sFileImg)), row(2).AddParagraph(), 1.4, ParagraphAlignment.Center)
+                ZenvozoRtfRep.AddImageToParagraph(If(sFileImg Is Nothing, CType(My.Resources.ResourceManager.GetObject("Image_error"), Image), Image.FromFile(PercorsoImg(sFileImg))), row(2).AddParagraph(), 1.4, ParagraphAlignment.Center)
 
                 row(3).AddParagraph(If(giunto(k).Descr, ""))
                 row(4).AddParagraph(giunto(k).Lungh.ToString("0.0"))
@@ -1116,11 +1117,11 @@ Public Class ClsCalpestio
                 'passo ora ad assegnare all'elemento di questo tipo il corretto dR
                 i = CInt(DR.Item("nr"))
                 'Creo prima la parete, in modo da poter passare, senza bisogno di fare il cast, un tipo riconosciuto da crea parete
-                par(i) = modEcho.CreaParete(cat, descr)
+                strAdd(i) = modEcho.CreaParete(cat, descr)
                 'e posso infine aprire la tabella relativa
-                par(i).Apri(cnn, "calpAdd", "calpAddMat", ID, i, "")
+                strAdd(i).Apri(cnn, "calpAdd", "calpAddMat", ID, i, "")
                 'area
-                par(i).Area = CDbl(DR.Item("area"))
+                strAdd(i).Area = CDbl(DR.Item("area"))
             Loop
             DR.Close()
         End Try
@@ -1415,7 +1416,10 @@ Public Class ClsCalpestio
                         .ShowDialog()
                         bSalva = .DR
                     End With
-                    If bSalva < 0 Then Exit Sub
+                    If bSalva < 0 Then
+                        DR.Close()
+                        Exit Sub
+                    End If
                 ElseIf bSalva = ZenvozoIO.Salva.InizializzaVerifica Then
                     If MessageBox.Show($"Elemento '{Descr}' già presente, sovrascrivere?", "Salva",
                            MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
