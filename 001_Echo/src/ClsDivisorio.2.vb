@@ -68,6 +68,7 @@ Public Class ClsDivisorio
             For i As Integer = 1 To 4
                 For j As Integer = 1 To 3
                     .Dnfw(i, j) = Dnfw(i, j)
+                    .Kij(i, j) = Kij(i, j)
                 Next
             Next
 
@@ -580,9 +581,9 @@ Public Class ClsDivisorio
                     img = My.Application.Info.DirectoryPath & "\IMG\giunti\giunto_tipo_" & giunto(i).Tipo & ".png"
                 End If
             Catch ex As Exception
-                img = My.Resources.ResourceManager.GetObject("Image_error").ToString
+                img = Nothing
             End Try
-            ZenvozoRtfRep.AddImageToParagraph(System.Drawing.Image.FromFile(PercorsoImg(img)), r(2).AddParagraph(), 1.4, ParagraphAlignment.Center)
+            ZenvozoRtfRep.AddImageToParagraph(If(img Is Nothing, CType(My.Resources.ResourceManager.GetObject("Image_error"), System.Drawing.Image), System.Drawing.Image.FromFile(PercorsoImg(img))), r(2).AddParagraph(), 1.4, ParagraphAlignment.Center)
             r(3).AddParagraph(If(giunto(i).Descr, ""))
             r(4).AddParagraph(giunto(i).Lungh.ToString("0.0"))
             ' Only types 5 to 12 have stiffness and load values; the others print a dash.
@@ -1347,7 +1348,10 @@ Public Class ClsDivisorio
                     bSalva = frmSalva.DR
                     frmSalva = Nothing
                     ' A negative answer from the dialog cancels the save.
-                    If bSalva < 0 Then Exit Sub
+                    If bSalva < 0 Then
+                        DR.Close()
+                        Exit Sub
+                    End If
                 ElseIf bSalva = 0 Then
                     If MessageBox.Show(String.Format("Elemento '{0}' già presente, sovrascrivere?", Descr), "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         DR.Close()
