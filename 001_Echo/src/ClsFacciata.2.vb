@@ -347,11 +347,14 @@ Public Class ClsFacciata
         If mIndForma >= 0 Then
             Dim cmd As New OleDbCommand(String.Format("SELECT * FROM DeltaLfs WHERE tipo={0} AND h={1}", mIndForma, mIndH), connAcu)
             Dim DR As OleDbDataReader = cmd.ExecuteReader
-            DR.Read()
-            ' Absorption values start at the fourth column, so IndAlpha 0 reads column index 3. If
-            ' no row matches tipo and h, reading the column throws. connAcu must be open.
-            mDeltaLfs = CInt(DR(mIndAlpha + 3))
-            DR.Close()
+            Try
+                DR.Read()
+                ' Absorption values start at the fourth column, so IndAlpha 0 reads column index 3. If
+                ' no row matches tipo and h, reading the column throws. connAcu must be open.
+                mDeltaLfs = CInt(DR(mIndAlpha + 3))
+            Finally
+                DR.Close()
+            End Try
             CalcIndice()
         End If
     End Sub
@@ -376,7 +379,12 @@ Public Class ClsFacciata
     ''' <inheritdoc />
     Public Overrides Sub CalcIndice()
         CalcRw()
-        CalcD2mnTw()
+        ' With no facade area mRw was not recomputed, so no correction is applied and the index is 0.
+        If mArea = 0 Then
+            mIndice = 0
+        Else
+            CalcD2mnTw()
+        End If
     End Sub
 
     ''' <inheritdoc />
@@ -772,6 +780,7 @@ Public Class ClsFacciata
         ' the commit.
         Dim trs = cnn.BeginTransaction()
         Dim comm As New OleDbCommand
+        Try
         With comm
             .Connection = cnn
             .Transaction = trs
@@ -802,6 +811,12 @@ Public Class ClsFacciata
             .ExecuteNonQuery()
         End With
         trs.Commit()
+        Catch
+            trs.Rollback()
+            Throw
+        Finally
+            trs.Dispose()
+        End Try
 
         ' Elements are numbered from 1 in list order. Apri reads them back ordered by IDpar, which
         ' keeps the pairing with layers by position.
@@ -877,7 +892,10 @@ Public Class ClsFacciata
                     ' save reuse it. A negative answer cancels.
                     bSalva = frm.DR
                     frm.Dispose()
-                    If bSalva < 0 Then Exit Sub
+                    If bSalva < 0 Then
+                        DR.Close()
+                        Exit Sub
+                    End If
                 ElseIf bSalva = ZenvozoIO.Salva.Ask Then
                     If MessageBox.Show(String.Format("Elemento '{0}' già presente, sovrascrivere?", Descr), "Salva", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                         DR.Close()
@@ -912,6 +930,8 @@ Public Class ClsFacciata
             ' A missing table is created, and the save then goes ahead with ID 1.
             If ex.Message Like "*no such table*facciate*" Then
                 CreaTabella(cnn)
+            Else
+                Throw
             End If
             If bSalva <= ZenvozoIO.Salva.Nulla Then bSalva = ZenvozoIO.Salva.Aut 'Salva sempre
         End Try
