@@ -55,7 +55,7 @@ Public Class ClsImpianto
     End Sub
 
     ''' <summary>
-    ''' Every pass/fail row in ScriviCalc compares this value, so it compares Li.
+    ''' The Li pass/fail rows in ScriviCalc compare this value, which is Li.
     ''' </summary>
     Public Overrides Property Indice() As Double
         Get
@@ -143,7 +143,7 @@ Public Class ClsImpianto
         ' The set is case-insensitive, so optional columns are found whatever case the stored
         ' names use.
         flds = Enumerable.Range(0, hd.FieldCount).Select(Function(i) hd.GetName(i)).ToHashSet(StringComparer.OrdinalIgnoreCase)
-        Mui = CInt(hd("Mui"))
+        If flds.Contains("Mui") Then Mui = CInt(hd("Mui"))
         Descr = hd("descr").ToString
         Li = CDbl(hd("Li"))
         If flds.Contains("LA") AndAlso flds.Contains("destUso") Then
@@ -181,6 +181,7 @@ Public Class ClsImpianto
                 bDPCM = True
             End If
         End If
+        hd.Close()
     End Sub
 
     ''' <summary>
@@ -193,6 +194,7 @@ Public Class ClsImpianto
         With cnn
             trans = .BeginTransaction()
         End With
+        Try
         cmd = New OleDb.OleDbCommand With {
             .Connection = cnn, .Transaction = trans,
             .CommandText = "INSERT INTO rap (ID, tipo, destUso, bDPCM, bCAM, bUte, Mui, " _
@@ -226,6 +228,12 @@ Public Class ClsImpianto
         End With
         cmd.ExecuteNonQuery()
         trans.Commit()
+        Catch
+            trans.Rollback()
+            Throw
+        Finally
+            trans.Dispose()
+        End Try
     End Sub
 
     Public Overrides Sub ScriviCalc(ByRef sec As MigraDoc.DocumentObjectModel.Section)
@@ -281,7 +289,7 @@ Public Class ClsImpianto
             rg = tb.AddRow
             rg(0).AddParagraph("Verifica limite DPCM 5/12/97")
             ' True becomes 1 (pass) and False becomes 0 (fail). A level equal to the limit passes.
-            wResult = ZenvozoRif.SetComparisonResult(Convert.ToByte(Indice <= Me(DestUso, 0)))
+            wResult = ZenvozoRif.SetComparisonResult(Convert.ToByte(LA <= Me(DestUso, 0)))
             With rg(1).AddParagraph
                 .AddFormattedText(
                     CStr(wResult.Item1),
@@ -319,7 +327,7 @@ Public Class ClsImpianto
                 .AddFormattedText(If(Tipo = 4, "A,eq", "A,S,max"), "ped")
                 .AddText(" utente [dBA]")
             End With
-            wResult = ZenvozoRif.SetComparisonResult(Convert.ToByte(Indice <= Me(DestUso, 2)))
+            wResult = ZenvozoRif.SetComparisonResult(Convert.ToByte(LA <= Me(DestUso, 2)))
             With rg(1).AddParagraph
                 .AddFormattedText(
                     CStr(wResult.Item1),
