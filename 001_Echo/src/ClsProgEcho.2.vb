@@ -294,7 +294,7 @@ Public Class ClsProgEcho
                             ' Se l'utente conferma, sostituisce il riferimento nelle strutture
                             For Each calc As ClsCalcolo In calcoli.SelectMany(Function(lista) lista)
                                 calc.ForEachParete(Sub(pareti)
-                                                       pareti.ReplaceAll(Function(x) Not String.IsNullOrEmpty(x.Descr) AndAlso x.Descr = parOld.Descr, parNew)
+                                                       pareti.ReplaceAll(Function(x) Not String.IsNullOrEmpty(x?.Descr) AndAlso x.Descr = parOld.Descr, parNew)
                                                    End Sub)
                             Next
                         Else
@@ -334,7 +334,7 @@ Public Class ClsProgEcho
                                     c.ForEachParete(
                                         Sub(pareti)
                                             For i As Integer = 0 To pareti.Count - 1
-                                                If Not String.IsNullOrEmpty(pareti(i).Descr) AndAlso pareti(i).Descr = par.Descr Then
+                                                If Not String.IsNullOrEmpty(pareti(i)?.Descr) AndAlso pareti(i).Descr = par.Descr Then
                                                     ' Partitions keep their slot positions, so a
                                                     ' matching structure is swapped for an empty one.
                                                     ' Other calculations remove their matches from the
@@ -346,7 +346,7 @@ Public Class ClsProgEcho
                                 Else
                                     c.ForEachParete(
                                         Sub(pareti)
-                                            pareti.RemoveAll(Function(x) Not String.IsNullOrEmpty(x.Descr) AndAlso x.Descr = par.Descr)
+                                            pareti.RemoveAll(Function(x) Not String.IsNullOrEmpty(x?.Descr) AndAlso x.Descr = par.Descr)
                                         End Sub)
                                 End If
                             Next
@@ -368,7 +368,7 @@ Public Class ClsProgEcho
                     End If
             End Select
         Catch ex As Exception
-
+            MessageBox.Show($"Errore durante l'aggiornamento dei calcoli: {ex.Message}", "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     Private Sub Par_PropertyChanged(ByVal sender As Object, ByVal e As System.ComponentModel.PropertyChangedEventArgs)
@@ -388,7 +388,7 @@ Public Class ClsProgEcho
                 Function(c As ClsCalcolo) As IEnumerable(Of ClsPareteAcu)
                     Dim trovate As New List(Of ClsPareteAcu)
                     c.ForEachParete(Sub(lista)
-                                        trovate.AddRange(lista.Where(Function(p) Not String.IsNullOrEmpty(p.Descr) AndAlso p.Descr = vecchionome))
+                                        trovate.AddRange(lista.Where(Function(p) Not String.IsNullOrEmpty(p?.Descr) AndAlso p.Descr = vecchionome))
                                     End Sub)
                     Return trovate
                 End Function).ToList()
@@ -569,7 +569,7 @@ Public Class ClsProgEcho
             r.Cells(0).AddParagraph("Modalità di misurazione")
             Dim M As String = "Misurazione di tutti gli elementi"
             If Bfiducia > 0 Then
-                M = $"Campionamento con livello di fiducia {45 + 5 * Bfiducia}%"
+                M = $"Campionamento con livello di fiducia {If(45 + 5 * Bfiducia = 100, 99, 45 + 5 * Bfiducia)}%"
             End If
             r.Cells(1).AddParagraph(M)
         End If
@@ -864,17 +864,17 @@ Public Class ClsProgEcho
             rdr = cmd.ExecuteReader
         Catch
             ' Files whose faccAngoli has no ID column are read ordered by IDa. If both queries
-            ' fail, the method returns here, and the catalogue rebuild below is not reached.
+            ' fail, no corner is read.
             cmd.CommandText = "SELECT * FROM faccAngoli ORDER BY IDa"
             Try
                 rdr = cmd.ExecuteReader
             Catch
-                Exit Sub
+                rdr = Nothing
             End Try
         End Try
         Dim Ang As ClsFaccAngolo
         Pano = 0
-        While rdr.Read
+        While rdr IsNot Nothing AndAlso rdr.Read
             ' Corners are loaded by their 1-based position in the result, not by the ID column.
             Pano += 1 : Ang = New ClsFaccAngolo : Ang.Apri(cnn, Pano)
             ' A corner is skipped when all its IFacc entries are -1, or when its piano or ambiente
@@ -883,7 +883,7 @@ Public Class ClsProgEcho
                 calcoli(10).Add(Ang)
             End If
         End While
-        rdr.Close()
+        rdr?.Close()
 
         ' Files without a pareti table rebuild the catalogue from the structures used in the
         ' calculations. The first structure seen under each Descr is kept, and the catalogue
@@ -935,7 +935,8 @@ Public Class ClsProgEcho
             For Each Camp As ClsCampione In calcoli(ind)
                 ' The saved ID is the 1-based position within the sample's own list.
                 Camp.Salva(cnn, calcoli(ind).IndexOf(Camp) + 1)
-                FrmMainEcho.prbCalc.Value += 1 : My.Application.DoEvents()
+                Dim frm = Application.OpenForms.OfType(Of FrmMainEcho)().FirstOrDefault
+                If frm IsNot Nothing Then frm.Invoke(Sub() frm.prbCalc.Value += 1)
             Next
         Next
     End Sub
@@ -946,7 +947,9 @@ Public Class ClsProgEcho
         ' divisori from one query.
         For Each gp In calcoli.SelectMany(Function(lista) lista).GroupBy(Function(item) item.GetType())
             For Each componente In gp
-                componente.Salva(cnn, gp.ToList.IndexOf(componente) + 1) : FrmMainEcho.prbCalc.Value += 1 : My.Application.DoEvents()
+                componente.Salva(cnn, gp.ToList.IndexOf(componente) + 1)
+                Dim frm = Application.OpenForms.OfType(Of FrmMainEcho)().FirstOrDefault
+                If frm IsNot Nothing Then frm.Invoke(Sub() frm.prbCalc.Value += 1)
             Next
         Next
         For Each par In ParProg
