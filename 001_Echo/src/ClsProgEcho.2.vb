@@ -981,8 +981,8 @@ Public Class ClsProgEcho
                             ' bCAM and bUte keep whatever was assigned before the failure.
                             Try : bDPCM = Convert.ToBoolean(rdr("bDPCM")) : bCAM = Convert.ToBoolean(rdr("bCAM")) : bUte = Convert.ToBoolean(rdr("bUte")) : Catch ex As Exception : bDPCM = True : End Try
                             ApriProg(cnn)
-                        End If : rdr.Close()
-                    End If
+                        End If
+                    End If : rdr.Close()
                 End Sub).ConfigureAwait(False)
         Catch ex As Exception
             MessageBox.Show($"Errore durante l'apertura: {ex.Message}", "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
