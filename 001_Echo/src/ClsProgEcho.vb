@@ -946,6 +946,8 @@ Public Class ClsProgEcho
             Else
                 ApriProg(cnn)
             End If
+        Else
+            DR.Close()
         End If
     End Sub
 
