@@ -454,7 +454,7 @@ Module modEcho
                     ' Altri elementi
                     newRow("colRw") = If(IsDBNull(row("Rw")), 0, CDbl(row("Rw")))
                 End If
-                newRow("colLnw") = If(table.Columns.Contains("Lnw"), CDbl(row("Lnw")), 0)
+                newRow("colLnw") = If(table.Columns.Contains("Lnw") AndAlso Not IsDBNull(row("Lnw")), CDbl(row("Lnw")), 0)
 
                 newTable.Rows.Add(newRow)
                 j += 1
@@ -486,6 +486,7 @@ Module modEcho
             grd.Columns("colMassaSup").DataPropertyName = "colMassaSup"
             grd.Columns("colRw").DataPropertyName = "colRw"
             grd.Columns("colLnw").DataPropertyName = "colLnw"
+            If ImmaginiPresenti Then grd.RowTemplate.Height = 80
 
             ' Assegno DataTable alla griglia
             grd.DataSource = newTable
