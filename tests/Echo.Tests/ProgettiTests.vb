@@ -634,4 +634,26 @@ Public Class ProgettiTests
         Assert.Equal(camp.Xh, letto.Xh)
         Assert.Equal({"Facciata " & n}, Testi(main.TrvProg.Nodes("ndCalc").Nodes("ndD2mn")))
     End Sub
+
+    ' A project file of an older version, with neither the corner-facade table nor the walls table,
+    ' still gets its catalogue from the walls that its calculations use.
+    <Fact>
+    Public Sub ProgettoSenzaAngoliNeParetiRicostruisceIlCatalogo()
+        Avvia()
+        Dim facc As New ClsFacciata With {.Descr = "Facciata nord", .Vol = 45}
+        facc.elementi.Add(New ClsPareteAcu With {.cat = "TPU", .Descr = "Muro in laterizio", .Area = 10})
+        facc.elemAddEst.Add(New ClsPareteAcu) : facc.elemAddInt.Add(New ClsPareteAcu)
+        modEcho.Prog.calcoli(1).Add(facc)
+        modIO.sFile = Ambiente.FileTemp(".echo")
+        Ambiente.Attendi(modIO.SalvaProgEcho())
+        Using cnn As New SQLite.SQLiteConnection("Data Source=" & modIO.sFile)
+            cnn.Open()
+            Call New SQLite.SQLiteCommand("DROP TABLE faccAngoli; DROP TABLE pareti", cnn).ExecuteNonQuery()
+        End Using
+        SQLite.SQLiteConnection.ClearAllPools()
+
+        Ambiente.Attendi(modIO.ApriProgEcho())
+        Assert.Equal("Facciata nord", modEcho.Prog.calcoli(1).Single().Descr)
+        Assert.Equal({"TPU:Muro in laterizio"}, modEcho.Prog.ParProg.Select(Function(x) x.cat & ":" & x.Descr))
+    End Sub
 End Class
