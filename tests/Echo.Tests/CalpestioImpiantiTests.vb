@@ -130,6 +130,23 @@ Public Class CalpestioImpiantiTests
         f.Dispose()
     End Sub
 
+    ' The report checks LA,eq against the DPCM limit (continuous services: 25 dB(A)), as FrmImpianto
+    ' does, and Li,c against the CAM limit (28).
+    <Fact>
+    Public Sub RelazioneImpiantoVerificaDPCMSuLA()
+        Ambiente.Avvia()
+        Dim imp As New ClsImpianto With {.Descr = "Ascensore", .Tipo = 4, .DestUso = 1, .LA = 27, .Li = 20, .bDPCM = True, .bCAM = True}
+        Dim doc As New MigraDoc.DocumentObjectModel.Document
+        imp.ScriviCalc(doc.AddSection())
+        Dim rtf = Ambiente.FileTemp(".rtf")
+        Call New MigraDoc.RtfRendering.RtfDocumentRenderer().Render(doc, rtf, Nothing)
+        Dim testo = IO.File.ReadAllText(rtf)
+        ' The verdict (a tick or a cross) is in the row of its label.
+        Dim esito = Function(voce As String) testo.Substring(testo.IndexOf(voce)).Split({"\row"}, StringSplitOptions.None)(0)
+        Assert.Contains("\u10008", esito("Verifica limite DPCM"))
+        Assert.Contains("\u10004", esito("Verifica limite CAM"))
+    End Sub
+
     ' Continuous (4) and discontinuous (5) services keep their own limits, as FrmRap creates them
     ' (DPCM LA: 25 / 35; CAM Li, intended use 4: 28 / 34).
     <Theory>
