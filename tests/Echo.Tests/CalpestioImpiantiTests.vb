@@ -157,6 +157,20 @@ Public Class CalpestioImpiantiTests
         Assert.Equal({dpcm, cam}, {nuovo(4, 0), nuovo(4, 1)})
     End Sub
 
+    ' A duplicate keeps the laboratory Kij (BKijLab 1) that the calculation uses, so its levels are
+    ' the original's.
+    <Fact>
+    Public Sub CopiaCalpestioConKijDiLaboratorio()
+        Dim calp As New ClsCalpestio(3) With {.Descr = "Solaio", .BKijLab = 1, .Vol = 50}
+        calp.par(0) = New ClsPareteAcu With {.Descr = "Solaio 300", .MassaSup = 300, .Area = 20, .Rw = 55, .Lnw = 78}
+        calp.par(5) = New ClsPareteAcu With {.Descr = "Parete 300", .MassaSup = 300, .Rw = 50}
+        calp.giunto(1).Lungh = 5
+        calp.Kij(1, 3) = 12
+        calp.CalcIndice()
+        Dim copia = calp.Clone()
+        Assert.Equal({calp.Indice, calp.DnTw, calp.ULw}, {copia.Indice, copia.DnTw, copia.ULw})
+    End Sub
+
     ' What FrmCalpestio checks before it takes input: a junction type, an element with Rw, an area.
     <Fact>
     Public Sub CalpestioRifiutaDatiMancanti()
