@@ -779,7 +779,7 @@ Public Class ClsUnitaImm
             Dim sTmp As String = "Misurazione di tutti gli elementi"
             If Bfiducia > 0 Then
                 ' Example: Bfiducia 9 gives 90%.
-                sTmp = "Campionamento con livello di fiducia " & 45 + 5 * Bfiducia & "%"
+                sTmp = "Campionamento con livello di fiducia " & If(45 + 5 * Bfiducia = 100, 99, 45 + 5 * Bfiducia) & "%"
             End If
             row(1).AddParagraph(sTmp)
         End If
