@@ -28,7 +28,7 @@ Public Module ZenvozoUtil
         Return ChrW(0)
     End Function
 
-    ''' <summary>Apre un file o un indirizzo con il programma del sistema: Mono 6.8 rifiuta Process.Start di un documento o indirizzo (mono issue 19836), lì passa da xdg-open.</summary>
+    ''' <summary>Apre un file o un indirizzo con il programma del sistema: Mono 6.8 rifiuta Process.Start di un documento o indirizzo, lì passa da xdg-open.</summary>
     Public Sub ApriConSistema(s As String)
         If Type.GetType("Mono.Runtime") Is Nothing Then Process.Start(s) Else Process.Start("xdg-open", """" & s & """")
     End Sub

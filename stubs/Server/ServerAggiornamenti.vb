@@ -1,4 +1,4 @@
-' Stand-in for the update server, which cannot be had here (design.md §4.4): it knows no newer version.
+' Stand-in for the update server, which cannot be had here: it knows no newer version.
 Namespace Server
 
     Public NotInheritable Class ServerAggiornamenti

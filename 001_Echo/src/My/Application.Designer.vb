@@ -3,7 +3,7 @@ Option Explicit On
 
 Namespace My
 
-    ' The start (design.md §3): FrmSplash is the main form; the program ends when the last form closes.
+    ' The start: FrmSplash is the main form; the program ends when the last form closes.
     Partial Friend Class MyApplication
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>
