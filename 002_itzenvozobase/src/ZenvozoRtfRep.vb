@@ -2,7 +2,6 @@ Imports System.IO
 Imports System.Windows.Forms.DataVisualization.Charting
 Imports MigraDoc.DocumentObjectModel
 Imports MigraDoc.DocumentObjectModel.Tables
-Imports GdiImage = System.Drawing.Image
 
 ''' <summary>
 ''' Elementi comuni delle relazioni (MigraDoc): colore delle intestazioni, tabella a due colonne, immagini e grafici.
@@ -26,7 +25,7 @@ Public Module ZenvozoRtfRep
 
     ''' <summary>Aggiunge al paragrafo l'immagine, con il lato maggiore di dimensione cm, e allinea il paragrafo.
     ''' L'immagine è salvata in un file PNG temporaneo, letto quando il documento viene reso.</summary>
-    Public Sub AddImageToParagraph(img As GdiImage, par As Paragraph, dimensione As Double, allineamento As ParagraphAlignment)
+    Public Sub AddImageToParagraph(img As Image, par As Paragraph, dimensione As Double, allineamento As ParagraphAlignment)
         Dim sFile As String = Path.Combine(Path.GetTempPath(), "zvz" & Guid.NewGuid.ToString("N") & ".png")
         img.Save(sFile, System.Drawing.Imaging.ImageFormat.Png)
         Dim im = par.AddImage(sFile)
@@ -36,11 +35,11 @@ Public Module ZenvozoRtfRep
     End Sub
 
     ''' <summary>Immagine del grafico, alla sua dimensione.</summary>
-    Public Function ChartToImage(chart As Chart) As GdiImage
+    Public Function ChartToImage(chart As Chart) As Image
         Dim ms As New MemoryStream
         chart.SaveImage(ms, ChartImageFormat.Png)
         ms.Position = 0
-        Return GdiImage.FromStream(ms)
+        Return Image.FromStream(ms)
     End Function
 
 End Module
