@@ -214,9 +214,9 @@ Public Class ClsPareteAcu
             dr("orientDescr") = modEcho.CatMapDescr(orient).Replace(" utente", "")
         Next
         Try
-            ' Message 11 is WM_SETREDRAW. Redraw is off while the grid is rebound and is turned
+            ' Redraw is off while the grid is rebound and is turned
             ' back on in Finally, even if binding fails.
-            ZenvozoForm.SendMessage(grdImp.Handle, 11, False, 0)
+            ZenvozoForm.SendMessage(grdImp.Handle, WM_SETREDRAW, False, 0)
             grdImp.SuspendLayout()
             grdImp.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.None
             grdImp.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing
@@ -238,7 +238,7 @@ Public Class ClsPareteAcu
         Finally
 
             grdImp.ResumeLayout()
-            ZenvozoForm.SendMessage(grdImp.Handle, 11, True, 0)
+            ZenvozoForm.SendMessage(grdImp.Handle, WM_SETREDRAW, True, 0)
             grdImp.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders
             grdImp.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.EnableResizing
             grdImp.AutoResizeRowHeadersWidth(DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders)

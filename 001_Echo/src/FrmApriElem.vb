@@ -118,9 +118,9 @@ Public Class FrmApriElem
         End Try
         grdElem.DataSource = Nothing
         Try
-            ' Message 11 is WM_SETREDRAW. It stops grid painting while the new table is bound, and
+            ' WM_SETREDRAW stops grid painting while the new table is bound, and
             ' the Finally block turns painting back on.
-            ZenvozoForm.SendMessage(grdElem.Handle, 11, False, 0)
+            ZenvozoForm.SendMessage(grdElem.Handle, WM_SETREDRAW, False, 0)
             grdElem.SuspendLayout()
             grdElem.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.None
             grdElem.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing
@@ -134,7 +134,7 @@ Public Class FrmApriElem
             btnApri.Enabled = False
             btnElim.Enabled = False
             grdElem.ResumeLayout()
-            ZenvozoForm.SendMessage(grdElem.Handle, 11, True, 0)
+            ZenvozoForm.SendMessage(grdElem.Handle, WM_SETREDRAW, True, 0)
             grdElem.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders
             grdElem.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.AutoSizeToAllHeaders
             grdElem.Refresh()

@@ -278,7 +278,7 @@ Module modEcho
 
         Try
             '' Carica la griglia mediante l'oggetto datatable generato dinamicamente
-            ZenvozoForm.SendMessage(grd.Handle, 11, False, 0)
+            ZenvozoForm.SendMessage(grd.Handle, WM_SETREDRAW, False, 0)
             grd.SuspendLayout()
             grd.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing
             grd.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.None
@@ -299,7 +299,7 @@ Module modEcho
             grd.DataSource = Nothing
         Finally
             grd.ResumeLayout()
-            ZenvozoForm.SendMessage(grd.Handle, 11, True, 0)
+            ZenvozoForm.SendMessage(grd.Handle, WM_SETREDRAW, True, 0)
 
             If hasDataImg Then
                 grd.Columns("colImg").Visible = True

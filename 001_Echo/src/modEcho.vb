@@ -467,7 +467,7 @@ Module modEcho
         Try
 
             ' WM_SETREDRAW
-            it.zenvozo.base.ZenvozoForm.SendMessage(grd.Handle, 11, False, 0)
+            it.zenvozo.base.ZenvozoForm.SendMessage(grd.Handle, it.zenvozo.base.ZenvozoForm.WM_SETREDRAW, False, 0)
             grd.SuspendLayout()
 
             grd.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing
@@ -499,7 +499,7 @@ Module modEcho
             ' Redraw is turned back on in Finally, so the grid is not left frozen when binding
             ' throws.
             grd.ResumeLayout()
-            it.zenvozo.base.ZenvozoForm.SendMessage(grd.Handle, 11, True, 0)
+            it.zenvozo.base.ZenvozoForm.SendMessage(grd.Handle, it.zenvozo.base.ZenvozoForm.WM_SETREDRAW, True, 0)
 
             If ImmaginiPresenti Then
 

@@ -29,7 +29,6 @@ Partial Public Class FrmImportaDB
         {"materiali", ("Materiali", New Action() {AddressOf CaricaMat, AddressOf ImportaMat})},
         {"colori", ("Rivestimenti esterni", New Action() {AddressOf CaricaCol, AddressOf ImportaCol})}
     }
-    Protected Const WM_SETREDRAW As Integer = 11
 
     Public Sub New()
 

@@ -45,13 +45,15 @@ Public Module ZenvozoForm
         frm.Location = Point.Empty
     End Sub
 
+    Public Const WM_SETREDRAW As Integer = 11
+
     ''' <summary>
     ''' Equivalente gestito del messaggio WM_SETREDRAW: False sospende il layout del controllo, True lo riprende e lo ridisegna.
     ''' Gli altri messaggi non sono gestiti.
     ''' </summary>
     Public Function SendMessage(hWnd As IntPtr, wMsg As Integer, wParam As Boolean, lParam As Integer) As Integer
         Dim ctl As Control = Control.FromHandle(hWnd)
-        If ctl Is Nothing OrElse wMsg <> 11 Then Return 0 ' 11 = WM_SETREDRAW
+        If ctl Is Nothing OrElse wMsg <> WM_SETREDRAW Then Return 0
         If wParam Then
             ctl.ResumeLayout(True)
             ctl.Refresh()
