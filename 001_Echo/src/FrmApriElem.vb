@@ -273,7 +273,7 @@ Public Class FrmApriElem
         r.HeaderCell.Value = id
     End Sub
 
-    Private Sub GrdPar_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles grdElem.CurrentCellDirtyStateChanged, grdElem.CellContentClick
+    Private Sub GrdElem_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles grdElem.CurrentCellDirtyStateChanged, grdElem.CellContentClick
         ' Reacts only to the tick column. Committing at once makes the new value visible to the
         ' count below without waiting for the cell to lose focus. Mono raises only
         ' CellContentClick for a tick, and never marks the cell dirty.
