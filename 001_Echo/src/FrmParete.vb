@@ -471,9 +471,9 @@ Public Class FrmParete
     Private Sub GrdStrati_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles GrdStrati.CellEndEdit
         If e.ColumnIndex <> 2 OrElse e.RowIndex < 0 Then Exit Sub
         With Me.GrdStrati.Rows(e.RowIndex).Cells(e.ColumnIndex)
-            Dim O = .Value
-            ValCella(O, 0, 1000, 0)
-            .Value = O
+            Dim valore = .Value
+            ValCella(valore, 0, 1000, 0)
+            .Value = valore
             parete.materiali(e.RowIndex).Spess = Val(VirgPunto(Me.GrdStrati.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString))
             AggiornaDati()
             ' AggiornaDati rebuilt every row, so the edited cell is made current again.

@@ -371,9 +371,9 @@ Public Class UcParete
     Private Sub GrdStrati_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles grdStrati.CellEndEdit
         If e.ColumnIndex <> 2 OrElse e.RowIndex < 0 Then Exit Sub
         Dim nr = CInt(grdStrati.Rows(e.RowIndex).HeaderCell.Value)
-        Dim O = grdStrati.Rows(e.RowIndex).Cells(2).Value
-        ZenvozoForm.ValCella(O, 0, 1000, 0)
-        parete.materiali(nr - 1).Spess = Val(O)
+        Dim valore = grdStrati.Rows(e.RowIndex).Cells(2).Value
+        ZenvozoForm.ValCella(valore, 0, 1000, 0)
+        parete.materiali(nr - 1).Spess = Val(valore)
         ' Rebuilding the rows inside the edit event is not allowed, so it waits for the event to end.
         BeginInvoke(Sub()
                         AggiornaDati()
