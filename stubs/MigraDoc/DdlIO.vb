@@ -70,7 +70,7 @@ Namespace MigraDoc.DocumentObjectModel.IO
             End Using
         End Sub
 
-        Friend Sub New(text As String, dummy As Boolean)
+        Friend Sub New(text As String)
             mText = text
         End Sub
 

@@ -120,7 +120,7 @@ Namespace MigraDoc.Rendering.Forms
                 Return If(mDoc Is Nothing, "", DOM.IO.DdlWriter.WriteToString(mDoc))
             End Get
             Set(value As String)
-                Document = New DOM.IO.DdlReader(value, True).ReadDocument()
+                Document = New DOM.IO.DdlReader(value).ReadDocument()
             End Set
         End Property
 
