@@ -163,13 +163,13 @@ Namespace MigraDoc.Rendering
             For Each kv In f.Vals : d("F." & kv.Key) = kv.Value : Next
         End Sub
 
-        Friend Function Gv(d As Dictionary(Of String, Object), k As String, def As Object) As Object
+        Friend Function ValueOr(d As Dictionary(Of String, Object), k As String, def As Object) As Object
             Dim o As Object = Nothing
             Return If(d.TryGetValue(k, o), o, def)
         End Function
 
         Friend Function Pt(d As Dictionary(Of String, Object), k As String, Optional def As Double = 0) As Double
-            Dim o = Gv(d, k, Nothing)
+            Dim o = ValueOr(d, k, Nothing)
             Return If(o Is Nothing, def, If(TypeOf o Is DOM.Unit, CType(o, DOM.Unit).Point, CDbl(o)))
         End Function
 
@@ -183,12 +183,12 @@ Namespace MigraDoc.Rendering
         End Function
 
         Friend Function Spec(d As Dictionary(Of String, Object)) As FontSpec
-            Dim name = CStr(Gv(d, "F.Name", "Arial"))
+            Dim name = CStr(ValueOr(d, "F.Name", "Arial"))
             Dim size = Pt(d, "F.Size", 10)
-            Dim subs = CBool(Gv(d, "F.Subscript", False))
-            Return New FontSpec With {.Family = DejaVuFonts.Family(name), .Bold = CBool(Gv(d, "F.Bold", False)), .Italic = CBool(Gv(d, "F.Italic", False)),
+            Dim subs = CBool(ValueOr(d, "F.Subscript", False))
+            Return New FontSpec With {.Family = DejaVuFonts.Family(name), .Bold = CBool(ValueOr(d, "F.Bold", False)), .Italic = CBool(ValueOr(d, "F.Italic", False)),
                 .Size = If(subs, size * 0.66, size), .Dy = If(subs, size * 0.18, 0), .Sym = name.Equals("Symbol", StringComparison.OrdinalIgnoreCase),
-                .Col = CType(Gv(d, "F.Color", DOM.Colors.Black), DOM.Color)}
+                .Col = CType(ValueOr(d, "F.Color", DOM.Colors.Black), DOM.Color)}
         End Function
 
         ''' <summary>Size of a picture: the size set, the other side in proportion, else its natural size.</summary>
@@ -299,7 +299,7 @@ Namespace MigraDoc.Rendering
             For Each o In src : dst.Add(o.Moved(dx, dy)) : Next
         End Sub
 
-        Private Shared Function HF(sec As DOM.Section, part As String, prev As DOM.HeaderFooter) As DOM.HeaderFooter
+        Private Shared Function HeaderFooterOf(sec As DOM.Section, part As String, prev As DOM.HeaderFooter) As DOM.HeaderFooter
             Dim hs = sec.HasPart(part)
             Dim h = If(hs Is Nothing, Nothing, CType(hs.HasPart("Primary"), DOM.HeaderFooter))
             Return If(h IsNot Nothing AndAlso h.Elements.Count > 0, h, prev)
@@ -310,8 +310,8 @@ Namespace MigraDoc.Rendering
                 Ps = New DOM.PageSetup
                 For Each kv In Doc.DefaultPageSetup.Vals : Ps.Vals(kv.Key) = kv.Value : Next
                 For Each kv In sec.PageSetup.Vals : Ps.Vals(kv.Key) = kv.Value : Next
-                Hdr = HF(sec, "Headers", Hdr)
-                Ftr = HF(sec, "Footers", Ftr)
+                Hdr = HeaderFooterOf(sec, "Headers", Hdr)
+                Ftr = HeaderFooterOf(sec, "Footers", Ftr)
                 Left = Ps.LeftMargin.Point : Width = LPage.A4W - Left - Ps.RightMargin.Point
                 NewPage()
                 Dim brk = False
@@ -478,8 +478,8 @@ Namespace MigraDoc.Rendering
             Dim toks As New List(Of Tok)
             Flatten(par, d, toks, pageNo)
             Dim res As New List(Of LLine)
-            Dim al = CInt(Gv(d, "Alignment", 0))
-            Dim tabs = CType(Gv(d, "Tabs", New List(Of Double)), List(Of Double))
+            Dim al = CInt(ValueOr(d, "Alignment", 0))
+            Dim tabs = CType(ValueOr(d, "Tabs", New List(Of Double)), List(Of Double))
             Dim baseF = Spec(d)
             Dim cur As New List(Of Tuple(Of Tok, Double, Integer))
             Dim x As Double = 0, gaps = 0

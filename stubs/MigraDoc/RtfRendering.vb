@@ -23,10 +23,10 @@ Namespace MigraDoc.RtfRendering
                 Dim ps As New DOM.PageSetup
                 For Each kv In doc.DefaultPageSetup.Vals : ps.Vals(kv.Key) = kv.Value : Next
                 For Each kv In sec.PageSetup.Vals : ps.Vals(kv.Key) = kv.Value : Next
-                sb.Append(If(first, "", "\sect")).Append("\sectd\sbkpage\pgwsxn11906\pghsxn16838\marglsxn").Append(Tw(ps.LeftMargin.Point)) _
-                  .Append("\margrsxn").Append(Tw(ps.RightMargin.Point)).Append("\margtsxn").Append(Tw(ps.TopMargin.Point)) _
-                  .Append("\margbsxn").Append(Tw(ps.BottomMargin.Point)).Append("\headery").Append(Tw(ps.HeaderDistance.Point)) _
-                  .Append("\footery").Append(Tw(ps.FooterDistance.Point)).Append(vbCrLf)
+                sb.Append(If(first, "", "\sect")).Append("\sectd\sbkpage\pgwsxn11906\pghsxn16838\marglsxn").Append(Twips(ps.LeftMargin.Point)) _
+                  .Append("\margrsxn").Append(Twips(ps.RightMargin.Point)).Append("\margtsxn").Append(Twips(ps.TopMargin.Point)) _
+                  .Append("\margbsxn").Append(Twips(ps.BottomMargin.Point)).Append("\headery").Append(Twips(ps.HeaderDistance.Point)) _
+                  .Append("\footery").Append(Twips(ps.FooterDistance.Point)).Append(vbCrLf)
                 first = False
                 For Each hf In {"Headers|header|Header", "Footers|footer|Footer"}
                     Dim k = hf.Split("|"c), hs = sec.HasPart(k(0))
@@ -47,16 +47,16 @@ Namespace MigraDoc.RtfRendering
             IO.File.WriteAllText(file, head.ToString() & sb.ToString() & "}", Encoding.ASCII)
         End Sub
 
-        Private Shared Function Tw(pt As Double) As Integer
+        Private Shared Function Twips(pt As Double) As Integer
             Return CInt(Math.Round(pt * 20))
         End Function
 
-        Private Function FI(name As String) As Integer
+        Private Function FontIndex(name As String) As Integer
             If Not mFonts.Contains(name) Then mFonts.Add(name)
             Return mFonts.IndexOf(name)
         End Function
 
-        Private Function CI(c As DOM.Color) As Integer
+        Private Function ColorIndex(c As DOM.Color) As Integer
             Dim k = mCols.FindIndex(Function(x) x.R = c.R AndAlso x.G = c.G AndAlso x.B = c.B)
             If k < 0 Then mCols.Add(c) : k = mCols.Count - 1
             Return k + 1
@@ -81,12 +81,12 @@ Namespace MigraDoc.RtfRendering
         End Function
 
         ''' <summary>Character formatting of a run, in full.</summary>
-        Private Function RP(d As Dictionary(Of String, Object)) As String
-            Dim name = CStr(Gv(d, "F.Name", "Arial"))
+        Private Function RunFormat(d As Dictionary(Of String, Object)) As String
+            Dim name = CStr(ValueOr(d, "F.Name", "Arial"))
             If name.Equals("Symbol", StringComparison.OrdinalIgnoreCase) Then name = "Arial"
-            Return "\f" & FI(name) & "\fs" & CInt(Pt(d, "F.Size", 10) * 2) & If(CBool(Gv(d, "F.Bold", False)), "\b", "\b0") &
-                If(CBool(Gv(d, "F.Italic", False)), "\i", "\i0") & If(CBool(Gv(d, "F.Subscript", False)), "\sub", "\nosupersub") &
-                "\cf" & CI(CType(Gv(d, "F.Color", DOM.Colors.Black), DOM.Color)) & " "
+            Return "\f" & FontIndex(name) & "\fs" & CInt(Pt(d, "F.Size", 10) * 2) & If(CBool(ValueOr(d, "F.Bold", False)), "\b", "\b0") &
+                If(CBool(ValueOr(d, "F.Italic", False)), "\i", "\i0") & If(CBool(ValueOr(d, "F.Subscript", False)), "\sub", "\nosupersub") &
+                "\cf" & ColorIndex(CType(ValueOr(d, "F.Color", DOM.Colors.Black), DOM.Color)) & " "
         End Function
 
         Private Shared Function Expand(els As IEnumerable(Of DOM.DocumentObject)) As List(Of DOM.DocumentObject)
@@ -120,17 +120,17 @@ Namespace MigraDoc.RtfRendering
         Private Sub Par(p As DOM.Paragraph, d As Dictionary(Of String, Object), level As Integer, endKw As String, img As DOM.Shapes.Image)
             sb.Append("\pard\plain").Append(If(level > 0, "\intbl", "")).Append(If(level > 1, "\itap" & level, "")).Append(If(mKeepN, "\keepn", ""))
             If mBreak AndAlso level = 0 Then sb.Append("\pagebb") : mBreak = False
-            sb.Append({"\ql", "\qc", "\qr", "\qj"}(CInt(Gv(d, "Alignment", 0)))).Append("\sb").Append(Tw(Pt(d, "SpaceBefore"))) _
-              .Append("\sa").Append(Tw(Pt(d, "SpaceAfter")))
-            For Each t In CType(Gv(d, "Tabs", New List(Of Double)), List(Of Double)) : sb.Append("\tx").Append(Tw(t)) : Next
-            sb.Append(RP(d))
+            sb.Append({"\ql", "\qc", "\qr", "\qj"}(CInt(ValueOr(d, "Alignment", 0)))).Append("\sb").Append(Twips(Pt(d, "SpaceBefore"))) _
+              .Append("\sa").Append(Twips(Pt(d, "SpaceAfter")))
+            For Each t In CType(ValueOr(d, "Tabs", New List(Of Double)), List(Of Double)) : sb.Append("\tx").Append(Twips(t)) : Next
+            sb.Append(RunFormat(d))
             If p IsNot Nothing Then Inl(p, d)
             If img IsNot Nothing Then Pict(img)
             sb.Append(endKw).Append(vbCrLf)
         End Sub
 
         Private Sub Inl(c As DOM.DocumentObject, d As Dictionary(Of String, Object))
-            Dim sym = CStr(Gv(d, "F.Name", "")).Equals("Symbol", StringComparison.OrdinalIgnoreCase)
+            Dim sym = CStr(ValueOr(d, "F.Name", "")).Equals("Symbol", StringComparison.OrdinalIgnoreCase)
             For Each el In c.Elems
                 If TypeOf el Is DOM.Text Then
                     Dim s = CType(el, DOM.Text).Content
@@ -140,7 +140,7 @@ Namespace MigraDoc.RtfRendering
                     Dim d2 As New Dictionary(Of String, Object)(d)
                     If ft.Style <> "" Then ApplyStyle(mDoc, ft.Style, d2, False)
                     ApplyFont(d2, ft.HasPart("Font"))
-                    sb.Append("{").Append(RP(d2))
+                    sb.Append("{").Append(RunFormat(d2))
                     Inl(ft, d2)
                     sb.Append("}")
                 ElseIf TypeOf el Is DOM.Shapes.Image Then
@@ -157,7 +157,7 @@ Namespace MigraDoc.RtfRendering
             Dim w As Double, h As Double
             ImgSize(im, d, w, h)
             sb.Append("{\pict").Append(If(d.IsJpeg, "\jpegblip", "\pngblip")).Append("\picw").Append(d.PxW).Append("\pich").Append(d.PxH) _
-              .Append("\picwgoal").Append(Tw(w)).Append("\pichgoal").Append(Tw(h)).Append(vbCrLf)
+              .Append("\picwgoal").Append(Twips(w)).Append("\pichgoal").Append(Twips(h)).Append(vbCrLf)
             For i = 0 To d.Bytes.Length - 1
                 sb.Append(d.Bytes(i).ToString("x2"))
                 If i Mod 64 = 63 Then sb.Append(vbCrLf)
@@ -187,11 +187,11 @@ Namespace MigraDoc.RtfRendering
                     Dim bw = BorderOf(objs)
                     For Each s In {"t", "l", "b", "r"}
                         If bw = 0 Then Exit For
-                        defs.Append("\clbrdr").Append(s).Append("\brdrs\brdrw").Append(Math.Min(75, Tw(bw))).Append("\brdrcf").Append(CI(DOM.Colors.Black))
+                        defs.Append("\clbrdr").Append(s).Append("\brdrs\brdrw").Append(Math.Min(75, Twips(bw))).Append("\brdrcf").Append(ColorIndex(DOM.Colors.Black))
                     Next
                     Dim sh = ShadingOf(objs)
-                    If sh.A > 0 Then defs.Append("\clcbpat").Append(CI(sh))
-                    defs.Append("\cellx").Append(Tw(cx(c + p.CS)))
+                    If sh.A > 0 Then defs.Append("\clcbpat").Append(ColorIndex(sh))
+                    defs.Append("\cellx").Append(Twips(cx(c + p.CS)))
                 Next
                 If level = 1 Then sb.Append(defs).Append(vbCrLf)
                 For Each p In cells
