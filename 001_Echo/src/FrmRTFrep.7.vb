@@ -221,9 +221,9 @@ Partial Public Class FrmRTFrep
         ' ChrRw belongs to the form and is reused, so old series are cleared before the new one is
         ' built.
         ChrRw.Series.Clear()
-        Dim sBico As Series = ChrRw.Series.Add("Rw")
-        sBico.ChartType = SeriesChartType.Line
-        sBico.BorderWidth = 2
+        Dim serieRw As Series = ChrRw.Series.Add("Rw")
+        serieRw.ChartType = SeriesChartType.Line
+        serieRw.BorderWidth = 2
 
         Dim li As New List(Of String)
         Dim lc As New List(Of String)
@@ -240,7 +240,7 @@ Partial Public Class FrmRTFrep
             If TypeOf v Is Double Then
                 Dim dp As New System.Windows.Forms.DataVisualization.Charting.DataPoint
                 dp.SetValueXY(li.Last, parete.acu.R(c3))
-                sBico.Points.Add(dp)
+                serieRw.Points.Add(dp)
             End If
         Next
         ChrRw.SaveImage(My.Computer.FileSystem.SpecialDirectories.Temp & "\pareteChr.png", ChartImageFormat.Png)

@@ -179,19 +179,19 @@ Partial Class FrmRTFrep
                 ' If several rows match, the last one read wins. If none match, ImgPath keeps the
                 ' side picture set above.
                 If calp.giunto(2).Tipo = 100 Then
-                    Using cmdutn As New SQLiteCommand("SELECT ID,azienda FROM giunti " & "WHERE testo = @testo", ZenvozoIO.connUte)
+                    Using cmdGiunto As New SQLiteCommand("SELECT ID,azienda FROM giunti " & "WHERE testo = @testo", ZenvozoIO.connUte)
                     ' A missing description is sent as an empty string, so the parameter is never
                     ' null.
-                    cmdutn.Parameters.AddWithValue("@testo", If(calp.giunto(2).Descr, ""))
-                    Using rutnn As SQLiteDataReader = cmdutn.ExecuteReader()
-                    Dim gidb As Integer
-                    Dim aziend As String
-                    While rutnn.Read()
-                        gidb = rutnn("ID")
-                        aziend = rutnn("azienda").ToString
-                        ImgPath = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Software ZENVOZO\ECHO\GIUNTI\" & aziend & "\" & gidb.ToString & ".jpg"
+                    cmdGiunto.Parameters.AddWithValue("@testo", If(calp.giunto(2).Descr, ""))
+                    Using readerGiunto As SQLiteDataReader = cmdGiunto.ExecuteReader()
+                    Dim idGiunto As Integer
+                    Dim azienda As String
+                    While readerGiunto.Read()
+                        idGiunto = readerGiunto("ID")
+                        azienda = readerGiunto("azienda").ToString
+                        ImgPath = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Software ZENVOZO\ECHO\GIUNTI\" & azienda & "\" & idGiunto.ToString & ".jpg"
                     End While
-                    rutnn.Close()
+                    readerGiunto.Close()
                     End Using
                     End Using
                 Else
@@ -201,8 +201,8 @@ Partial Class FrmRTFrep
                 ImgPath = My.Resources.Image_error.ToString
             End Try
             Dim cp2 As Paragraph = row(2).AddParagraph()
-            Dim shg4 As MigraDoc.DocumentObjectModel.Shapes.Image = cp2.AddImage(ImgPath)
-            shg4.Height = "1.4cm"
+            Dim imgGiunto As MigraDoc.DocumentObjectModel.Shapes.Image = cp2.AddImage(ImgPath)
+            imgGiunto.Height = "1.4cm"
             cp2.Format.Alignment = ParagraphAlignment.Center
             If calp.giunto(2).Descr IsNot Nothing Then
                 row(3).AddParagraph(calp.giunto(2).Descr)
@@ -229,17 +229,17 @@ Partial Class FrmRTFrep
                     If calp.giunto(i).Tipo = 100 Then
                         ' Same lookup as for junction 2. It runs once per junction inside the
                         ' loop.
-                        Using cmdutn As New SQLiteCommand("SELECT ID,azienda FROM giunti " & "WHERE testo = @testo", ZenvozoIO.connUte)
-                        cmdutn.Parameters.AddWithValue("@testo", If(calp.giunto(i).Descr, ""))
-                        Using rutnn As SQLiteDataReader = cmdutn.ExecuteReader()
-                        Dim gidb As Integer
-                        Dim aziend As String
-                        While rutnn.Read()
-                            gidb = rutnn("ID")
-                            aziend = rutnn("azienda").ToString
-                            ImgPath = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Software ZENVOZO\ECHO\GIUNTI\" & aziend & "\" & gidb.ToString & ".jpg"
+                        Using cmdGiunto As New SQLiteCommand("SELECT ID,azienda FROM giunti " & "WHERE testo = @testo", ZenvozoIO.connUte)
+                        cmdGiunto.Parameters.AddWithValue("@testo", If(calp.giunto(i).Descr, ""))
+                        Using readerGiunto As SQLiteDataReader = cmdGiunto.ExecuteReader()
+                        Dim idGiunto As Integer
+                        Dim azienda As String
+                        While readerGiunto.Read()
+                            idGiunto = readerGiunto("ID")
+                            azienda = readerGiunto("azienda").ToString
+                            ImgPath = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Software ZENVOZO\ECHO\GIUNTI\" & azienda & "\" & idGiunto.ToString & ".jpg"
                         End While
-                        rutnn.Close()
+                        readerGiunto.Close()
                         End Using
                         End Using
                     Else
@@ -249,8 +249,8 @@ Partial Class FrmRTFrep
                     ImgPath = My.Resources.Image_error.ToString
                 End Try
                 Dim cp2 As Paragraph = row(2).AddParagraph()
-                Dim shg7 As MigraDoc.DocumentObjectModel.Shapes.Image = cp2.AddImage(ImgPath)
-                shg7.Height = "1.4cm"
+                Dim imgGiunto As MigraDoc.DocumentObjectModel.Shapes.Image = cp2.AddImage(ImgPath)
+                imgGiunto.Height = "1.4cm"
                 cp2.Format.Alignment = ParagraphAlignment.Center
                 If calp.giunto(i).Descr IsNot Nothing Then
                     row(3).AddParagraph(calp.giunto(i).Descr)
