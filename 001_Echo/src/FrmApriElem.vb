@@ -277,7 +277,7 @@ Public Class FrmApriElem
         ' Reacts only to the tick column. Committing at once makes the new value visible to the
         ' count below without waiting for the cell to lose focus. Mono raises only
         ' CellContentClick for a tick, and never marks the cell dirty.
-        If (grdElem.CurrentCell.RowIndex < 0 OrElse grdElem.CurrentCell.ColumnIndex < 2) OrElse grdElem.CurrentCell.ColumnIndex <> 2 Then Return
+        If grdElem.CurrentCell.RowIndex < 0 OrElse grdElem.CurrentCell.ColumnIndex <> 2 Then Return
         grdElem.CommitEdit(DataGridViewDataErrorContexts.Commit)
         Dim vis As Integer = grdElem.Rows.Cast(Of DataGridViewRow).Count(Function(r As DataGridViewRow) Convert.ToBoolean(r.Cells(2).Value))
         btnApri.Enabled = (vis > 0)

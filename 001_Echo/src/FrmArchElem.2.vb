@@ -883,13 +883,12 @@ Public Class FrmArchElem
     End Sub
 
     Private Sub GrdElem_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles GrdElem.CurrentCellDirtyStateChanged, GrdElem.CellContentClick
-        ' Column 8 is colChk, the ninth column in the designer order. The edit is committed at
-        ' once so the checked count below already includes the click. Otherwise the checkbox value
-        ' would only commit when the cell is left. Mono raises only CellContentClick for a tick,
-        ' and never marks the cell dirty.
-        If GrdElem.CurrentCell.RowIndex >= 0 AndAlso GrdElem.CurrentCell.ColumnIndex >= 8 AndAlso GrdElem.CurrentCell.ColumnIndex = 8 Then
+        ' The edit is committed at once so the checked count below already includes the click.
+        ' Otherwise the checkbox value would only commit when the cell is left. Mono raises only
+        ' CellContentClick for a tick, and never marks the cell dirty.
+        If GrdElem.CurrentCell.RowIndex >= 0 AndAlso GrdElem.CurrentCell.ColumnIndex = colChk.Index Then
             GrdElem.CommitEdit(DataGridViewDataErrorContexts.Commit)
-            Dim Righe As Integer = (GrdElem.Rows.Cast(Of DataGridViewRow)().Where(Function(x) Convert.ToBoolean(x.Cells(8).Value))).Count
+            Dim Righe As Integer = (GrdElem.Rows.Cast(Of DataGridViewRow)().Where(Function(x) Convert.ToBoolean(x.Cells(colChk.Index).Value))).Count
             btnElim.Enabled = (cat.EndsWith("A") OrElse cat.EndsWith("U")) AndAlso Righe > 0
             btnApriMany.Enabled = Righe > 0
             btnApri1.Enabled = Righe = 1
