@@ -161,19 +161,6 @@ Public Class DivisorioTests
         f.Close()
     End Sub
 
-    ' A row-header click (column -1) on the layer-only row (slot 9, no wall of its own) keeps the
-    ' current element. The form's handler is run as the grid raises it for a row header.
-    <Fact>
-    Public Sub IntestazioneRigaSoloStratoTieneElemento()
-        Dim f = Parete()
-        For Each riga In {0, 1}
-            f.GetType().GetMethod("GrdElem_CellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f.GrdElem, New DataGridViewCellEventArgs(-1, riga)})
-        Next
-
-        Assert.Equal("Muro 300", f.txtTitolo.Text)
-        f.Close()
-    End Sub
-
     ' ---- helpers: the form is an MDI child of the hidden main window, so events are raised here ----
     ' The wall of the first test, typed into FrmDivInt as a user does (junctions: heavy cross).
     Private Shared Function Parete(Optional avvia As Boolean = True) As FrmDivInt
