@@ -3,7 +3,7 @@ Imports System.Data.SQLite
 Imports Echo
 Imports Xunit
 
-' Jobs 22-24: impact noise (FrmCalpestio, FrmDeltaLw, FrmCcalp) and services noise (FrmImpianto).
+' Impact noise (FrmCalpestio, FrmDeltaLw, FrmCcalp) and services noise (FrmImpianto).
 Public Class CalpestioImpiantiTests
     Private Shared errDialogo As Exception
     Private Shared ReadOnly timer As New Timer With {.Interval = 50}

@@ -43,7 +43,7 @@ Public Class FacciataTests
     End Function
 
     <Fact>
-    Public Sub Job18_D2mnTwDallaFacciata()
+    Public Sub D2mnTwDallaFacciata()
         Dim f = ApriFacciata()
         f.rbtConnRig.Checked = True
         f.SerramentoToolStripMenuItem.PerformClick()
@@ -85,7 +85,7 @@ Public Class FacciataTests
     End Sub
 
     <Fact>
-    Public Sub Job19_RwMinimoDelSerramentoEInserimento()
+    Public Sub RwMinimoDelSerramentoEInserimento()
         Dim f = ApriFacciata(60)
         f.rbtConnRig.Checked = True
         f.cboDestUso.SelectedValue = CByte(1)
@@ -130,7 +130,7 @@ Public Class FacciataTests
     ' Two façades of the project (Rw 45 and 40 over 10 m², V 50 m³: D2m,nT,w = Rw + 10·log 1.6), the
     ' corner room on the ground floor, two walls, source position 1: ΔD = 15 dB on wall 0's flank.
     <Fact>
-    Public Sub Job17_FacciataAngolare()
+    Public Sub FacciataAngolare()
         Ambiente.Avvia()
         For Each rw In {45.0, 40.0}
             Dim fc As New ClsFacciata With {.Descr = "Facciata " & rw, .Vol = 50}

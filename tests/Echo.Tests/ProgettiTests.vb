@@ -68,7 +68,7 @@ Public Class ProgettiTests
         Return String.Join(" ", nodi.Cast(Of TreeNode).Select(Function(n) n.Name))
     End Function
 
-    ' Jobs 4-6: each kind of new project gives its tree and its title.
+    ' Each kind of new project gives its tree and its title.
     <Theory>
     <InlineData("RapProgToolStripMenuItem_Click", 1, 0, "ECHO 8 - Progettazione requisiti acustici passivi", "ndProg ndPar ndCalc ndRel", "ndD2mn ndRwPar ndRwSol ndLnw ndLc ndLd ndT60")>
     <InlineData("ClassProgToolStripMenuItem_Click", 1, 1, "ECHO 8 - Classificazione acustica - Progettazione", "ndProg ndPar ndClass ndCalc ndRel", "ndD2mn ndRwPar ndRwSol ndLnw ndLc ndLd")>
@@ -119,7 +119,7 @@ Public Class ProgettiTests
         Return String.Join(vbLf, righe)
     End Function
 
-    ' Jobs 7-9: a project of each kind saved through "Salva con nome" and opened through "Apri" comes back the same,
+    ' A project of each kind saved through "Salva con nome" and opened through "Apri" comes back the same,
     ' and the tree and the title follow its kind.
     <Theory>
     <InlineData(0, "ECHO 8 - Progettazione requisiti acustici passivi - ")>
@@ -167,7 +167,7 @@ Public Class ProgettiTests
         Application.DoEvents()
     End Sub
 
-    ' Job 12 (and the prompt of every way out of a project): Esci, with the façade, the project data
+    ' The prompt of every way out of a project, here Esci, with the façade, the project data
     ' and a room opened from the tree before, asks to save; Yes saves and closes, No closes, Cancel
     ' stays. Closed, the window has closed the connections.
     <Theory>
@@ -263,7 +263,7 @@ Public Class ProgettiTests
         Assert.Equal(If(nuovo, 1, 0), modEcho.Prog.Bclass)
     End Sub
 
-    ' Job 13: the project data typed in FrmProgEcho go to the project, and are shown again on activation.
+    ' The project data typed in FrmProgEcho go to the project, and are shown again on activation.
     <Fact>
     Public Sub DatiDiProgettoNelProgetto()
         Dim main = Avvia()
@@ -292,7 +292,7 @@ Public Class ProgettiTests
         Assert.Equal("7", CType(f.CboDestUso.SelectedItem, ClsCboItem).indice.ToString())
     End Sub
 
-    ' Job 13, on-site tests: the confidence level goes to the project and to each of its samples.
+    ' On-site tests: the confidence level goes to the project and to each of its samples.
     <Fact>
     Public Sub LivelloDiFiduciaNeiCampioni()
         Dim main = Avvia()
@@ -321,7 +321,7 @@ Public Class ProgettiTests
         Return nodo.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray()
     End Function
 
-    ' Job 14: add, rename (names kept unique) and reorder the calculations of a category; list, grid and tree agree.
+    ' Add, rename (names kept unique) and reorder the calculations of a category; list, grid and tree agree.
     <Fact>
     Public Sub CalcoliDiUnaCategoria()
         Dim main = Avvia()
@@ -349,7 +349,7 @@ Public Class ProgettiTests
         Assert.Equal(0, f.GrdRap.CurrentCell.RowIndex)
     End Sub
 
-    ' Job 15: open, duplicate and delete from the grid's buttons and from the tree's context menu.
+    ' Open, duplicate and delete from the grid's buttons and from the tree's context menu.
     <Fact>
     Public Sub ApriDuplicaEliminaUnCalcolo()
         Dim main = Avvia()
@@ -418,7 +418,7 @@ Public Class ProgettiTests
         End Using
     End Function
 
-    ' Job 11: the calculations go to the user archive; names already there are asked through FrmSalvaProgToArch
+    ' The calculations go to the user archive; names already there are asked through FrmSalvaProgToArch
     ' (yes, yes to all, no, no to all); no to all stops the save, the later lists included.
     <Theory>
     <InlineData("Sì,No", 60.0, 30.0, 2)>
@@ -446,7 +446,7 @@ Public Class ProgettiTests
         Assert.Equal(volParete, CDbl(Archivio("SELECT vol FROM divisori WHERE descr=@d", par.Descr)))
     End Sub
 
-    ' Job 10: only the user structures (category ending in U) of the project go to the archive.
+    ' Only the user structures (category ending in U) of the project go to the archive.
     <Fact>
     Public Sub StruttureInArchivio()
         Avvia()
@@ -464,7 +464,7 @@ Public Class ProgettiTests
         Assert.Equal({"Salvataggio completato"}, Ambiente.Messaggi)
     End Sub
 
-    ' Jobs 15-16: one calculation saved to the archive from FrmRap, loaded back through FrmApriElem (filter,
+    ' One calculation saved to the archive from FrmRap, loaded back through FrmApriElem (filter,
     ' partition type: an impact calculation becomes a floor), then deleted from the archive.
     <Fact>
     Public Sub CalcoliDallArchivio()
@@ -509,7 +509,7 @@ Public Class ProgettiTests
         Assert.Equal(0L, CLng(Archivio("SELECT COUNT(*) FROM calpestio WHERE descr=@d", "Calpestio " & n)))
     End Sub
 
-    ' Job 16 on a list longer than the window: every calculation ticked with the select-all box is deleted.
+    ' Deleting from a list longer than the window: every calculation ticked with the select-all box is deleted.
     <Fact>
     Public Sub EliminaTuttiICalcoliDellArchivio()
         Avvia()
@@ -530,7 +530,7 @@ Public Class ProgettiTests
         Assert.Equal(0L, CLng(Archivio("SELECT COUNT(*) FROM divisori WHERE descr LIKE @d", "Solaio " & n & " %")))
     End Sub
 
-    ' Job 15 for façades in a new user's archive (no façade tables yet): a façade with no elements is saved
+    ' Façades in a new user's archive (no façade tables yet): a façade with no elements is saved
     ' first, and a façade with a window saved after it comes back from the archive with its element.
     <Fact>
     Public Sub FacciateInArchivioNuovo()
@@ -564,7 +564,7 @@ Public Class ProgettiTests
         Assert.Equal(2.0, letto.elementi(0).Area)
     End Sub
 
-    ' Job 8: when the chosen file cannot be written, the project is kept in a time-stamped file beside it.
+    ' When the chosen file cannot be written, the project is kept in a time-stamped file beside it.
     <Fact>
     Public Sub SalvataggioRecuperatoInAltroFile()
         Dim main = Avvia()
@@ -583,7 +583,7 @@ Public Class ProgettiTests
         Assert.Equal("Villa", modEcho.Prog.Descr)
     End Sub
 
-    ' Job 14: numbers typed in the grid (units in classification, the index of services); text counts as 0.
+    ' Numbers typed in the grid (units in classification, the index of services); text counts as 0.
     <Theory>
     <InlineData("ndD2mn", 2, "3", 3.0)>
     <InlineData("ndLc", 3, "31", 31.0)>
@@ -603,7 +603,7 @@ Public Class ProgettiTests
         Assert.Equal(atteso, CDbl(f.GrdRap.Rows(0).Cells(colonna).Value))
     End Sub
 
-    ' Job 16 in an on-site project: a sample saved to the archive from FrmRap comes back with its measurements.
+    ' An on-site project: a sample saved to the archive from FrmRap comes back with its measurements.
     <Fact>
     Public Sub CampioneDallArchivio()
         Dim main = Avvia()

@@ -3,7 +3,7 @@ Imports Echo
 Imports it.zenvozo.base
 Imports Xunit
 
-' Jobs 31-34, 37, 38: the project's structures (FrmAbaco/UcAbaco), the wall editor FrmPareteAcu
+' The project's structures (FrmAbaco/UcAbaco), the wall editor FrmPareteAcu
 ' with UcParete, Rw and Ln,eq,0,w from surface mass, and picking a structure (FrmElem).
 Public Class StruttureTests
     Implements IDisposable
