@@ -698,15 +698,10 @@ Public Class ClsAcu
                 .AddWithValue("@Bancor", Bancor)
                 .AddWithValue("@S0", S0)
             End With
-            Try
+            Using Trans
                 .ExecuteNonQuery()
                 Trans.Commit()
-            Catch
-                Trans.Rollback()
-                Throw
-            Finally
-                Trans.Dispose()
-            End Try
+            End Using
         End With
     End Sub
 

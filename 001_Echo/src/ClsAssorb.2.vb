@@ -2173,7 +2173,7 @@ Public Class ClsAssorb
     ''' </summary>
     Public Overrides Sub Salva(cnn As OleDbConnection, ID As Integer)
         Dim trs As OleDbTransaction = cnn.BeginTransaction, cmd As New OleDbCommand("", cnn, trs)
-        Try
+        Using trs
 
         cmd.CommandText =
             "INSERT INTO assorb (ID, descr, tipo, vol, indice, destUso, tipoScuola, tipoCam, sttCatA6, L, B, H, IndTemp, IndUr, Tmis0, Tmis1, Tmis2, Tmis3, Tmis4, Tmis5)" _
@@ -2285,12 +2285,7 @@ Public Class ClsAssorb
         Next
 
         trs.Commit()
-        Catch
-            trs.Rollback()
-            Throw
-        Finally
-            trs.Dispose()
-        End Try
+        End Using
 
         Me.STI.Salva(cnn, ID)
     End Sub

@@ -2340,7 +2340,7 @@ Public Class ClsAssorb
     ''' </summary>
     Public Overrides Sub Salva(cnn As OleDb.OleDbConnection, ID As Integer)
         Dim tr As OleDb.OleDbTransaction = cnn.BeginTransaction
-        Try
+        Using tr
         Dim cmd As New OleDb.OleDbCommand("", cnn, tr)
 
         cmd.CommandText = "INSERT INTO assorb (ID, descr, tipo, vol, indice, destUso, tipoScuola, tipoCam, sttCatA6, L, B, H, IndTemp, IndUr, Tmis0, Tmis1, Tmis2, Tmis3, Tmis4, Tmis5) VALUES (@ID, @descr, @tipo, @vol, @indice, @destUso, @tipoScuola, @tipoCam, @sttCatA6, @L, @B, @H, @IndTemp, @IndUr, @Tmis0, @Tmis1, @Tmis2, @Tmis3, @Tmis4, @Tmis5)"
@@ -2436,12 +2436,7 @@ Public Class ClsAssorb
         Next
 
         tr.Commit()
-        Catch
-            tr.Rollback()
-            Throw
-        Finally
-            tr.Dispose()
-        End Try
+        End Using
 
         STI.Salva(cnn, ID)
     End Sub

@@ -780,7 +780,7 @@ Public Class ClsFacciata
         ' the commit.
         Dim trs = cnn.BeginTransaction()
         Dim comm As New OleDbCommand
-        Try
+        Using trs
         With comm
             .Connection = cnn
             .Transaction = trs
@@ -811,12 +811,7 @@ Public Class ClsFacciata
             .ExecuteNonQuery()
         End With
         trs.Commit()
-        Catch
-            trs.Rollback()
-            Throw
-        Finally
-            trs.Dispose()
-        End Try
+        End Using
 
         ' Elements are numbered from 1 in list order. Apri reads them back ordered by IDpar, which
         ' keeps the pairing with layers by position.

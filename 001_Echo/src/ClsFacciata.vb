@@ -651,7 +651,7 @@ Public Class ClsFacciata
         Dim CMD As New OleDbCommand
         CMD.Connection = cnn
         CMD.Transaction = tr
-        Try
+        Using tr
 
         CMD.CommandText = "INSERT INTO rap (ID, tipo, destUso, bDPCM, bCAM, bUte, Mui, indiceUte) VALUES (@ID, @tipo, @destUso, @bDPCM, @bCAM, @bUte, @Mui, @indiceUte)"
         With CMD.Parameters
@@ -682,12 +682,7 @@ Public Class ClsFacciata
         CMD.ExecuteNonQuery()
 
         tr.Commit()
-        Catch
-            tr.Rollback()
-            Throw
-        Finally
-            tr.Dispose()
-        End Try
+        End Using
 
         For Each par As ClsPareteAcu In elementi
             par.Salva(cnn, "faccElem", "faccElemMat", ID, elementi.IndexOf(par) + 1)

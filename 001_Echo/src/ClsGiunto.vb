@@ -335,13 +335,10 @@ Public Class ClsGiunto
                 .AddWithValue("@Kij", 0)
             End If
         End With
-        Try
+        Using tr
             cmd.ExecuteNonQuery()
             tr.Commit()
-        Catch
-            tr.Rollback()
-            Throw
-        End Try
+        End Using
     End Sub
     Sub Salva(ByVal cnn As SQLiteConnection, ByRef tabella As String, ByVal IDdiv As Integer, ByVal j As Integer)
         Dim cmd As New SQLiteCommand("", cnn)

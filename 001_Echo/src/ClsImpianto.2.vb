@@ -194,7 +194,7 @@ Public Class ClsImpianto
         With cnn
             trans = .BeginTransaction()
         End With
-        Try
+        Using trans
         cmd = New OleDb.OleDbCommand With {
             .Connection = cnn, .Transaction = trans,
             .CommandText = "INSERT INTO rap (ID, tipo, destUso, bDPCM, bCAM, bUte, Mui, " _
@@ -228,12 +228,7 @@ Public Class ClsImpianto
         End With
         cmd.ExecuteNonQuery()
         trans.Commit()
-        Catch
-            trans.Rollback()
-            Throw
-        Finally
-            trans.Dispose()
-        End Try
+        End Using
     End Sub
 
     Public Overrides Sub ScriviCalc(ByRef sec As MigraDoc.DocumentObjectModel.Section)

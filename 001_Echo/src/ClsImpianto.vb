@@ -127,7 +127,7 @@ Public Class ClsImpianto
 	Public Overrides Sub Salva(cnn As OleDb.OleDbConnection, ID As Integer)
 		' Both inserts commit together in one transaction.
 		Dim trn As OleDb.OleDbTransaction = cnn.BeginTransaction
-		Try
+		Using trn
 		Dim cmd As New OleDb.OleDbCommand
 		cmd.Connection = cnn
 		cmd.Transaction = trn
@@ -157,12 +157,7 @@ Public Class ClsImpianto
 		End With
 		cmd.ExecuteNonQuery()
 		trn.Commit()
-		Catch
-			trn.Rollback()
-			Throw
-		Finally
-			trn.Dispose()
-		End Try
+		End Using
 	End Sub
 
 	Public Overrides Sub ScriviCalc(sec As MigraDoc.DocumentObjectModel.Section)

@@ -750,15 +750,10 @@ Public Class ClsPareteAcu
             .AddWithValue("@azienda", If(Not String.IsNullOrEmpty(azienda), azienda, ""))
             .AddWithValue("@file", If(Not String.IsNullOrEmpty(file), file, ""))
         End With
-        Try
+        Using trn
             cmd.ExecuteNonQuery()
             trn.Commit()
-        Catch
-            trn.Rollback()
-            Throw
-        Finally
-            trn.Dispose()
-        End Try
+        End Using
 
         If tabellaMat.EndsWith("Mat") Then
             For i = 0 To materiali.Count - 1

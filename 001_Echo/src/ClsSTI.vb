@@ -785,7 +785,7 @@ Public Class ClsSTI
     Public Sub Salva(ByVal cnn As OleDb.OleDbConnection, ByVal ID As Integer)
         ' Both tables are written in one transaction, committed only after all eight inserts.
         Dim dbTrans As OleDbTransaction = cnn.BeginTransaction
-        Try
+        Using dbTrans
         Dim dbCmd As OleDbCommand
         dbCmd = New OleDbCommand("", cnn, dbTrans)
         ' OleDb binds parameters by position, not by name, so the AddWithValue order must follow
@@ -814,12 +814,7 @@ Public Class ClsSTI
             dbCmd.ExecuteNonQuery()
         Next i
         dbTrans.Commit()
-        Catch
-            dbTrans.Rollback()
-            Throw
-        Finally
-            dbTrans.Dispose()
-        End Try
+        End Using
     End Sub
 
     Public Sub Salva(ByVal cnn As System.Data.SQLite.SQLiteConnection, ByVal ID As Integer)
