@@ -931,11 +931,11 @@ Public Class ClsProgEcho
         End While : rdr.Close()
     End Sub
     Private Sub SalvaMis(ByVal cnn As OleDbConnection)
+        Dim frm = Application.OpenForms.OfType(Of FrmMainEcho)().FirstOrDefault
         For ind As Int32 = 0 To 8
             For Each Camp As ClsCampione In calcoli(ind)
                 ' The saved ID is the 1-based position within the sample's own list.
                 Camp.Salva(cnn, calcoli(ind).IndexOf(Camp) + 1)
-                Dim frm = Application.OpenForms.OfType(Of FrmMainEcho)().FirstOrDefault
                 If frm IsNot Nothing Then frm.Invoke(Sub() frm.prbCalc.Value += 1)
             Next
         Next
@@ -945,10 +945,10 @@ Public Class ClsProgEcho
         ' Items are grouped by runtime type, and each group is numbered from 1. Lists 0 and 2 both
         ' hold ClsDivisorio, so they share one sequence, which matches ApriProg reading all
         ' divisori from one query.
+        Dim frm = Application.OpenForms.OfType(Of FrmMainEcho)().FirstOrDefault
         For Each gp In calcoli.SelectMany(Function(lista) lista).GroupBy(Function(item) item.GetType())
             For Each componente In gp
                 componente.Salva(cnn, gp.ToList.IndexOf(componente) + 1)
-                Dim frm = Application.OpenForms.OfType(Of FrmMainEcho)().FirstOrDefault
                 If frm IsNot Nothing Then frm.Invoke(Sub() frm.prbCalc.Value += 1)
             Next
         Next

@@ -1142,10 +1142,10 @@ Public Class ClsProgEcho
     Private Sub SalvaProg(cnn As OleDb.OleDbConnection)
         ' Items are grouped by runtime type, so the saved ID is the 1-based position within that
         ' type, whichever list holds the item.
+        Dim frm = Application.OpenForms.OfType(Of FrmMainEcho)().FirstOrDefault
         For Each GruppoCalc In calcoli.SelectMany(Function(lista) lista).GroupBy(Function(item) item.GetType)
             For Each calc In GruppoCalc
                 calc.Salva(cnn, GruppoCalc.ToList.IndexOf(calc) + 1)
-                Dim frm = Application.OpenForms.OfType(Of FrmMainEcho)().FirstOrDefault
                 If frm IsNot Nothing Then frm.Invoke(Sub() frm.prbCalc.Value += 1)
             Next
         Next
@@ -1156,10 +1156,10 @@ Public Class ClsProgEcho
 
     Private Sub SalvaMis(cnn As OleDb.OleDbConnection)
         ' Lists 9 and 10 are not saved in measurement mode.
+        Dim frm = Application.OpenForms.OfType(Of FrmMainEcho)().FirstOrDefault
         For a = 0 To 8
             For Each campione As ClsCampione In calcoli(a)
                 campione.Salva(cnn, calcoli(a).IndexOf(campione) + 1)
-                Dim frm = Application.OpenForms.OfType(Of FrmMainEcho)().FirstOrDefault
                 If frm IsNot Nothing Then frm.Invoke(Sub() frm.prbCalc.Value += 1)
             Next
         Next
