@@ -180,7 +180,7 @@ Public Class UcAbaco
         If e.DesiredType.Name = "Double" Then
             Dim value As Double
             ' Both "1,5" and "1.5" give 1.5 whatever the current culture is.
-            If Double.TryParse(e.Value.ToString.Replace(",", "."), NumberStyles.Any, CultureInfo.InvariantCulture, value) OrElse Double.TryParse(e.Value.ToString.Replace(".", ","), NumberStyles.Float, CultureInfo.InvariantCulture, value) Then
+            If Double.TryParse(e.Value.ToString.Replace(",", "."), NumberStyles.Any, CultureInfo.InvariantCulture, value) Then
                 e.ParsingApplied = True
                 e.Value = value
             Else
