@@ -437,9 +437,9 @@ Public Class ClsAssorb
     'OVERRIDES
     Protected Overrides Function CreaCopia() As ClsCalcolo
         ' The copy's dimensions and volume are set before its object and element lists are filled,
-        ' and each setter recalculates on the still-empty lists. CalcVolN and CalcIndice at the
-        ' end redo the work with the copied lists. VolL is assigned after L, H and B, so the
-        ' source's volume wins over their product.
+        ' and each setter recalculates on the still-empty lists. CalcVolN, CalcTott and CalcIndice
+        ' at the end redo the work with the copied lists and room type. VolL is assigned after L,
+        ' H and B, so the source's volume wins over their product.
         Dim A As ClsAssorb = CType(MyBase.CreaCopia(), ClsAssorb)
 
         With A
@@ -475,6 +475,7 @@ Public Class ClsAssorb
 
             .STI = STI.Clone
             .CalcVolN()
+            .CalcTott()
             .CalcIndice()
         End With
 
@@ -2018,7 +2019,7 @@ Public Class ClsAssorb
                 ' off 36 full recalculations; Apri calls CalcIndice once afterwards. When no row
                 ' exists the read throws, the error is swallowed, and the side keeps its current
                 ' values (0.05 on a new object).
-                Me.mDelta(lt, i) = CDbl(DR(i + 2))
+                Me.mDelta(lt, i) = CDbl(DR(DR.GetOrdinal("Hz125") + i))
             Next
             DR.Close()
         Catch
@@ -2160,7 +2161,7 @@ Public Class ClsAssorb
             For i = 0 To 5
                 ' Same direct write as the OleDb ApriDelta, which bypasses the Delta setter's
                 ' recalculation.
-                Me.mDelta(lt, i) = CDbl(DR(i + 2))
+                Me.mDelta(lt, i) = CDbl(DR(DR.GetOrdinal("Hz125") + i))
             Next
             DR.Close()
         Catch

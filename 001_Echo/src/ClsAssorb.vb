@@ -604,8 +604,8 @@ Public Class ClsAssorb
     End Sub
     ''' <summary>
     ''' Order matters here. Dimensions are set before VolL so the stored VolL wins over L·B·H.
-    ''' Elements and objects are cloned before the final CalcVolN and CalcIndice, so the copy's
-    ''' results include them. Setters before that point recompute on empty lists.
+    ''' Elements, objects and STI are cloned before the final CalcVolN, CalcTott and CalcIndice, so
+    ''' the copy's results include them. Setters before that point recompute on empty lists.
     ''' </summary>
     Protected Overrides Function CreaCopia() As ClsCalcolo
         Dim calc As ClsAssorb = CType(MyBase.CreaCopia(), ClsAssorb)
@@ -642,6 +642,7 @@ Public Class ClsAssorb
 
             .STI = STI.Clone
             .CalcVolN()
+            .CalcTott()
             .CalcIndice()
         End With
         Return calc
@@ -2176,7 +2177,7 @@ Public Class ClsAssorb
             DR = cmd.ExecuteReader
             DR.Read()
             For i = 0 To 5
-                mDelta(lato, i) = CDbl(DR(i + 2))
+                mDelta(lato, i) = CDbl(DR(DR.GetOrdinal("Hz125") + i))
             Next
             DR.Close()
         Catch
@@ -2326,7 +2327,7 @@ Public Class ClsAssorb
             DR = cmd.ExecuteReader
             DR.Read()
             For i = 0 To 5
-                mDelta(lato, i) = CDbl(DR(i + 2))
+                mDelta(lato, i) = CDbl(DR(DR.GetOrdinal("Hz125") + i))
             Next
             DR.Close()
         Catch

@@ -109,8 +109,9 @@ Partial Public Class FrmAssorb
             txtArea.Text = ""
             txtAreaMis.Text = ""
         End If
-        ' Empty text counts as 0. The add buttons stay enabled only for a positive count.
-        elem.Nr = If(txt.Text = "", 0, CInt(txt.Text))
+        ' Text that is not a number, such as a formula still being typed, counts as 0. The add
+        ' buttons stay enabled only for a positive count.
+        elem.Nr = If(IsNumeric(txt.Text), CInt(txt.Text), 0)
         If elem.Nr > 0 Then
             btnAgg.Enabled = True
             btnAggMis.Enabled = True

@@ -105,6 +105,8 @@ Public Class AssorbTests
 
             Pagina(f, "TabRiv")
             Aggiungi(f, "", 8, "txtArea", "40")
+            ' The first key of a formula in the count box.
+            C(Of TextBox)(f, "txtNr").Text = "="
             Aggiungi(f, "", 5, "txtNr", "10")
             Assert.Equal({"Pannello", "Persona"}, a.ElemAss.Select(Function(x) x.descr))
             ' A = 40·0.5 + 10·0.4 + 4·175·m/1000 (m 0.3, 0.6, 1, 1.7 ‰ at 20 °C, 50-70 %):
@@ -341,11 +343,12 @@ Public Class AssorbTests
         Assert.Equal(2.0, b.STI.Q(3))
     End Sub
 
-    ' A duplicated room (FrmRap's Duplica) keeps its measured-correction elements and the
-    ' scattering coefficients, so its corrected and irregular-room times are the original's.
+    ' A duplicated room (FrmRap's Duplica) keeps its measured-correction elements, the
+    ' scattering coefficients and its room type, so its corrected and irregular-room times and
+    ' its optimum time are the original's.
     <Fact>
     Public Sub CopiaDelVanoConElementiMisuratiEDispersione()
-        Dim a As New ClsAssorb With {.Descr = "Aula", .L = 8, .B = 5, .H = 3}
+        Dim a As New ClsAssorb With {.Descr = "Aula", .L = 8, .B = 5, .H = 3, .TipoAmb = 2}
         Dim el As New ClsElemAssorb With {.Area = 40, .supAss = 5}
         Dim em As New ClsElemAssorb With {.Area = 20}
         For i = 0 To 5 : el.Alpha(i) = 0.5 : em.Alpha(i) = 0.5 : a.Tmis(i) = 1.2 : Next
@@ -357,6 +360,8 @@ Public Class AssorbTests
         Assert.Equal(a.Tcalc, b.Tcalc)
         Assert.Equal(0.3, b.Delta(4, 2))
         Assert.Equal(a.Tx(2), b.Tx(2))
+        ' UNI 11532-2 optimum for the room type: 0.37·log10(120) − 0.14.
+        Assert.Equal(0.37 * Math.Log10(120) - 0.14, b.TottCam, 9)
     End Sub
 
     ' IEC 60268-16 masking slope from the level of the band below: continuous at 63 dB, so a
@@ -380,6 +385,7 @@ Public Class AssorbTests
         Ambiente.Avvia()
         Dim a As New ClsAssorb With {.Descr = "Aula STI", .VolL = 180, .TipoAmb = 2}
         For i = 1 To 7 : a.STI.T(i) = 0.8 : a.STI.Q(i) = 2 : a.STI(i) = 30 : Next
+        a.Delta(4, 2) = 0.3
         Dim r As it.zenvozo.base.ZenvozoIO.Salva = CType(2, it.zenvozo.base.ZenvozoIO.Salva)
         a.Salva(it.zenvozo.base.ZenvozoIO.connUte, r)
         Dim cmd As New SQLiteCommand("SELECT ID FROM assorb WHERE descr='Aula STI'", it.zenvozo.base.ZenvozoIO.connUte)
@@ -388,6 +394,8 @@ Public Class AssorbTests
         Assert.Equal(0.8, b.STI.T(3))
         Assert.Equal(a.STI.Rc(3), b.STI.Rc(3))
         Assert.Equal(a.STI.STI, b.STI.STI, 9)
+        ' The archive's coefficient table has a descr column before the bands.
+        Assert.Equal(0.3, b.Delta(4, 2))
     End Sub
 
     ' Deleting an object row that is not the last renumbers the rows below it, so an edit there
