@@ -107,8 +107,7 @@ Public Class ClsFaccAngolo
     End Property
 
     Protected Overrides Function CreaCopia() As ClsCalcolo
-        ' IFacc is copied with ToArray, but mIndiceRif is assigned by reference, so the copy and
-        ' the original share the same list.
+        ' IFacc and each row of limits are copied, so the copy's user limit is its own.
         Return New ClsFaccAngolo With {
             .ambiente = ambiente,
             .IFacc = IFacc.ToArray,
@@ -118,7 +117,7 @@ Public Class ClsFaccAngolo
             .bDPCM = bDPCM,
             .bCAM = bCAM,
             .bUte = bUte,
-            .mIndiceRif = mIndiceRif
+            .mIndiceRif = mIndiceRif.ConvertAll(Function(x) x.ToArray)
         }
     End Function
 
@@ -176,11 +175,11 @@ Public Class ClsFaccAngolo
             End With
 
             Dim i As Integer = 1
-            ' Only non-negative entries are counted, so the third one found is the one labelled as
-            ' the roof.
-            For Each faccIndex As Integer In IFacc.Where(Function(x) x >= 0)
+            ' Only set slots are listed; the walls are numbered in order and slot 2 is the roof.
+            For Each slot As Integer In Enumerable.Range(0, 3).Where(Function(x) IFacc(x) >= 0)
+                Dim faccIndex As Integer = IFacc(slot)
                 r = .AddRow
-                If i < 3 Then
+                If slot < 2 Then
                     r(0).AddParagraph($"Facciata {i} - {Prog.calcoli(1)(faccIndex).Descr}")
                 Else
                     r(0).AddParagraph($"Tetto - {Prog.calcoli(1)(faccIndex).Descr}")
@@ -363,6 +362,7 @@ Public Class ClsFaccAngolo
             DestUso = Prog.DestUso
             bDPCM = True
         End Try
+        r.Close()
     End Sub
 
 End Class

@@ -87,9 +87,8 @@ Public Class ClsFaccAngolo
     End Sub
 
     Protected Overrides Function CreaCopia() As ClsCalcolo
-        ' IFacc is copied to a new array, but mIndiceRif is the same list object, so limits edited
-        ' on the copy also change the original.
-        Return New ClsFaccAngolo() With {.ambiente = ambiente, .IFacc = IFacc.ToArray(), .Descr = Descr, .piano = piano, .DestUso = DestUso, .bDPCM = bDPCM, .bCAM = bCAM, .bUte = bUte, .mIndiceRif = mIndiceRif}
+        ' IFacc and each row of limits are copied, so the copy's user limit is its own.
+        Return New ClsFaccAngolo() With {.ambiente = ambiente, .IFacc = IFacc.ToArray(), .Descr = Descr, .piano = piano, .DestUso = DestUso, .bDPCM = bDPCM, .bCAM = bCAM, .bUte = bUte, .mIndiceRif = mIndiceRif.ConvertAll(Function(x) x.ToArray())}
     End Function
     Public Function Clone() As ClsFaccAngolo
         Return CreaCopia()
@@ -134,10 +133,11 @@ Public Class ClsFaccAngolo
         riga(0).AddParagraph("Facciate coinvolte nel calcolo")
         ZenvozoRtfRep.T(ZenvozoRtfRep.FT(riga(1).AddParagraph("D"), "2m,nT,w", "ped"), " [dB]")
         Dim i As Integer = 1
-        ' Only set slots are listed, and the third listed entry is labelled as roof.
-        For Each indFacc In IFacc.Where(Function(x) x >= 0)
+        ' Only set slots are listed; the walls are numbered in order and slot 2 is the roof.
+        For Each slot In Enumerable.Range(0, 3).Where(Function(x) IFacc(x) >= 0)
+            Dim indFacc = IFacc(slot)
             riga = table.AddRow()
-            If i < 3 Then
+            If slot < 2 Then
                 riga(0).AddParagraph($"Facciata {i} - {Prog.calcoli(1)(indFacc).Descr}")
             Else
                 riga(0).AddParagraph($"Tetto - {Prog.calcoli(1)(indFacc).Descr}")
@@ -264,5 +264,6 @@ Public Class ClsFaccAngolo
             DestUso = Prog.DestUso
             bDPCM = True
         End Try
+        oleDR.Close()
     End Sub
 End Class

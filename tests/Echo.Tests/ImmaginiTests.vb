@@ -12,6 +12,8 @@ Public Class ImmaginiTests
         p.calcoli(1).Add(New ClsFacciata With {.Descr = "Facciata nord", .IndForma = 5})
         p.calcoli(1).Add(New ClsFacciata With {.Descr = "Facciata est"})
         p.calcoli(10).Add(New ClsFaccAngolo With {.Descr = "Angolo soggiorno", .IFacc = {0, 1, 0}, .piano = 3, .ambiente = 20})
+        ' A wall and a roof: the roof sits in the third slot, the second stays unused.
+        p.calcoli(10).Add(New ClsFaccAngolo With {.Descr = "Angolo mansarda", .IFacc = {0, -1, 1}, .piano = 0, .ambiente = 10})
         Dim parete As New ClsDivisorio(2) With {.Descr = "Parete cucina"}, solaio As New ClsDivisorio(0) With {.Descr = "Solaio bagno"}
         parete.trasmLat.Add(New ClsTrasmLat(1) With {.Descr = "Corridoio"})
         Dim calp As New ClsCalpestio(13) With {.Descr = "Solaio generico"}
@@ -25,5 +27,6 @@ Public Class ImmaginiTests
         For Each d In {"Facciata nord", "Facciata est", "Angolo soggiorno", "Parete cucina", "Corridoio", "Solaio bagno", "Solaio generico", "Solaio camera"}
             Assert.Contains(d, testo)
         Next
+        Assert.Contains("Tetto - Facciata est", testo)
     End Sub
 End Class
