@@ -157,6 +157,7 @@ Public Class ClsCalpestio
             .bDPCM = bDPCM
             .bCAM = bCAM
             .bUte = bUte
+            .mIndiceRif = mIndiceRif.ConvertAll(Function(x) x.ToArray)
             .bTipoAmb = bTipoAmb
 
             ' Lij, the index and ULw are derived again from the copied inputs rather than copied.

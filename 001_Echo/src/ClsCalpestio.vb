@@ -61,6 +61,7 @@ Public Class ClsCalpestio
             .bDPCM = bDPCM
             .bCAM = bCAM
             .bUte = bUte
+            .mIndiceRif = mIndiceRif.ConvertAll(Function(x) x.ToArray())
             .bTipoAmb = bTipoAmb
             .CalcIndice()
         End With

@@ -77,6 +77,7 @@ Public Class ClsDivisorio
             .bDPCM = bDPCM
             .bCAM = bCAM
             .bUte = bUte
+            .mIndiceRif = mIndiceRif.ConvertAll(Function(x) x.ToArray)
             .bTipoAmb = bTipoAmb
 
             For Each tl As ClsTrasmLat In trasmLat

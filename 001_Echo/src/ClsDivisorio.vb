@@ -41,6 +41,7 @@ Public Class ClsDivisorio
             .bDPCM = bDPCM
             .bCAM = bCAM
             .bUte = bUte
+            .mIndiceRif = mIndiceRif.ConvertAll(Function(x) x.ToArray())
             .bTipoAmb = bTipoAmb
 
             ' The new instance starts with its own empty trasmLat, so the clones are added to it

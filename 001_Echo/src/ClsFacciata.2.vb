@@ -109,6 +109,7 @@ Public Class ClsFacciata
             .IndForma = Me.IndForma
             .IndAlpha = Me.IndAlpha
             .IndH = Me.IndH
+            .mIndiceRif = mIndiceRif.ConvertAll(Function(x) x.ToArray)
             For Each par In Me.elementi
                 .elementi.Add(par.Clone)
             Next

@@ -62,6 +62,7 @@ Public Class ClsFacciata
             .IndForma = IndForma
             .IndAlpha = IndAlpha
             .IndH = IndH
+            .mIndiceRif = mIndiceRif.ConvertAll(Function(x) x.ToArray())
             For Each pa In elementi
                 .elementi.Add(pa.Clone)
             Next

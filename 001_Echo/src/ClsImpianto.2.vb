@@ -108,9 +108,8 @@ Public Class ClsImpianto
         fasCopy.LA = LA
         fasCopy.Li = Li
         fasCopy.Tipo = Tipo
-        ' The list is assigned, not copied, so a copy and its source share one limits table.
-        ' Writing a user limit on one changes the other.
-        fasCopy.mIndiceRif = mIndiceRif
+        ' Each row of limits is copied, so a user limit written on one leaves the other alone.
+        fasCopy.mIndiceRif = mIndiceRif.ConvertAll(Function(x) x.ToArray)
         Return fasCopy
     End Function
 

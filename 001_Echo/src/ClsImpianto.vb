@@ -8,8 +8,8 @@ Public Class ClsImpianto
 
 	Public Sub New()
 		' There is one row per use, 1 to 7. Columns 0 and 1 are the DPCM and CAM limits. Columns 2
-		' and 3 are the user limits; they start at 0 and are filled by Apri. Tipo picks the table
-		' only here; later changes to Tipo keep it.
+		' and 3 are the user limits; they start at 0 and are filled by Apri. Tipo is still 0 here,
+		' so the Tipo setter below brings in the table of type 4.
 		If Tipo = 4 Then
 			mIndiceRif = New List(Of Double()) From {
 				New Double() {25, 28, 0, 0},
@@ -30,6 +30,17 @@ Public Class ClsImpianto
 				New Double() {35, 33, 0, 0}}
 		End If
 	End Sub
+
+	Public Overrides Property Tipo As Byte
+		Get
+			Return mTipo
+		End Get
+		Set(ByVal Value As Byte)
+			mTipo = Value
+			' Type 4 has its own DPCM and CAM limits; the user limits stay.
+			If Value = 4 Then mIndiceRif = mIndiceRif.ConvertAll(Function(x) New Double() {25, 28, x(2), x(3)})
+		End Set
+	End Property
 
 	''' <summary>
 	''' The Li limit checks in ScriviCalc compare this value, which is Li.
@@ -55,9 +66,8 @@ Public Class ClsImpianto
 		oNew.LA = LA
 		oNew.Li = Li
 		oNew.Tipo = Tipo
-		' The clone shares the same list object, so IndiceRif writes on either copy are seen by
-		' both.
-		oNew.mIndiceRif = mIndiceRif
+		' Each row of limits is copied, so a user limit written on one leaves the other alone.
+		oNew.mIndiceRif = mIndiceRif.ConvertAll(Function(x) x.ToArray())
 		Return oNew
 	End Function
 

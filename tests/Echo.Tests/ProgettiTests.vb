@@ -410,6 +410,21 @@ Public Class ProgettiTests
         Assert.Equal("Calcolo 'F1' utilizzato nei calcoli di ambienti d'angolo, eliminare ovunque?", Ambiente.Messaggi(1))
     End Sub
 
+    ' A duplicate has its own user limit: it starts with the original's, and a change on either
+    ' leaves the other alone (the column of the user limit differs by kind).
+    <Fact>
+    Public Sub CopiaConLimiteUtenteProprio()
+        Dim calcoli As ClsRap() = {New ClsDivisorio(2), New ClsCalpestio(3), New ClsFacciata, New ClsImpianto, New ClsFaccAngolo}
+        Dim colonne As Byte() = {4, 3, 2, 2, 2}
+        For i = 0 To 4
+            Dim c = calcoli(i), k = colonne(i)
+            c.DestUso = 1 : c(1, k) = 45
+            Dim copia = CType(c.Clone(), ClsRap), iniziale = copia(1, k)
+            copia(1, k) = 50
+            Assert.Equal({45.0, 45.0, 50.0}, {iniziale, c(1, k), copia(1, k)})
+        Next
+    End Sub
+
     ' A value read from the user archive.
     Private Shared Function Archivio(sql As String, descr As String) As Object
         Using cmd As New SQLite.SQLiteCommand(sql, ZenvozoIO.connUte)
