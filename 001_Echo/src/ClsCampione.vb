@@ -442,8 +442,9 @@ Public Class ClsCampione
             Try
                 bTipoAmb = Convert.ToByte(rd("bTipoAmb"))
             Catch ex As Exception
-                ' When bTipoAmb cannot be read, it is derived from tipo, and some tipo codes are
-                ' remapped. The remapped code is the one used below to read the measurements.
+                ' When bTipoAmb cannot be read (an older row or table), it is derived from tipo,
+                ' and some tipo codes are remapped. The remapped code is the one used below to
+                ' read the measurements.
                 bTipoAmb = CByte(If(tipo = 0 OrElse tipo = 2, 1, If(tipo Mod 10 = 3, 1, 2)))
                 Select Case tipo
                     Case 8
@@ -531,6 +532,19 @@ Public Class ClsCampione
                                             VirgPunto(Xh.ToString), Tipo, ID)
             cmd.ExecuteNonQuery()
         End Try
+        ' The room type is stored the same way: tables made before it get the column, and their
+        ' older rows stay empty, so Apri derives the type for them as before.
+        cmd.CommandText = "UPDATE calc SET bTipoAmb=@bTipoAmb WHERE tipo=@tipo AND ID=@ID"
+        cmd.Parameters.AddWithValue("@bTipoAmb", bTipoAmb)
+        cmd.Parameters.AddWithValue("@tipo", Tipo)
+        cmd.Parameters.AddWithValue("@ID", ID)
+        Try
+            cmd.ExecuteNonQuery()
+        Catch
+            Call New SQLiteCommand("ALTER TABLE calc ADD bTipoAmb TINYINT", cnn).ExecuteNonQuery()
+            cmd.ExecuteNonQuery()
+        End Try
+        cmd.Parameters.Clear()
 
         For i As Integer = 1 To Ch
             cmd.CommandText = String.Format("INSERT INTO mis (tipo,ID,IDmis,X) VALUES ({0},{1},{2},{3})",
@@ -615,7 +629,8 @@ Public Class ClsCampione
         sql &= "Mh INTEGER DEFAULT 0,"
         sql &= "Ch INTEGER DEFAULT 0,"
         sql &= "mui INTEGER DEFAULT 0,"
-        sql &= "Xh DOUBLE DEFAULT 0);"
+        sql &= "Xh DOUBLE DEFAULT 0,"
+        sql &= "bTipoAmb TINYINT);"
         Dim cmd As New SQLiteCommand(sql, cnn)
         cmd.ExecuteNonQuery()
 

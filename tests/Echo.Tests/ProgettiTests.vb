@@ -650,6 +650,20 @@ Public Class ProgettiTests
         Assert.Equal({"Facciata " & n}, Testi(main.TrvProg.Nodes("ndCalc").Nodes("ndD2mn")))
     End Sub
 
+    ' A sample of type 8 (the second room type) comes back from the archive with its room type and
+    ' its measurements.
+    <Fact>
+    Public Sub CampioneSecondoTipoAmbienteDallArchivio()
+        Avvia()
+        Dim descr = "Solaio " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim camp As New ClsCampione(3) With {.Descr = descr, .Tipo = 8, .Mh = 2, .bTipoAmb = 2}
+        camp.X(1) = 58 : camp.X(2) = 60
+        camp.Salva(ZenvozoIO.connUte, CType(0, ZenvozoIO.Salva))
+        Dim letto As New ClsCampione(3) With {.Tipo = 8}
+        letto.Apri(ZenvozoIO.connUte, 8, CInt(Archivio("SELECT ID FROM calc WHERE descr=@d", descr)))
+        Assert.Equal({2.0, 58.0, 60.0}, {CDbl(letto.bTipoAmb), letto.X(1), letto.X(2)})
+    End Sub
+
     ' A project file of an older version, with neither the corner-facade table nor the walls table,
     ' still gets its catalogue from the walls that its calculations use.
     <Fact>
