@@ -466,14 +466,14 @@ Partial Public Class FrmCalpestio
         End Select
 
         ' After a mode change the column is reloaded from stored values: Lnfw for mode 3, Kij
-        ' otherwise.
+        ' otherwise, row by row as the edits store them.
         If calp.Tipo \ 10 = 1 Then
             If calp.BKijLab = 3 Then
-                GrdLnfw.Rows(0).Cells(1).Value = calp.Lnfw(2, 1)
-                GrdLnfw.Rows(1).Cells(1).Value = calp.Lnfw(2, 2)
+                GrdLnfw.Rows(0).Cells(1).Value = calp.Lnfw(2, 2)
+                GrdLnfw.Rows(1).Cells(1).Value = calp.Lnfw(2, 1)
             Else
-                GrdLnfw.Rows(0).Cells(1).Value = calp.Kij(2, 1)
-                GrdLnfw.Rows(1).Cells(1).Value = calp.Kij(2, 2)
+                GrdLnfw.Rows(0).Cells(1).Value = calp.Kij(2, 2)
+                GrdLnfw.Rows(1).Cells(1).Value = calp.Kij(2, 1)
             End If
         Else
             For i As Integer = 1 To 4

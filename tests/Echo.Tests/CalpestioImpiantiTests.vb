@@ -171,6 +171,21 @@ Public Class CalpestioImpiantiTests
         Assert.Equal({calp.Indice, calp.DnTw, calp.ULw}, {copia.Indice, copia.DnTw, copia.ULw})
     End Sub
 
+    ' A laboratory value typed in the first row of a generic floor's paths stays in that row when
+    ' the kind of laboratory value changes.
+    <Fact>
+    Public Sub ValoreDiLaboratorioRestaNellaSuaRiga()
+        Ambiente.Avvia()
+        modEcho.Prog.calcoli(3).Add(New ClsCalpestio(13) With {.Descr = "Solaio generico"})
+        Principale.CaricaAlbero()
+        Dim f = Apri(Of FrmCalpestio)("ndLnw", 0)
+        f.RbtLabKij.Checked = True
+        Cella(f.GrdLnfw, 0, 1, 7)
+        f.RbtLabDvij.Checked = True
+        Assert.Equal(7.0, CDbl(f.GrdLnfw.Rows(0).Cells(1).Value))
+        f.Dispose()
+    End Sub
+
     ' What FrmCalpestio checks before it takes input: a junction type, an element with Rw, an area.
     <Fact>
     Public Sub CalpestioRifiutaDatiMancanti()
