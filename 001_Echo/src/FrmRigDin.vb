@@ -17,8 +17,9 @@ Public Class FrmRigDin
     End Sub
 
     Private Sub GrdRigDin_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs) Handles GrdRigDin.CellEndEdit
-        If e.RowIndex >= 0 Then
-            Dim valore As String = GrdRigDin.Rows(e.RowIndex).Cells(0).Value.ToString
+        ' The new row, left without a value, is skipped; a cleared cell counts as blank.
+        If e.RowIndex >= 0 AndAlso Not GrdRigDin.Rows(e.RowIndex).IsNewRow Then
+            Dim valore As String = GrdRigDin.Rows(e.RowIndex).Cells(0).Value?.ToString
             s1(e.RowIndex) = ZenvozoUtil.Val(valore)
 
             ' Layers combine in series: 1/s'tot is the sum of 1/s' over entries above zero, so
