@@ -710,8 +710,8 @@ Module modEcho
         ' 1. Normalizzione dei simboli
         If expr.Contains("%") Then expr = expr.Replace("%", "/100")
         ' ";" becomes "," and later "," becomes ".", so both work as decimal marks. Example:
-        ' "=1;5*2" becomes "1.5*2", which gives 3.
-        expr = expr.Replace(";", ",")
+        ' "=1;5*2" becomes "1.5*2", which gives 3. In max and min ";" separates the arguments.
+        If Not (expr.StartsWith("max(") OrElse expr.StartsWith("min(")) Then expr = expr.Replace(";", ",")
 
         ' 2. Gestione delle funzioni aggiuntive (max, min, sqrt)
         ' DataTable.Compute gestisce IIF, Min, Max (in alcune versioni), ma 
@@ -720,11 +720,11 @@ Module modEcho
         ' (Esempio: gestione sqrt se non presente in Compute)
         Try
             If expr.StartsWith("max(") OrElse expr.StartsWith("min(") Then
-                ' Every ")" is removed and the text is split on commas, so only two plain numbers
-                ' are handled. Example: "max(2,5)" gives 5. A decimal comma inside max or min is
-                ' read as a separator: "max(1,5,2)" gives 5. Fewer than two parts throws and
-                ' returns the input.
-                Dim parts = expr.Replace("max(", "").Replace("min(", "").Replace(")", "").Split(","c, ";"c)
+                ' Every ")" is removed and the text is split on semicolons when there are any,
+                ' otherwise on commas, so only two plain numbers are handled. Example: "max(2,5)"
+                ' gives 5 and "max(1,5;2,5)" gives 2.5. Fewer than two parts throws and returns
+                ' the input.
+                Dim parts = expr.Replace("max(", "").Replace("min(", "").Replace(")", "").Split(If(expr.Contains(";"), ";"c, ","c))
                 Dim v1 = ZenvozoUtil.Val(parts(0))
                 Dim v2 = ZenvozoUtil.Val(parts(1))
                 Return If(expr.StartsWith("max"), Math.Max(v1, v2), Math.Min(v1, v2))

@@ -1047,19 +1047,20 @@ Module modEcho
             formula = formula.Replace("%", "/100")
         End If
 
-        ' Sostituisci eventuali ";" con ","
-        formula = formula.Replace(";", ",")
+        ' Sostituisci eventuali ";" con "," (in max e min ";" separa gli argomenti)
+        If Not (formula.StartsWith("max(") OrElse formula.StartsWith("min(")) Then formula = formula.Replace(";", ",")
 
         ' Gestione speciale per funzioni personalizzate
         Try
             ' MAX() e MIN()
             If formula.StartsWith("max(") OrElse formula.StartsWith("min(") Then
                 ' This applies only when the formula starts with the call. All ')' are removed and
-                ' only the first two arguments are read. "max(2,7)" gives 7. A single argument
-                ' makes funcParts(1) fail, and the Catch then returns the input unchanged.
+                ' only the first two arguments are read, split on semicolons when there are any.
+                ' "max(2,7)" gives 7 and "max(1,5;2,5)" gives 2.5. A single argument makes
+                ' funcParts(1) fail, and the Catch then returns the input unchanged.
                 Dim funcParts As String() = formula.Replace("max(", "").Replace("min(", "") _
                                                .Replace(")", "") _
-                                               .Split(","c, ";"c)
+                                               .Split(If(formula.Contains(";"), ";"c, ","c))
                 Dim primo As Double = it.zenvozo.base.ZenvozoUtil.Val(funcParts(0))
                 Dim secondo As Double = it.zenvozo.base.ZenvozoUtil.Val(funcParts(1))
 

@@ -382,7 +382,9 @@ Public Class StruttureTests
                     f.rbtAltreGesso.Checked = True
                     f.txtD.Text = valore.ToString
                     Evento(f, "TxtDE_Validated", f.txtD, EventArgs.Empty)
-                    f.txtE.Text = "2"
+                    ' e typed as a formula with decimal commas: the larger of 1.5 and 2.
+                    f.txtE.Text = "=max(1,5;2)"
+                    Ambiente.Alza(f.txtE, "Leave")
                     Evento(f, "TxtDE_Validated", f.txtE, EventArgs.Empty)
                     f.rbtGessoSing.Checked = True
             End Select
