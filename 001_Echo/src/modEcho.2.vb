@@ -711,7 +711,8 @@ Module modEcho
         If expr.Contains("%") Then expr = expr.Replace("%", "/100")
         ' ";" becomes "," and later "," becomes ".", so both work as decimal marks. Example:
         ' "=1;5*2" becomes "1.5*2", which gives 3. In max and min ";" separates the arguments.
-        If Not (expr.StartsWith("max(") OrElse expr.StartsWith("min(")) Then expr = expr.Replace(";", ",")
+        Dim maxMin As Boolean = expr.StartsWith("max(") OrElse expr.StartsWith("min(")
+        If Not maxMin Then expr = expr.Replace(";", ",")
 
         ' 2. Gestione delle funzioni aggiuntive (max, min, sqrt)
         ' DataTable.Compute gestisce IIF, Min, Max (in alcune versioni), ma 
@@ -719,7 +720,7 @@ Module modEcho
 
         ' (Esempio: gestione sqrt se non presente in Compute)
         Try
-            If expr.StartsWith("max(") OrElse expr.StartsWith("min(") Then
+            If maxMin Then
                 ' Every ")" is removed and the text is split on semicolons when there are any,
                 ' otherwise on commas, so only two plain numbers are handled. Example: "max(2,5)"
                 ' gives 5 and "max(1,5;2,5)" gives 2.5. Fewer than two parts throws and returns

@@ -1048,12 +1048,13 @@ Module modEcho
         End If
 
         ' Sostituisci eventuali ";" con "," (in max e min ";" separa gli argomenti)
-        If Not (formula.StartsWith("max(") OrElse formula.StartsWith("min(")) Then formula = formula.Replace(";", ",")
+        Dim maxMin As Boolean = formula.StartsWith("max(") OrElse formula.StartsWith("min(")
+        If Not maxMin Then formula = formula.Replace(";", ",")
 
         ' Gestione speciale per funzioni personalizzate
         Try
             ' MAX() e MIN()
-            If formula.StartsWith("max(") OrElse formula.StartsWith("min(") Then
+            If maxMin Then
                 ' This applies only when the formula starts with the call. All ')' are removed and
                 ' only the first two arguments are read, split on semicolons when there are any.
                 ' "max(2,7)" gives 7 and "max(1,5;2,5)" gives 2.5. A single argument makes
