@@ -850,11 +850,7 @@ Public Class ClsFacciata
                 .AddWithValue("@indAlpha", IndAlpha)
                 .AddWithValue("@indice", Indice)
             End With
-            Try
-                ' A failed insert is ignored, and the walls and layers below are still written.
-                .ExecuteNonQuery()
-            Catch
-            End Try
+            .ExecuteNonQuery()
         End With
 
         For Each par As ClsPareteAcu In elementi

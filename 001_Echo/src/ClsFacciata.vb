@@ -713,11 +713,7 @@ Public Class ClsFacciata
             .AddWithValue("@indAlpha", IndAlpha)
             .AddWithValue("@indice", Indice)
         End With
-        ' A failed insert is ignored, and the elements are still saved.
-        Try
-            CMD.ExecuteNonQuery()
-        Catch
-        End Try
+        CMD.ExecuteNonQuery()
 
         For Each par As ClsPareteAcu In elementi
             par.Salva(cnn, "faccElem", "faccElemMat", ID, elementi.IndexOf(par) + 1)

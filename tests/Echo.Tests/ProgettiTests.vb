@@ -577,6 +577,12 @@ Public Class ProgettiTests
         Dim letto = CType(modEcho.Prog.calcoli(1).Single(), ClsFacciata)
         Assert.Equal({"Facciata " & n, "Finestra"}, {letto.Descr, letto.elementi.Single().Descr})
         Assert.Equal(2.0, letto.elementi(0).Area)
+
+        ' A façade table of an older layout refuses the insert: the save stops, and no element is left without its façade.
+        Call New SQLite.SQLiteCommand("DROP TABLE facciate; CREATE TABLE facciate (ID INT, descr TEXT)", ZenvozoIO.connUte).ExecuteNonQuery()
+        Assert.ThrowsAny(Of SQLite.SQLiteException)(Sub() letto.Salva(ZenvozoIO.connUte, ZenvozoIO.Salva.Nulla))
+        Assert.Equal(0L, CLng(New SQLite.SQLiteCommand("SELECT COUNT(*) FROM faccElem WHERE ID=1", ZenvozoIO.connUte).ExecuteScalar()))
+        Call New SQLite.SQLiteCommand("DROP TABLE facciate", ZenvozoIO.connUte).ExecuteNonQuery()
     End Sub
 
     ' When the chosen file cannot be written, the project is kept in a time-stamped file beside it.
